@@ -1,0 +1,46 @@
+Partial Public Class FrmAnsProperties
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents TabControl1 As System.Windows.Forms.TabControl
+    Friend WithEvents PBCorrect As System.Windows.Forms.PictureBox
+    Friend WithEvents Button15 As System.Windows.Forms.Button
+    Friend WithEvents Button14 As System.Windows.Forms.Button
+    Friend WithEvents Button13 As System.Windows.Forms.Button
+    Friend WithEvents Button12 As System.Windows.Forms.Button
+    Friend WithEvents Button11 As System.Windows.Forms.Button
+    Friend WithEvents PictureBox4 As System.Windows.Forms.PictureBox
+    Friend WithEvents PictureBox5 As System.Windows.Forms.PictureBox
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents CheckBox1 As System.Windows.Forms.CheckBox
+    Friend WithEvents Button6 As System.Windows.Forms.Button
+
+    Dim SelectedAnswer As Integer
+
+    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnQuit.Click
+        Me.Close()
+    End Sub
+
+    Private Sub TreeView1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TreeView1.Click
+        ' Tab 0 saves the answer picture; any other tab saves the tip picture instead.
+        If TabControl1.SelectedIndex = 0 Then
+            Call PictureSaveRoutine()
+
+            ' m_CorrectAnswer is compared with SelectedAnswer + 1, so the stored value counts from
+            ' 1 while SelectedAnswer counts from 0. The marker is added only when this answer is
+            ' not already the stored correct one.
+            If PBCorrect.Visible = True And MCQuizObj.m_CorrectAnswer(PresQuestNumber) <> SelectedAnswer + 1 Then
+                ' InStr returns 0 when the marker is absent, so it is appended once and repeated
+                ' clicks never duplicate it.
+                If InStr(AnsTips(SelectedAnswer, PresQuestNumber), "*C*") = 0 Then AnsTips(SelectedAnswer, PresQuestNumber) = AnsTips(SelectedAnswer, PresQuestNumber) & "*C*"
+            End If
+
+            If PBCorrect.Visible = False Then
+                ' Replace strips every occurrence of the marker, not just the first.
+                If InStr(AnsTips(SelectedAnswer, PresQuestNumber), "*C*") <> 0 Then AnsTips(SelectedAnswer, PresQuestNumber) = Replace(AnsTips(SelectedAnswer, PresQuestNumber), "*C*", "")
+            End If
+
+        Else
+            Call PictureTipSaveRoutine()
+        End If
+    End Sub
+End Class
