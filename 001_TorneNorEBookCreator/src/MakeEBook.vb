@@ -94,12 +94,12 @@ Friend Class MakeEBook
         If UseUnicode = True Then
             ' Unicode mode uses a different base program; both variants are read completely into
             ' memory.
-            Dim br As New System.IO.BinaryReader(System.IO.File.Open(Me.DLLFolder & "\ttebookU.dll", IO.FileMode.Open))
+            Dim br As New System.IO.BinaryReader(System.IO.File.OpenRead(Me.DLLFolder & "\ttebookU.dll"))
             Me.byteOutBuffer = br.ReadBytes(br.BaseStream.Length)
             br.Close()
             br = Nothing
         Else
-            Dim br As New System.IO.BinaryReader(System.IO.File.Open(Me.DLLFolder & "\ttebook.dll", IO.FileMode.Open))
+            Dim br As New System.IO.BinaryReader(System.IO.File.OpenRead(Me.DLLFolder & "\ttebook.dll"))
             Me.byteOutBuffer = br.ReadBytes(br.BaseStream.Length)
             br.Close()
             br = Nothing
@@ -144,14 +144,14 @@ Friend Class MakeEBook
                 sTempFileName = "404505606" & "." & fso.GetExtensionName(sAttachFileNamePath(i))
                 fso.CopyFile(sAttachFileNamePath(i), Me.RenameFolder & sTempFileName, True)
 
-                Dim br As New System.IO.BinaryReader(System.IO.File.Open(Me.RenameFolder & sTempFileName, IO.FileMode.Open))
+                Dim br As New System.IO.BinaryReader(System.IO.File.OpenRead(Me.RenameFolder & sTempFileName))
                 Me.byteINBuffer = br.ReadBytes(br.BaseStream.Length)
                 br.Close()
                 br = Nothing
 
                 fso.DeleteFile(Me.RenameFolder & sTempFileName, True)
             Else
-                Dim br As New System.IO.BinaryReader(System.IO.File.Open(sAttachFileNamePath(i), IO.FileMode.Open))
+                Dim br As New System.IO.BinaryReader(System.IO.File.OpenRead(sAttachFileNamePath(i)))
                 Me.byteINBuffer = br.ReadBytes(br.BaseStream.Length)
                 br.Close()
                 br = Nothing
