@@ -573,7 +573,7 @@ Partial Public Class FormHTML1
         txthtml.SelectionColor = Color.Black
     End Sub
 
-    Private Sub MenuItem6_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub MenuItem6_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem6.Click
         txthtml.SelectionColor = Color.DarkOrange
         txthtml.SelectedText = txthtml.SelectedText + "<img src=""Image Location"" align=""Align"" alt=""ALT Text"">" + "<html>"""
         txthtml.Focus()

@@ -772,11 +772,47 @@ Partial Public Class FormHTML1
     ''' <summary>
     ''' Same markup as Button48, highlighted dark blue instead of magenta.
     ''' </summary>
-    Private Sub MenuItem30_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem30.Click
+    Private Sub MenuItem30_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem30.Click, MenuItem32.Click
         txthtml.SelectionColor = Color.DarkBlue
         txthtml.SelectedText = txthtml.SelectedText & "<center><table border = ><tr><td></td></tr></table></center>"
         txthtml.Focus()
         txthtml.SelectionColor = Color.Black
+    End Sub
+
+    ''' <summary>
+    ''' Font colour picker (toolbar Font page, Insert > Font, right-click menu > Font): the colour
+    ''' chosen in ColorDialog1 goes into a font tag as #RRGGBB. Cancel inserts nothing.
+    ''' </summary>
+    Private Sub Button49_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button49.Click, MenuItem130.Click, MenuItem133.Click
+        If ColorDialog1.ShowDialog() <> Windows.Forms.DialogResult.OK Then Exit Sub
+        txthtml.SelectionColor = Color.Teal
+        txthtml.SelectedText = txthtml.SelectedText & "<font color=""" & HtmlColour(ColorDialog1.Color) & """></font>"
+        txthtml.Focus()
+        txthtml.SelectionColor = Color.Black
+    End Sub
+
+    ''' <summary>
+    ''' Background colour picker (toolbar Basic page, Insert > Basic tags, right-click menu > Basic
+    ''' tags): the chosen colour goes into a body bgcolor tag. Cancel inserts nothing.
+    ''' </summary>
+    Private Sub Button50_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button50.Click, MenuItem131.Click, MenuItem132.Click
+        If ColorDialog1.ShowDialog() <> Windows.Forms.DialogResult.OK Then Exit Sub
+        txthtml.SelectionColor = Color.Blue
+        txthtml.SelectedText = txthtml.SelectedText & "<body bgcolor=""" & HtmlColour(ColorDialog1.Color) & """>"
+        txthtml.Focus()
+        txthtml.SelectionColor = Color.Black
+    End Sub
+
+    Private Shared Function HtmlColour(ByVal c As Color) As String
+        Return "#" & c.R.ToString("X2") & c.G.ToString("X2") & c.B.ToString("X2")
+    End Function
+
+    ''' <summary>
+    ''' The File commands of ModuleHTML1 work on fmainform, so with several editor windows open
+    ''' (FormHTML3) the window in use becomes fmainform.
+    ''' </summary>
+    Private Sub FormHTML1_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Activated
+        fmainform = Me
     End Sub
 
 End Class

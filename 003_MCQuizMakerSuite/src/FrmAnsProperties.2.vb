@@ -22,9 +22,9 @@ Partial Public Class FrmAnsProperties
         Dim SingleTipPicture As String
         TempString = ""
         Dim i As Integer
-        ' Resets the first get_AnswerCount nodes to white, so only the node highlighted next stays
+        ' Resets the first AnswerCount nodes to white, so only the node highlighted next stays
         ' blue. The tree must hold at least that many top-level nodes.
-        For i = 0 To MCQuizObj.get_AnswerCount(PresQuestNumber) - 1
+        For i = 0 To MCQuizObj.AnswerCount(PresQuestNumber) - 1
             TreeView1.Nodes(i).BackColor = Color.White
         Next
         TreeView1.SelectedNode.BackColor = Color.SteelBlue
@@ -55,11 +55,11 @@ Partial Public Class FrmAnsProperties
 
         'put answer one into properties page 
         If TreeView1.SelectedNode.Text = "Answer 1" Or TreeView1.SelectedNode.Text = "Antwort 1" Then
-            Me.AnswersTextBox1.Text = MCQuizObj.get_Answers(PresQuestNumber, 0)
-            Me.AnswersTextBox2.Text = MCQuizObj.get_Answers(PresQuestNumber, 0)
+            Me.AnswersTextBox1.Text = MCQuizObj.Answers(PresQuestNumber, 0)
+            Me.AnswersTextBox2.Text = MCQuizObj.Answers(PresQuestNumber, 0)
             ' The stored answer separates lines with bare LF, which a Windows text box does not
             ' show as line breaks; converting to CRLF makes them display.
-            TempString = Replace(MCQuizObj.get_Answers(PresQuestNumber, 0), vbLf, vbCrLf)
+            TempString = Replace(MCQuizObj.Answers(PresQuestNumber, 0), vbLf, vbCrLf)
             Me.AnswersTextBox1.Text = TempString
             Me.AnswersTextBox2.Text = TempString
             ' The backups hold the text exactly as loaded, after the line-break conversion.
@@ -135,9 +135,9 @@ Partial Public Class FrmAnsProperties
 
         'put answer two into properties page 
         If TreeView1.SelectedNode.Text = "Answer 2" Or TreeView1.SelectedNode.Text = "Antwort 2" Then
-            Me.AnswersTextBox1.Text = MCQuizObj.get_Answers(PresQuestNumber, 1)
-            Me.AnswersTextBox2.Text = MCQuizObj.get_Answers(PresQuestNumber, 1)
-            TempString = Replace(MCQuizObj.get_Answers(PresQuestNumber, 1), vbLf, vbCrLf)
+            Me.AnswersTextBox1.Text = MCQuizObj.Answers(PresQuestNumber, 1)
+            Me.AnswersTextBox2.Text = MCQuizObj.Answers(PresQuestNumber, 1)
+            TempString = Replace(MCQuizObj.Answers(PresQuestNumber, 1), vbLf, vbCrLf)
             Me.AnswersTextBox1.Text = TempString
             Me.AnswersTextBox2.Text = TempString
             BackupText1 = Me.AnswersTextBox1.Text
@@ -197,9 +197,9 @@ Partial Public Class FrmAnsProperties
 
         'put answer three into properties page 
         If TreeView1.SelectedNode.Text = "Answer 3" Or TreeView1.SelectedNode.Text = "Antwort 3" Then
-            Me.AnswersTextBox1.Text = MCQuizObj.get_Answers(PresQuestNumber, 2)
-            Me.AnswersTextBox2.Text = MCQuizObj.get_Answers(PresQuestNumber, 2)
-            TempString = Replace(MCQuizObj.get_Answers(PresQuestNumber, 2), vbLf, vbCrLf)
+            Me.AnswersTextBox1.Text = MCQuizObj.Answers(PresQuestNumber, 2)
+            Me.AnswersTextBox2.Text = MCQuizObj.Answers(PresQuestNumber, 2)
+            TempString = Replace(MCQuizObj.Answers(PresQuestNumber, 2), vbLf, vbCrLf)
             Me.AnswersTextBox1.Text = TempString
             Me.AnswersTextBox2.Text = TempString
             BackupText1 = Me.AnswersTextBox1.Text
@@ -255,9 +255,9 @@ Partial Public Class FrmAnsProperties
 
         'put answer 4 into properties page 
         If TreeView1.SelectedNode.Text = "Answer 4" Or TreeView1.SelectedNode.Text = "Antwort 4" Then
-            Me.AnswersTextBox1.Text = MCQuizObj.get_Answers(PresQuestNumber, 3)
-            Me.AnswersTextBox2.Text = MCQuizObj.get_Answers(PresQuestNumber, 3)
-            TempString = Replace(MCQuizObj.get_Answers(PresQuestNumber, 3), vbLf, vbCrLf)
+            Me.AnswersTextBox1.Text = MCQuizObj.Answers(PresQuestNumber, 3)
+            Me.AnswersTextBox2.Text = MCQuizObj.Answers(PresQuestNumber, 3)
+            TempString = Replace(MCQuizObj.Answers(PresQuestNumber, 3), vbLf, vbCrLf)
             Me.AnswersTextBox1.Text = TempString
             Me.AnswersTextBox2.Text = TempString
             BackupText1 = Me.AnswersTextBox1.Text
@@ -313,9 +313,9 @@ Partial Public Class FrmAnsProperties
 
         'put answer 5 into properties page 
         If TreeView1.SelectedNode.Text = "Answer 5" Or TreeView1.SelectedNode.Text = "Antwort 5" Then
-            Me.AnswersTextBox1.Text = MCQuizObj.get_Answers(PresQuestNumber, 4)
-            Me.AnswersTextBox2.Text = MCQuizObj.get_Answers(PresQuestNumber, 4)
-            TempString = Replace(MCQuizObj.get_Answers(PresQuestNumber, 4), vbLf, vbCrLf)
+            Me.AnswersTextBox1.Text = MCQuizObj.Answers(PresQuestNumber, 4)
+            Me.AnswersTextBox2.Text = MCQuizObj.Answers(PresQuestNumber, 4)
+            TempString = Replace(MCQuizObj.Answers(PresQuestNumber, 4), vbLf, vbCrLf)
             Me.AnswersTextBox1.Text = TempString
             Me.AnswersTextBox2.Text = TempString
             BackupText1 = Me.AnswersTextBox1.Text
@@ -371,9 +371,9 @@ Partial Public Class FrmAnsProperties
 
         'put answer 6 into properties page 
         If TreeView1.SelectedNode.Text = "Answer 6" Or TreeView1.SelectedNode.Text = "Antwort 6" Then
-            Me.AnswersTextBox1.Text = MCQuizObj.get_Answers(PresQuestNumber, 5)
-            Me.AnswersTextBox2.Text = MCQuizObj.get_Answers(PresQuestNumber, 5)
-            TempString = Replace(MCQuizObj.get_Answers(PresQuestNumber, 5), vbLf, vbCrLf)
+            Me.AnswersTextBox1.Text = MCQuizObj.Answers(PresQuestNumber, 5)
+            Me.AnswersTextBox2.Text = MCQuizObj.Answers(PresQuestNumber, 5)
+            TempString = Replace(MCQuizObj.Answers(PresQuestNumber, 5), vbLf, vbCrLf)
             Me.AnswersTextBox1.Text = TempString
             Me.AnswersTextBox2.Text = TempString
             BackupText1 = Me.AnswersTextBox1.Text
@@ -429,9 +429,9 @@ Partial Public Class FrmAnsProperties
 
         'put answer 7 into properties page 
         If TreeView1.SelectedNode.Text = "Answer 7" Or TreeView1.SelectedNode.Text = "Antwort 7" Then
-            Me.AnswersTextBox1.Text = MCQuizObj.get_Answers(PresQuestNumber, 6)
-            Me.AnswersTextBox2.Text = MCQuizObj.get_Answers(PresQuestNumber, 6)
-            TempString = Replace(MCQuizObj.get_Answers(PresQuestNumber, 6), vbLf, vbCrLf)
+            Me.AnswersTextBox1.Text = MCQuizObj.Answers(PresQuestNumber, 6)
+            Me.AnswersTextBox2.Text = MCQuizObj.Answers(PresQuestNumber, 6)
+            TempString = Replace(MCQuizObj.Answers(PresQuestNumber, 6), vbLf, vbCrLf)
             Me.AnswersTextBox1.Text = TempString
             Me.AnswersTextBox2.Text = TempString
             BackupText1 = Me.AnswersTextBox1.Text

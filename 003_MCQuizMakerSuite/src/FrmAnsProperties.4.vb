@@ -313,7 +313,7 @@ StartLabel1:
 
                 End If
 
-                If My.Computer.FileSystem.FileExists(UserProjectsFolder & "/Resources/Images/" & SelectedPictureName) = False Then
+                If My.Computer.FileSystem.FileExists(UserProjectsFolder & "/Resources/Images/" & SelectedTipPictureName) = False Then
                     SelectedTipPictureName = "missing.gif"
                     SelectedTipImageName = "missing.gif"
                 End If

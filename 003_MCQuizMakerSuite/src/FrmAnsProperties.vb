@@ -15,6 +15,20 @@ Partial Public Class FrmAnsProperties
     Friend WithEvents Button6 As System.Windows.Forms.Button
 
     Dim SelectedAnswer As Integer
+    ' Names of the answer picture and of the tip picture; "f.gif" means none. The *PictureName
+    ' fields may carry the "Resources/Images/" prefix, the *ImageName fields hold the bare name.
+    Dim SelectedPictureName, SelectedImageName As String
+    Dim SelectedTipPictureName, SelectedTipImageName As String
+    Dim PictureHeight, PictureWidth As Integer
+    Dim PictureSizeMarker As Boolean
+    Dim NewPictureIncluded As Boolean
+    Dim TextLang As String = "Save changes ...?"
+    ' The tip text as loaded, and the texts of the answer and tip boxes as loaded.
+    Dim GotHintText As String
+    Dim BackupText1, BackupText2, BackupText3, BackupText4 As String
+    ' Copies of AnsTips and of the answers of the question taken at load (one per answer node).
+    Dim BackupProps(6) As String
+    Dim AnsBackups(6) As String
 
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnQuit.Click
         Me.Close()
@@ -42,5 +56,56 @@ Partial Public Class FrmAnsProperties
         Else
             Call PictureTipSaveRoutine()
         End If
+    End Sub
+
+    ''' <summary>
+    ''' Lets the user pick a picture file, copies it into the project's Resources\Images folder
+    ''' under its lower-case name (the name GetPictureName expects) and returns that name, or ""
+    ''' when nothing was picked.
+    ''' </summary>
+    Private Function CopyImageToProject() As String
+        Dim Dlg As New OpenFileDialog
+        Dlg.Filter = "Image Files(*.gif;*.jpg;*.jpeg;*.png;*.bmp)|*.gif;*.jpg;*.jpeg;*.png;*.bmp|All files(*.*)|*.*"
+        If Dlg.ShowDialog(Me) <> DialogResult.OK Then Return ""
+        Dim ImageName As String = LCase(IO.Path.GetFileName(Dlg.FileName))
+        Dim ImageFolder As String = IO.Path.Combine(UserProjectsFolder, "Resources", "Images")
+        IO.Directory.CreateDirectory(ImageFolder)
+        Dim Target As String = IO.Path.Combine(ImageFolder, ImageName)
+        If IO.Path.GetFullPath(Dlg.FileName) <> IO.Path.GetFullPath(Target) Then
+            My.Computer.FileSystem.CopyFile(Dlg.FileName, Target, True)
+        End If
+        Return ImageName
+    End Function
+
+    ''' <summary>
+    ''' Picks the picture of the selected answer and shows it at its own size. PictureSaveRoutine
+    ''' writes it into AnsTips (Save, another answer, another tab or closing).
+    ''' </summary>
+    Private Sub GetImage()
+        Dim ImageName As String = CopyImageToProject()
+        If ImageName = "" Then Exit Sub
+        SelectedPictureName = ImageName
+        SelectedImageName = ImageName
+        PictureSizeMarker = False
+        NewPictureIncluded = True
+        SaveChecker = False
+        PictureBox4.Visible = False
+        PlacePicture()
+    End Sub
+
+    ''' <summary>
+    ''' Picks the tip picture of the selected answer and shows it at its own size.
+    ''' PictureTipSaveRoutine writes it into AnsTips.
+    ''' </summary>
+    Private Sub GetTipImage()
+        Dim ImageName As String = CopyImageToProject()
+        If ImageName = "" Then Exit Sub
+        SelectedTipPictureName = ImageName
+        SelectedTipImageName = ImageName
+        PictureSizeMarker = False
+        NewPictureIncluded = True
+        SaveChecker = False
+        PlaceTipPicture()
+        Panel2.Visible = False
     End Sub
 End Class

@@ -673,6 +673,23 @@ Partial Public Class MultipleChoiceQuizMaker
     End Sub
 
     ''' <summary>
+    ''' Opens the HTML editor on the quiz page written last (the HTML file the last save reported,
+    ''' else temp.html in the projects folder, which the quiz view writes). Its preview goes beside
+    ''' that file; the editor's own File menu opens and saves other pages.
+    ''' </summary>
+    Private Sub mnuIHTMLEditor_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuIHTMLEditor.Click
+        Dim Editor As New FormHTML1
+        Dim Page As String = ""
+        If CurrentQuizObject IsNot Nothing Then Page = CurrentQuizObject.SavedFileToLocation
+        If Page = "" OrElse Not File.Exists(Page) OrElse Not LCase(Path.GetExtension(Page)).StartsWith(".htm") Then
+            Page = UserProjectsFolder & "\temp.html"
+        End If
+        Editor.FileTextPath = Page
+        If File.Exists(Page) Then Editor.FileText = File.ReadAllText(Page)
+        Editor.Show()
+    End Sub
+
+    ''' <summary>
     ''' The chosen colour becomes the form background and is stored in My.Settings.AuthoringColor,
     ''' so it persists across sessions. Cancel changes nothing.
     ''' </summary>

@@ -355,20 +355,20 @@ L4: Return True
         If objebook.EBookError.CreationStatus = False Then
             Dim MsgBoxForm As New MessageFormOK
             Select Case objebook.EBookError.ErrorNumber
-                Case objebook.EBookError.CreationErrors.DestinationPathDoesNotExist()
+                Case TACEBook.EBookErrorCodes.DestinationPathDoesNotExist
                     MsgBoxForm.Label1.Text = InterfaceChange("DestinationPathDoesNotExist.Text", MsgBoxForm.Label1.Text)
                     MsgBoxForm.ShowDialog()
-                Case objebook.EBookError.CreationErrors.CreateEBookError()
-                Case objebook.EBookError.CreationErrors.CannotCopySourceFiles()
-                Case objebook.EBookError.CreationErrors.CannotSaveEBook()
-                Case objebook.EBookError.CreationErrors.ClassCreationError()
-                Case objebook.EBookError.CreationErrors.CompileCollectionError()
-                Case objebook.EBookError.CreationErrors.NoError()
-                Case objebook.EBookError.CreationErrors.ProductPhotoNotFound()
-                Case objebook.EBookError.CreationErrors.SourceDoesNotDocumentedCorrectly()
-                Case objebook.EBookError.CreationErrors.SourceFilesMissing()
-                Case objebook.EBookError.CreationErrors.TemporaryFilesNotDeleted()
-                Case objebook.EBookError.CreationErrors.UserProjectDoesNotExist()
+                Case TACEBook.EBookErrorCodes.UnknownError
+                Case TACEBook.EBookErrorCodes.ReadError
+                Case TACEBook.EBookErrorCodes.WriteError
+                Case TACEBook.EBookErrorCodes.EBookDllFilesNotFound
+                Case TACEBook.EBookErrorCodes.MissingArgument
+                Case TACEBook.EBookErrorCodes.NoError
+                Case TACEBook.EBookErrorCodes.FileDoesNotExist
+                Case TACEBook.EBookErrorCodes.FilenameZeroLength
+                Case TACEBook.EBookErrorCodes.SourcePathDoesNotExist
+                Case TACEBook.EBookErrorCodes.RenameFolderDoesNotExist
+                Case TACEBook.EBookErrorCodes.PathDoesNotExist
                 Case Else
                     MsgBoxForm.Label1.Text = objebook.EBookError.ErrorMessage
                     MsgBoxForm.ShowDialog()
@@ -766,20 +766,20 @@ jump_it:
             ISplashForm.Close()
             Dim MsgBoxForm As New MessageFormOK
             Select Case objebook.EBookError.ErrorNumber
-                Case objebook.EBookError.CreationErrors.DestinationPathDoesNotExist()
+                Case TACEBook.EBookErrorCodes.DestinationPathDoesNotExist
                     MsgBoxForm.Label1.Text = InterfaceChange("DestinationPathDoesNotExist.Text", MsgBoxForm.Label1.Text)
                     MsgBoxForm.ShowDialog()
-                Case objebook.EBookError.CreationErrors.CreateEBookError()
-                Case objebook.EBookError.CreationErrors.CannotCopySourceFiles()
-                Case objebook.EBookError.CreationErrors.CannotSaveEBook()
-                Case objebook.EBookError.CreationErrors.ClassCreationError()
-                Case objebook.EBookError.CreationErrors.CompileCollectionError()
-                Case objebook.EBookError.CreationErrors.NoError()
-                Case objebook.EBookError.CreationErrors.ProductPhotoNotFound()
-                Case objebook.EBookError.CreationErrors.SourceDoesNotDocumentedCorrectly()
-                Case objebook.EBookError.CreationErrors.SourceFilesMissing()
-                Case objebook.EBookError.CreationErrors.TemporaryFilesNotDeleted()
-                Case objebook.EBookError.CreationErrors.UserProjectsFolderDoesNotExist()
+                Case TACEBook.EBookErrorCodes.UnknownError
+                Case TACEBook.EBookErrorCodes.ReadError
+                Case TACEBook.EBookErrorCodes.WriteError
+                Case TACEBook.EBookErrorCodes.EBookDllFilesNotFound
+                Case TACEBook.EBookErrorCodes.MissingArgument
+                Case TACEBook.EBookErrorCodes.NoError
+                Case TACEBook.EBookErrorCodes.FileDoesNotExist
+                Case TACEBook.EBookErrorCodes.FilenameZeroLength
+                Case TACEBook.EBookErrorCodes.SourcePathDoesNotExist
+                Case TACEBook.EBookErrorCodes.RenameFolderDoesNotExist
+                Case TACEBook.EBookErrorCodes.PathDoesNotExist
                 Case Else
                     MsgBoxForm.Label1.Text = objebook.EBookError.ErrorMessage
                     MsgBoxForm.ShowDialog()

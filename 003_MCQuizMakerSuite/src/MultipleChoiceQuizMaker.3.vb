@@ -8,7 +8,7 @@ Partial Public Class MultipleChoiceQuizMaker
 
     Public WithEvents QuestionBank As MCQuestionBank
 
-    Private Sub MultipleChoiceQuizMaker_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs)
+    Private Sub MultipleChoiceQuizMaker_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
     End Sub
 
     ''' <summary>
@@ -16,7 +16,7 @@ Partial Public Class MultipleChoiceQuizMaker
     ''' still goes ahead.
     ''' </summary>
     Private Sub MultipleChoiceQuizMaker_FormClosing(ByVal sender As Object, _
-      ByVal e As System.Windows.Forms.FormClosingEventArgs)
+      ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         Try
             My.Settings.AuthoringColor = Me.BackColor
 
@@ -105,7 +105,7 @@ Partial Public Class MultipleChoiceQuizMaker
 
     End Sub
 
-    Private Sub MultipleChoiceQuizMaker_Resize(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub MultipleChoiceQuizMaker_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Resize
     End Sub
 
 
@@ -113,7 +113,7 @@ Partial Public Class MultipleChoiceQuizMaker
     ''' The form starts with five answer fields. RemoveAnswerButton appears only once a sixth is
     ''' added.
     ''' </summary>
-    Private Sub MultipleChoiceQuizMaker_Load(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub MultipleChoiceQuizMaker_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
 
         If ShowAutoUpdateReminder = True And My.Settings.ShowUpdateMessage = True Then
 

@@ -17,9 +17,13 @@ Partial Public Class MultipleChoiceQuizMaker
     Private c(,) As String
     Private xx As Long
     Private yy As Long
-    Private CurrentPicture As String
+    Friend CurrentPicture As String
 
-    Private Const FormTitle As String = "Contoso Labs - Multiple Choice Quiz Maker"
+
+    Public Sub New()
+        MyBase.New()
+        InitializeComponent()
+    End Sub
 
     Private Const CONTROL_WIDTH As Integer = 300             'width for all controls
     ''' <summary>

@@ -186,22 +186,22 @@ Partial Public Class clsMCQuiz
             Do
                 If datholder = 1 Then
                     If RegisteredUser = False Then GoTo 3
-                    phppath = UserProjectsFolder & "\" & "Templates\EMCTemplatePHP.html"
+                    phppath = UserProjectsFolder & "\" & "Templates\" & PageTemplateFile(1)
                     If Dir(phppath) = "" Then GoTo 1
                 End If
                 If datholder = 2 Then
                     If RegisteredUser = False Then GoTo 3
-                    phppath = UserProjectsFolder & "\" & "Templates\EMCTemplatePHP2.html"
+                    phppath = UserProjectsFolder & "\" & "Templates\" & PageTemplateFile(2)
                     If Dir(phppath) = "" Then GoTo 1
                 End If
                 If datholder <> 0 Then Exit Do
                 If RegisteredUser = False Then GoTo 3
-                phppath = UserProjectsFolder & "\" & "Templates\EMCTemplate.html"
+                phppath = UserProjectsFolder & "\" & "Templates\" & PageTemplateFile(0)
                 If Dir(phppath) <> "" Then Exit Do
 1:
-                If datholder = 1 Then ContentMC = My.Resources.EMCTemplatePHP
-                If datholder = 2 Then ContentMC = My.Resources.EMCTemplatePHP2
-                If datholder = 0 Then ContentMC = My.Resources.EMCTemplate
+                If datholder = 1 Then ContentMC = PageTemplate(1)
+                If datholder = 2 Then ContentMC = PageTemplate(2)
+                If datholder = 0 Then ContentMC = PageTemplate(0)
 
                 ' Either way the file ends up holding the built-in template followed by the
                 ' line break that WriteLine adds.
@@ -247,12 +247,12 @@ Partial Public Class clsMCQuiz
         ' file from the Templates folder.
         counter1 = FreeFile()
 
-        If datholder = 1 Then ContentMC = My.Resources.EMCTemplatePHP
-        If datholder = 2 Then ContentMC = My.Resources.EMCTemplatePHP2
-        If datholder = 0 Then ContentMC = My.Resources.EMCTemplate
+        If datholder = 1 Then ContentMC = PageTemplate(1)
+        If datholder = 2 Then ContentMC = PageTemplate(2)
+        If datholder = 0 Then ContentMC = PageTemplate(0)
 4:
         ' the unregistered version only runs the original templates
-        If Not RegisteredUser Then
+        If Not RegisteredUser And Not m_OnePageQuiz Then
             ' The template length must fall inside a fixed window for its type, for example
             ' 39700 to 39800 characters for the plain template. Any other length is taken as
             ' an edited or corrupt template and ends at label 5.
@@ -306,12 +306,12 @@ Partial Public Class clsMCQuiz
             ' Answering No keeps building from the old template.
             If x <> 7 Then
                 Application.DoEvents()
-                If datholder = 0 Then ContentMC = My.Resources.EMCTemplate
-                If datholder = 0 Then strmine1 = "EMCTemplate.html"
-                If datholder = 1 Then ContentMC = My.Resources.EMCTemplatePHP
-                If datholder = 1 Then strmine1 = "EMCTemplatePHP.html"
-                If datholder = 2 Then ContentMC = My.Resources.EMCTemplatePHP2
-                If datholder = 2 Then strmine1 = "EMCTemplatePHP2.html"
+                If datholder = 0 Then ContentMC = PageTemplate(0)
+                If datholder = 0 Then strmine1 = PageTemplateFile(0)
+                If datholder = 1 Then ContentMC = PageTemplate(1)
+                If datholder = 1 Then strmine1 = PageTemplateFile(1)
+                If datholder = 2 Then ContentMC = PageTemplate(2)
+                If datholder = 2 Then strmine1 = PageTemplateFile(2)
                 phppath = UserProjectsFolder & "\" & "Templates\" & strmine1
                 If Not Dir(phppath) = "" Then
                     File.Delete(phppath)

@@ -168,9 +168,45 @@ Partial Public Class clsMCQuiz
 
     End Function
 
+    ''' <summary>
+    ''' Moves the question at OldIndex to NewIndex (both zero-based); the questions in between move
+    ''' one place towards OldIndex. Everything kept per question moves with it, as in
+    ''' RandomiseQuestions. Returns False when an index is outside the quiz.
+    ''' </summary>
     Public Function ReOrder(ByVal OldIndex As Integer, ByVal NewIndex As Integer) As Boolean Implements mdlIQuiz.IMCQuiz.ReOrder
-
+        If m_Question Is Nothing Then Return False
+        If OldIndex < 0 Or NewIndex < 0 Or OldIndex > UBound(m_Question) Or NewIndex > UBound(m_Question) Then Return False
+        Dim Stp As Integer = If(NewIndex > OldIndex, 1, -1)
+        Dim i, j As Integer
+        For i = OldIndex To NewIndex - Stp Step Stp
+            SwapAt(m_Question, i, i + Stp)
+            SwapAt(QuestionExplanation, i, i + Stp)
+            SwapAt(m_Answers, i, i + Stp)
+            SwapAt(MultiAnswers, i, i + Stp)
+            SwapAt(m_CorrectAnswer, i, i + Stp)
+            SwapAt(m_WrittenAnswer, i, i + Stp)
+            SwapAt(m_Images, i, i + Stp)
+            SwapAt(m_Hints, i, i + Stp)
+            SwapAt(m_Critical, i, i + Stp)
+            If AnsTips IsNot Nothing AndAlso i + Stp <= UBound(AnsTips, 2) And i <= UBound(AnsTips, 2) Then
+                For j = 0 To UBound(AnsTips, 1)
+                    Dim Tip As String = AnsTips(j, i)
+                    AnsTips(j, i) = AnsTips(j, i + Stp)
+                    AnsTips(j, i + Stp) = Tip
+                Next
+            End If
+        Next
+        m_QuizModifed = True
+        Return True
     End Function
+
+    ''' <summary>Swaps two entries of a per-question array that holds both of them.</summary>
+    Private Shared Sub SwapAt(Of T)(ByVal Items() As T, ByVal First As Integer, ByVal Second As Integer)
+        If Items Is Nothing OrElse Math.Max(First, Second) > UBound(Items) Then Exit Sub
+        Dim Temp As T = Items(First)
+        Items(First) = Items(Second)
+        Items(Second) = Temp
+    End Sub
 
 
     Public Sub RestoreDefaultValues() Implements mdlIQuiz.IMCQuiz.RestoreDefaultValues

@@ -148,7 +148,7 @@ Partial Public Class clsMCQuiz
 
         WhichBackgroundWorker = 0
 
-        If EBookReturnValue = 1 Then
+        If EBookReturnValue <> 0 Then
 
             splash.Close()
             EBookWorker.CancelAsync()
@@ -161,51 +161,51 @@ Partial Public Class clsMCQuiz
             Select Case EBookReturnValue
 
 
-                Case EBookReturnValue = EBookCreatorResults.DestinationPathDoesNotExist
+                Case EBookCreatorResults.DestinationPathDoesNotExist
                     Message2.Label1.Text = InterfaceChange("DestinationPathDoesNotExist.Text", Message2.Label1.Text)
                     Message2.ShowDialog()
 
-                Case EBookReturnValue = EBookCreatorResults.EBookDllFilesNotFound
+                Case EBookCreatorResults.EBookDllFilesNotFound
                     Message2.Label1.Text = InterfaceChange("EBookDllFilesNotFound.Text", Message2.Label1.Text)
                     Message2.ShowDialog()
 
-                Case EBookReturnValue = EBookCreatorResults.FileDoesNotExist
+                Case EBookCreatorResults.FileDoesNotExist
                     Message2.Label1.Text = InterfaceChange("FileDoesNotExist.Text", Message2.Label1.Text)
                     Message2.ShowDialog()
 
-                Case EBookReturnValue = EBookCreatorResults.FilenameZeroLength
+                Case EBookCreatorResults.FilenameZeroLength
                     Message2.Label1.Text = InterfaceChange("FilenameZeroLength.Text", Message2.Label1.Text)
                     Message2.ShowDialog()
 
-                Case EBookReturnValue = EBookCreatorResults.MissingArgument
+                Case EBookCreatorResults.MissingArgument
                     Message2.Label1.Text = InterfaceChange("MissingArgument.Text", Message2.Label1.Text)
                     Message2.ShowDialog()
 
-                Case EBookReturnValue = EBookCreatorResults.NoError
+                Case EBookCreatorResults.NoError
                     Message2.Label1.Text = InterfaceChange("NoError.Text", Message2.Label1.Text)
                     Message2.ShowDialog()
 
-                Case EBookReturnValue = EBookCreatorResults.PathDoesNotExist
+                Case EBookCreatorResults.PathDoesNotExist
                     Message2.Label1.Text = InterfaceChange("PathDoesNotExist.Text", Message2.Label1.Text)
                     Message2.ShowDialog()
 
-                Case EBookReturnValue = EBookCreatorResults.ReadError
+                Case EBookCreatorResults.ReadError
                     Message2.Label1.Text = InterfaceChange("ReadError.Text", Message2.Label1.Text)
                     Message2.ShowDialog()
 
-                Case EBookReturnValue = EBookCreatorResults.RenameFolderDoesNotExist
+                Case EBookCreatorResults.RenameFolderDoesNotExist
                     Message2.Label1.Text = InterfaceChange("RenameFolderDoesNotExist.Text", Message2.Label1.Text)
                     Message2.ShowDialog()
 
-                Case EBookReturnValue = EBookCreatorResults.SourcePathDoesNotExist
+                Case EBookCreatorResults.SourcePathDoesNotExist
                     Message2.Label1.Text = InterfaceChange("SourcePathDoesNotExist.Text", Message2.Label1.Text)
                     Message2.ShowDialog()
 
-                Case EBookReturnValue = EBookCreatorResults.UnknownError
+                Case EBookCreatorResults.UnknownError
                     Message2.Label1.Text = InterfaceChange("UnknownError.Text", Message2.Label1.Text)
                     Message2.ShowDialog()
 
-                Case EBookReturnValue = EBookCreatorResults.WriteError
+                Case EBookCreatorResults.WriteError
                     Message2.Label1.Text = InterfaceChange("WriteError.Text", Message2.Label1.Text)
                     Message2.ShowDialog()
 

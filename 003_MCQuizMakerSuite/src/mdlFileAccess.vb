@@ -1241,7 +1241,7 @@ Friend Module mdlFileAccess
                 ' The sample quizzes are written to the root of the projects folder, next to
                 ' the user's own quizzes, and any file of the same name is replaced.
                 imgStream33 = My.Resources.Days
-                imgs = New Byte(imgStream33.Length) {}
+                imgs = New Byte(imgStream33.Length - 1) {}
 
                 imgStream33.Read(imgs, 0, Int(imgStream33.Length))
 
@@ -1258,7 +1258,7 @@ Friend Module mdlFileAccess
             Try
 
                 imgStream33 = My.Resources.Flags
-                imgs = New Byte(imgStream33.Length) {}
+                imgs = New Byte(imgStream33.Length - 1) {}
 
                 imgStream33.Read(imgs, 0, Int(imgStream33.Length))
 
@@ -1275,7 +1275,7 @@ Friend Module mdlFileAccess
             Try
 
                 imgStream33 = My.Resources.Prepositions
-                imgs = New Byte(imgStream33.Length) {}
+                imgs = New Byte(imgStream33.Length - 1) {}
 
                 imgStream33.Read(imgs, 0, Int(imgStream33.Length))
 
@@ -1292,7 +1292,7 @@ Friend Module mdlFileAccess
             Try
 
                 imgStream33 = My.Resources.Bible
-                imgs = New Byte(imgStream33.Length) {}
+                imgs = New Byte(imgStream33.Length - 1) {}
 
                 imgStream33.Read(imgs, 0, Int(imgStream33.Length))
 
@@ -1310,7 +1310,7 @@ Friend Module mdlFileAccess
             Try
 
                 imgStream33 = My.Resources.JamesBond
-                imgs = New Byte(imgStream33.Length) {}
+                imgs = New Byte(imgStream33.Length - 1) {}
 
                 imgStream33.Read(imgs, 0, Int(imgStream33.Length))
 
@@ -1492,7 +1492,7 @@ Friend Module mdlFileAccess
             ' The language and list files use the same byte copy as the sounds. Each has its
             ' own Try, so a missing resource or target folder skips only that file.
             langStream = My.Resources.QResourceen
-            langBytes = New Byte(langStream.Length) {}
+            langBytes = New Byte(langStream.Length - 1) {}
 
             langStream.Read(langBytes, 0, Int(langStream.Length))
 
@@ -1506,7 +1506,7 @@ Friend Module mdlFileAccess
         End Try
         Try
             langStream = My.Resources.Resourceen
-            langBytes = New Byte(langStream.Length) {}
+            langBytes = New Byte(langStream.Length - 1) {}
 
             langStream.Read(langBytes, 0, Int(langStream.Length))
 
@@ -1521,7 +1521,7 @@ Friend Module mdlFileAccess
         End Try
         Try
             langStream = My.Resources.QResourcede
-            langBytes = New Byte(langStream.Length) {}
+            langBytes = New Byte(langStream.Length - 1) {}
 
             langStream.Read(langBytes, 0, Int(langStream.Length))
 
@@ -1536,7 +1536,7 @@ Friend Module mdlFileAccess
         End Try
         Try
             langStream = My.Resources.Resourcede
-            langBytes = New Byte(langStream.Length) {}
+            langBytes = New Byte(langStream.Length - 1) {}
 
             langStream.Read(langBytes, 0, Int(langStream.Length))
 
@@ -1551,7 +1551,7 @@ Friend Module mdlFileAccess
         End Try
         Try
             langStream = My.Resources.QResourcebg
-            langBytes = New Byte(langStream.Length) {}
+            langBytes = New Byte(langStream.Length - 1) {}
 
             langStream.Read(langBytes, 0, Int(langStream.Length))
 
@@ -1566,7 +1566,7 @@ Friend Module mdlFileAccess
         End Try
         Try
             langStream = My.Resources.QResourceel
-            langBytes = New Byte(langStream.Length) {}
+            langBytes = New Byte(langStream.Length - 1) {}
 
             langStream.Read(langBytes, 0, Int(langStream.Length))
 
@@ -1581,7 +1581,7 @@ Friend Module mdlFileAccess
         End Try
         Try
             langStream = My.Resources.QResourcees
-            langBytes = New Byte(langStream.Length) {}
+            langBytes = New Byte(langStream.Length - 1) {}
 
             langStream.Read(langBytes, 0, Int(langStream.Length))
 
@@ -1596,7 +1596,7 @@ Friend Module mdlFileAccess
         End Try
         Try
             langStream = My.Resources.QResourcenl
-            langBytes = New Byte(langStream.Length) {}
+            langBytes = New Byte(langStream.Length - 1) {}
 
             langStream.Read(langBytes, 0, Int(langStream.Length))
 
@@ -1612,7 +1612,7 @@ Friend Module mdlFileAccess
 
         Try
             langStream = My.Resources.QResourcept
-            langBytes = New Byte(langStream.Length) {}
+            langBytes = New Byte(langStream.Length - 1) {}
 
             langStream.Read(langBytes, 0, Int(langStream.Length))
 
@@ -1628,7 +1628,7 @@ Friend Module mdlFileAccess
 
         Try
             langStream = My.Resources.QResourcecs
-            langBytes = New Byte(langStream.Length) {}
+            langBytes = New Byte(langStream.Length - 1) {}
 
             langStream.Read(langBytes, 0, Int(langStream.Length))
 
@@ -1645,7 +1645,7 @@ Friend Module mdlFileAccess
 
         Try
             langStream = My.Resources.QResourcetr
-            langBytes = New Byte(langStream.Length) {}
+            langBytes = New Byte(langStream.Length - 1) {}
 
             langStream.Read(langBytes, 0, Int(langStream.Length))
 
@@ -1661,7 +1661,7 @@ Friend Module mdlFileAccess
 
         Try
             langStream = My.Resources.QResourcefr
-            langBytes = New Byte(langStream.Length) {}
+            langBytes = New Byte(langStream.Length - 1) {}
 
             langStream.Read(langBytes, 0, Int(langStream.Length))
 
@@ -2300,7 +2300,7 @@ Friend Module mdlFileAccess
             ' first fails, the second is skipped.
             If My.Computer.FileSystem.FileExists(UserProjectsFolder & "\James Bond.MCQUIZ") = True Then My.Computer.FileSystem.DeleteFile(UserProjectsFolder & "\James Bond.MCQUIZ")
             imgStream = My.Resources.JamesBond
-            imgs = New Byte(imgStream.Length) {}
+            imgs = New Byte(imgStream.Length - 1) {}
 
             imgStream.Read(imgs, 0, Int(imgStream.Length))
             fs14 = New FileStream(UserProjectsFolder + "\James Bond.MCQUIZ", FileMode.Create)
@@ -2311,7 +2311,7 @@ Friend Module mdlFileAccess
             End With
             If My.Computer.FileSystem.FileExists(UserProjectsFolder & "\Days of the Week.MCQUIZ") = True Then My.Computer.FileSystem.DeleteFile(UserProjectsFolder & "\Days of the Week.MCQUIZ")
             imgStream = My.Resources.Days
-            imgs = New Byte(imgStream.Length) {}
+            imgs = New Byte(imgStream.Length - 1) {}
 
             imgStream.Read(imgs, 0, Int(imgStream.Length))
             fs15 = New FileStream(UserProjectsFolder + "\Days of the Week.MCQUIZ", FileMode.Create)
@@ -2464,7 +2464,7 @@ Friend Module mdlFileAccess
             ' Each file again has its own Try, so a missing resource or folder skips only that
             ' one file.
             imgStream = My.Resources.QResourceen
-            imgs = New Byte(imgStream.Length) {}
+            imgs = New Byte(imgStream.Length - 1) {}
 
             imgStream.Read(imgs, 0, Int(imgStream.Length))
 
@@ -2478,7 +2478,7 @@ Friend Module mdlFileAccess
         End Try
         Try
             imgStream = My.Resources.Resourceen
-            imgs = New Byte(imgStream.Length) {}
+            imgs = New Byte(imgStream.Length - 1) {}
 
             imgStream.Read(imgs, 0, Int(imgStream.Length))
 
@@ -2492,7 +2492,7 @@ Friend Module mdlFileAccess
         End Try
         Try
             imgStream = My.Resources.QResourcede
-            imgs = New Byte(imgStream.Length) {}
+            imgs = New Byte(imgStream.Length - 1) {}
 
             imgStream.Read(imgs, 0, Int(imgStream.Length))
 
@@ -2506,7 +2506,7 @@ Friend Module mdlFileAccess
         End Try
         Try
             imgStream = My.Resources.Resourcede
-            imgs = New Byte(imgStream.Length) {}
+            imgs = New Byte(imgStream.Length - 1) {}
 
             imgStream.Read(imgs, 0, Int(imgStream.Length))
 
@@ -2520,7 +2520,7 @@ Friend Module mdlFileAccess
         End Try
         Try
             imgStream = My.Resources.QResourcebg
-            imgs = New Byte(imgStream.Length) {}
+            imgs = New Byte(imgStream.Length - 1) {}
 
             imgStream.Read(imgs, 0, Int(imgStream.Length))
 
@@ -2534,7 +2534,7 @@ Friend Module mdlFileAccess
         End Try
         Try
             imgStream = My.Resources.QResourceel
-            imgs = New Byte(imgStream.Length) {}
+            imgs = New Byte(imgStream.Length - 1) {}
 
             imgStream.Read(imgs, 0, Int(imgStream.Length))
 
@@ -2548,7 +2548,7 @@ Friend Module mdlFileAccess
         End Try
         Try
             imgStream = My.Resources.QResourcees
-            imgs = New Byte(imgStream.Length) {}
+            imgs = New Byte(imgStream.Length - 1) {}
 
             imgStream.Read(imgs, 0, Int(imgStream.Length))
 
@@ -2562,7 +2562,7 @@ Friend Module mdlFileAccess
         End Try
         Try
             imgStream = My.Resources.QResourcenl
-            imgs = New Byte(imgStream.Length) {}
+            imgs = New Byte(imgStream.Length - 1) {}
 
             imgStream.Read(imgs, 0, Int(imgStream.Length))
 
@@ -2576,7 +2576,7 @@ Friend Module mdlFileAccess
         End Try
         Try
             imgStream = My.Resources.QResourcept
-            imgs = New Byte(imgStream.Length) {}
+            imgs = New Byte(imgStream.Length - 1) {}
 
             imgStream.Read(imgs, 0, Int(imgStream.Length))
 
@@ -2590,7 +2590,7 @@ Friend Module mdlFileAccess
         End Try
         Try
             imgStream = My.Resources.QResourcecs
-            imgs = New Byte(imgStream.Length) {}
+            imgs = New Byte(imgStream.Length - 1) {}
 
             imgStream.Read(imgs, 0, Int(imgStream.Length))
 

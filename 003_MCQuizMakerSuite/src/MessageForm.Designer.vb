@@ -1,0 +1,84 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
+Partial Class MessageForm
+    Inherits System.Windows.Forms.Form
+
+    Public Sub New()
+        MyBase.New()
+        'This call is required by the Windows Form Designer.
+        InitializeComponent()
+    End Sub
+
+    'Form overrides dispose to clean up the component list.
+    <System.Diagnostics.DebuggerNonUserCode()> _
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        If disposing AndAlso components IsNot Nothing Then
+            components.Dispose()
+        End If
+        MyBase.Dispose(disposing)
+    End Sub
+
+    'Required by the Windows Form Designer
+    Private components As System.ComponentModel.IContainer
+
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents btnYes As System.Windows.Forms.Button
+    Friend WithEvents btnNo As System.Windows.Forms.Button
+
+    'NOTE: The following procedure is required by the Windows Form Designer
+    <System.Diagnostics.DebuggerStepThrough()> _
+    Private Sub InitializeComponent()
+        Me.components = New System.ComponentModel.Container()
+        Me.Label1 = New System.Windows.Forms.Label()
+        Me.btnYes = New System.Windows.Forms.Button()
+        Me.btnNo = New System.Windows.Forms.Button()
+        Me.SuspendLayout()
+        '
+        'Label1
+        '
+        Me.Label1.Location = New System.Drawing.Point(12, 12)
+        Me.Label1.Name = "Label1"
+        Me.Label1.Size = New System.Drawing.Size(376, 84)
+        Me.Label1.TabIndex = 0
+        Me.Label1.Text = ""
+        Me.Label1.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
+        '
+        'btnYes
+        '
+        Me.btnYes.Location = New System.Drawing.Point(210, 110)
+        Me.btnYes.Name = "btnYes"
+        Me.btnYes.Size = New System.Drawing.Size(85, 28)
+        Me.btnYes.TabIndex = 1
+        Me.btnYes.Text = "Yes"
+        Me.btnYes.DialogResult = System.Windows.Forms.DialogResult.Yes
+        '
+        'btnNo
+        '
+        Me.btnNo.Location = New System.Drawing.Point(305, 110)
+        Me.btnNo.Name = "btnNo"
+        Me.btnNo.Size = New System.Drawing.Size(85, 28)
+        Me.btnNo.TabIndex = 2
+        Me.btnNo.Text = "No"
+        Me.btnNo.DialogResult = System.Windows.Forms.DialogResult.No
+        '
+        'MessageForm
+        '
+        Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
+        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
+        Me.ClientSize = New System.Drawing.Size(400, 150)
+        Me.Controls.Add(Me.Label1)
+        Me.Controls.Add(Me.btnYes)
+        Me.Controls.Add(Me.btnNo)
+        Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.FixedDialog
+        Me.MaximizeBox = False
+        Me.MinimizeBox = False
+        Me.ShowInTaskbar = False
+        Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterParent
+        Me.AcceptButton = Me.btnYes
+        Me.CancelButton = Me.btnNo
+        Me.Name = "MessageForm"
+        Me.Text = "MC Quiz Maker"
+        Me.ResumeLayout(False)
+        Me.PerformLayout()
+
+    End Sub
+End Class

@@ -1,0 +1,63 @@
+''' <summary>
+''' The program's start: the folders, the first-run setup of mdlFileAccess, the language files,
+''' the registration state, then the reminder screen MCStartup, which runs until the program ends.
+''' </summary>
+Friend Module Startup
+
+    <STAThread()> _
+    Public Sub Main()
+        Application.EnableVisualStyles()
+        Application.SetCompatibleTextRenderingDefault(False)
+        PrepareProgram()
+        Application.Run(MCStartup)
+    End Sub
+
+    ''' <summary>
+    ''' Everything the windows rely on before the first one opens. A projects folder that is not
+    ''' there yet is laid out and filled by FirstorNewRun, and mustBeThereFiles tops it up (the
+    ''' answer images, sounds and samples). In an existing folder, after a program update, the
+    ''' language files and templates are replaced by the new ones (UpdateLanguageFiles,
+    ''' UpdateTemplates).
+    ''' </summary>
+    Public Sub PrepareProgram()
+        ' Every setting is read once before anything saves: Mono's settings store writes a setting
+        ' that was not read since the start as empty on My.Settings.Save, losing its value.
+        For Each Setting As System.Configuration.SettingsProperty In My.Settings.Properties
+            Dim Value As Object = My.Settings(Setting.Name)
+        Next
+        If My.Settings.UserCustomProjectsFolder And My.Settings.UserProjectsFolder <> "" And My.Settings.UserProjectsFolder <> "NOTSET" Then
+            UserProjectsFolder = My.Settings.UserProjectsFolder
+        Else
+            UserProjectsFolder = dlgUserProjectsFolder.StandardProjectsFolder()
+        End If
+        UserTempFolder = UserProjectsFolder & "\Resources\Temp"
+        CommonApplicationFolder = Environment.GetFolderPath(Environment.SpecialFolder.CommonApplicationData)
+
+        Dim ExistingInstall As Boolean = My.Computer.FileSystem.DirectoryExists(UserProjectsFolder)
+        FirstorNewRun()
+        mustBeThereFiles()
+        Dim ThisVersion As String = My.Application.Info.Version.ToString
+        If ExistingInstall Then
+            If GetSetting("MC Quiz Maker Express", "Version", "ProgramVersion", "xxx") <> ThisVersion Then
+                Try
+                    UpdateLanguageFiles()
+                    UpdateTemplates()
+                Catch ex As Exception
+                    MsgBox("The language files and templates could not be brought up to date." & vbCrLf & ex.Message, MsgBoxStyle.Exclamation, "Multiple Choice Quiz Maker")
+                    ThisVersion = ""
+                End Try
+            End If
+        End If
+        If ThisVersion <> "" Then SaveSetting("MC Quiz Maker Express", "Version", "ProgramVersion", ThisVersion)
+
+        LangChoiceInterface = GetLangChoiceInterface()
+        LangChoiceQuiz = GetLangChoiceQuiz()
+        ResourcesManager = New LanguageResources(CommonApplicationFolder & "\Tornenor\language\" & LangChoiceInterface & "\Resource.xml")
+        QResourcesManager = New LanguageResources(CommonApplicationFolder & "\Tornenor\language\" & LangChoiceQuiz & "\QResource.xml")
+
+        ShowAutoUpdateReminder = True
+        RegisteredUser = MCStartup.IsCorrect(GetSetting("TTQuizMaker", "Version", "Regkey", "xxx")) = "Yes" _
+            OrElse MCStartup.ExamineEntries(GetSetting("MC Quiz Maker Global", "Version", "Regkey", "xxx"), "")
+    End Sub
+
+End Module

@@ -1,0 +1,62 @@
+''' <summary>
+''' Chooses the folder in which the quizzes and their resources are kept: the standard folder
+''' (Documents\My Quizzes) or an own folder (My.Settings.UserCustomProjectsFolder and
+''' UserProjectsFolder). OK switches the running program to that folder and lays out its
+''' subfolders and files as on the first run.
+''' </summary>
+Public Class dlgUserProjectsFolder
+
+    ''' <summary>The projects folder used when the user has not chosen one.</summary>
+    Friend Shared Function StandardProjectsFolder() As String
+        Return System.Environment.GetFolderPath(System.Environment.SpecialFolder.Personal) + "\My Quizzes"
+    End Function
+
+    Private Sub dlgUserProjectsFolder_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        If LangChoiceInterface = "de" Then
+            Me.Text = "Projektordner"
+            Label1.Text = "Ordner, in dem Ihre Quizze und ihre Ressourcen liegen:"
+            RadioButton1.Text = "Standardordner (Dokumente\My Quizzes)"
+            RadioButton2.Text = "Eigener Ordner:"
+            btnBrowse.Text = "Durchsuchen..."
+            btnCancel.Text = "Abbrechen"
+        End If
+        If My.Settings.UserCustomProjectsFolder And My.Settings.UserProjectsFolder <> "" Then
+            RadioButton2.Checked = True
+            TextBox1.Text = My.Settings.UserProjectsFolder
+        Else
+            RadioButton1.Checked = True
+            TextBox1.Text = UserProjectsFolder
+        End If
+    End Sub
+
+    Private Sub btnBrowse_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnBrowse.Click
+        Dim Dlg As New FolderBrowserDialog
+        Dlg.SelectedPath = TextBox1.Text
+        Dlg.ShowNewFolderButton = True
+        If Dlg.ShowDialog(Me) = DialogResult.OK Then
+            TextBox1.Text = Dlg.SelectedPath
+            RadioButton2.Checked = True
+        End If
+    End Sub
+
+    Private Sub btnOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnOK.Click
+        Dim Folder As String
+        If RadioButton2.Checked And Trim(TextBox1.Text) <> "" Then
+            Folder = Trim(TextBox1.Text)
+        Else
+            Folder = StandardProjectsFolder()
+        End If
+        My.Settings.UserCustomProjectsFolder = RadioButton2.Checked And Trim(TextBox1.Text) <> ""
+        My.Settings.UserProjectsFolder = Folder
+        My.Settings.Save()
+        If Folder <> UserProjectsFolder Then
+            UserProjectsFolder = Folder
+            UserTempFolder = Folder & "\Resources\Temp"
+            FirstorNewRun()
+            mustBeThereFiles()
+        End If
+        Me.DialogResult = DialogResult.OK
+        Me.Close()
+    End Sub
+
+End Class

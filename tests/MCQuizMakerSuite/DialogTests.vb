@@ -1,0 +1,175 @@
+Imports System.Collections.Generic
+Imports System.Reflection
+Imports System.Windows.Forms
+Imports MC_Quiz_Maker_Suite
+
+''' <summary>
+''' The rules the question and answer dialogs rest on: the picture and tip markers that
+''' FrmAnsProperties writes into AnsTips and FrmQuestProperties into QuestionExplanation, and the
+''' reordering of questions (MoveQuestions, NewQuizMaker through clsMCQuiz.ReOrder).
+''' The forms are created but not shown, so every answer counts as not correct (PBCorrect hidden).
+''' </summary>
+Public Class DialogTests
+
+    Private Const Flags As BindingFlags = BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public
+
+    ''' <summary>A private field or a Friend control (a WithEvents property) of a form.</summary>
+    Private Shared Function Member(ByVal Form As Object, ByVal Name As String) As Object
+        Dim Prop As PropertyInfo = Form.GetType().GetProperty(Name, Flags)
+        If Prop IsNot Nothing Then Return Prop.GetValue(Form, Nothing)
+        Return Form.GetType().GetField(Name, Flags).GetValue(Form)
+    End Function
+
+    Private Shared Sub SetField(ByVal Form As Object, ByVal Name As String, ByVal Value As Object)
+        Form.GetType().GetField(Name, Flags).SetValue(Form, Value)
+    End Sub
+
+    Private Shared Function Run(ByVal Form As Object, ByVal Name As String) As Object
+        Return Form.GetType().GetMethod(Name, Flags).Invoke(Form, Nothing)
+    End Function
+
+    ''' <summary>A quiz of the given questions, each with answers a, b, c (a correct).</summary>
+    Private Shared Function NewQuiz(ByVal ParamArray Questions() As String) As clsMCQuiz
+        MCQuizObj = New clsMCQuiz
+        Dim Question As String
+        For Each Question In Questions
+            MCQuizObj.Add(Question, New String() {Question & "a", Question & "b", Question & "c"}, 1, New clsMCQuiz.structPicture)
+        Next
+        ReDim AnsTips(7, Questions.Length - 1)
+        ReDim QuestionExplanation(Questions.Length - 1)
+        ReDim MultiAnswers(Questions.Length - 1)
+        PresQuestNumber = 0
+        UserProjectsFolder = Path.GetTempPath()
+        Return MCQuizObj
+    End Function
+
+    <Fact>
+    Public Sub AnswerPictureAndTipAreWrittenIntoAnsTipsAndKeptByEachOther()
+        NewQuiz("Q1")
+        Dim Dialog As New FrmAnsProperties
+        SetField(Dialog, "SelectedAnswer", 1)
+        CType(Member(Dialog, "AnswersTextBox1"), TextBox).Text = "Q1b"
+
+        ' The answer picture: size digit (medium = 2), *P*, file name, *PE*.
+        SetField(Dialog, "SelectedPictureName", "cat.gif")
+        CType(Member(Dialog, "RadioButton2"), RadioButton).Checked = True
+        Run(Dialog, "PictureSaveRoutine")
+        Assert.Equal("2*P*cat.gif*PE*", AnsTips(1, 0))
+
+        ' The tip (no size chosen = 4) goes after the picture part, its text between *TM* and *TME*.
+        SetField(Dialog, "SelectedTipPictureName", "dog.gif")
+        CType(Member(Dialog, "AnswerTipTextBox"), TextBox).Text = "Look closer"
+        Run(Dialog, "PictureTipSaveRoutine")
+        Assert.Equal("2*P*cat.gif*PE*4*TP*dog.gif*TPE**TM*Look closer*TME*", AnsTips(1, 0))
+        Assert.Equal("Look closer", Run(Dialog, "GetHintText"))
+        Assert.Equal("dog.gif", Run(Dialog, "GetTipPictureName"))
+
+        ' Saving the picture again with another size keeps the tip.
+        CType(Member(Dialog, "RadioButton3"), RadioButton).Checked = True
+        Run(Dialog, "PictureSaveRoutine")
+        Assert.Equal("1*P*cat.gif*PE*4*TP*dog.gif*TPE**TM*Look closer*TME*", AnsTips(1, 0))
+        Assert.Equal("cat.gif", Run(Dialog, "GetPictureName"))
+        Assert.Equal("Q1b", MCQuizObj.Answers(0, 1))
+        ' Another answer is untouched.
+        Assert.True(String.IsNullOrEmpty(AnsTips(0, 0)))
+        Dialog.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub RemovingTheAnswerPictureKeepsTheTip()
+        NewQuiz("Q1")
+        AnsTips(2, 0) = "3*P*cat.gif*PE*4*TP*dog.gif*TPE**TM*Hint*TME*"
+        Dim Dialog As New FrmAnsProperties
+        SetField(Dialog, "SelectedAnswer", 2)
+        CType(Member(Dialog, "AnswersTextBox1"), TextBox).Text = "Q1c"
+        Dialog.GetType().GetMethod("btnRemoveImage_Click", Flags).Invoke(Dialog, New Object() {Nothing, EventArgs.Empty})
+        Assert.Equal("4*TP*dog.gif*TPE**TM*Hint*TME*", AnsTips(2, 0))
+        Dialog.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub QuestionExplanationHoldsPictureAndText()
+        NewQuiz("Q1", "Q2")
+        PresQuestNumber = 1
+        Dim Dialog As New FrmQuestProperties
+        CType(Member(Dialog, "QuestionTextBox1"), TextBox).Text = "Q2 changed"
+        CType(Member(Dialog, "ExplanationTextBox"), TextBox).Text = "Because"
+        CType(Member(Dialog, "FeedbackTextBox"), TextBox).Text = "Think"
+        SetField(Dialog, "SelectedPictureName", "a.gif")
+        CType(Member(Dialog, "RadioButton2"), RadioButton).Checked = True
+        Run(Dialog, "PictureSaveRoutine")
+        Assert.Equal("2*P*a.gif*PE**PM*Because", QuestionExplanation(1))
+        Assert.Equal("Q2 changed", MCQuizObj.Question(1))
+        Assert.Equal("Think", MCQuizObj.m_Hints(1))
+        Assert.True(String.IsNullOrEmpty(QuestionExplanation(0)))
+
+        ' Read back as the dialog does when it opens the question again.
+        CType(Member(Dialog, "ExplanationTextBox"), TextBox).Text = ""
+        Run(Dialog, "GetExplanation")
+        Assert.Equal("Because", CType(Member(Dialog, "ExplanationTextBox"), TextBox).Text)
+        Assert.Equal("a.gif", Run(Dialog, "GetPictureName"))
+
+        ' Without a picture only the text is kept; without text only the picture.
+        SetField(Dialog, "SelectedPictureName", "f.gif")
+        Run(Dialog, "PictureSaveRoutine")
+        Assert.Equal("*PM*Because", QuestionExplanation(1))
+        Dialog.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub ReorderedQuestionsTakeTheirAnswersTipsAndExplanationsAlong()
+        Dim Quiz As clsMCQuiz = NewQuiz("A", "B", "C", "D")
+        AnsTips(0, 0) = "tipA" : AnsTips(1, 3) = "tipD"
+        QuestionExplanation(0) = "*PM*whyA" : QuestionExplanation(3) = "*PM*whyD"
+        Quiz.CorrectAnswer(3) = 3
+        MultiAnswers(3) = True
+
+        ' New order D, A, C, B (the current numbers in the new order).
+        MoveQuestions.ApplyOrder(Quiz, New List(Of Integer)(New Integer() {3, 0, 2, 1}))
+
+        Assert.Equal(New String() {"D", "A", "C", "B"}, New String() {Quiz.Question(0), Quiz.Question(1), Quiz.Question(2), Quiz.Question(3)})
+        Assert.Equal("Da", Quiz.Answers(0, 0))
+        Assert.Equal("Bc", Quiz.Answers(3, 2))
+        Assert.Equal(3, Quiz.CorrectAnswer(0))
+        Assert.True(MultiAnswers(0))
+        Assert.False(MultiAnswers(1))
+        Assert.Equal("tipD", AnsTips(1, 0))
+        Assert.Equal("tipA", AnsTips(0, 1))
+        Assert.Equal("*PM*whyD", QuestionExplanation(0))
+        Assert.Equal("*PM*whyA", QuestionExplanation(1))
+        ' Indexes outside the quiz are refused and change nothing.
+        Assert.False(Quiz.ReOrder(0, 4))
+        Assert.Equal("D", Quiz.Question(0))
+    End Sub
+
+    <Fact>
+    Public Sub NewQuizKeepsOnlyTheTickedQuestionsInTheirOrder()
+        Dim Quiz As clsMCQuiz = NewQuiz("A", "B", "C", "D")
+        QuestionExplanation(2) = "*PM*whyC"
+        NewQuizMaker.KeepQuestions(Quiz, New List(Of Integer)(New Integer() {1, 2}))
+        Assert.Equal(2, Quiz.Count)
+        Assert.Equal("B", Quiz.Question(0))
+        Assert.Equal("C", Quiz.Question(1))
+        Assert.Equal("Ca", Quiz.Answers(1, 0))
+        Assert.Equal("*PM*whyC", QuestionExplanation(1))
+    End Sub
+
+    <Fact>
+    Public Sub QuestionListWrittenForTheDialogsIsReadBack()
+        Dim FileName As String = Path.Combine(Path.GetTempPath(), "tempques_test.txt")
+        ' As the main window writes it: Str(number) & "|;" & question & "*|*", on one line.
+        File.WriteAllText(FileName, " 1|;What is 2 + 2?*|* 2|;Capital of France?*|*" & vbCrLf)
+        Try
+            Assert.Equal(New String() {"What is 2 + 2?", "Capital of France?"}, QuestionFinder.ReadQuestionList(FileName).ToArray())
+        Finally
+            File.Delete(FileName)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub PasswordIsEscapedForTheQuizPageScript()
+        Assert.Equal("secret", Password.Passp("secret"))
+        Assert.Equal("a\""b\\c\'d\x3C", Password.Passp("a""b\c'd<"))
+    End Sub
+
+End Class
