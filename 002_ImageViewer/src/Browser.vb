@@ -734,7 +734,7 @@ Public Class Browser
                 expLV.View = ExpListView.SmallIcon
             ElseIf viewString = "Thumbnail" Then
                 expLV.View = ExpListView.Thumbnail
-            ElseIf viewString = "Tiles" Then
+            ElseIf viewString = "Tile" Then
                 expLV.View = ExpListView.Tile
             End If
 
@@ -860,7 +860,7 @@ Public Class Browser
                 expLV.View = ExpListView.SmallIcon
             ElseIf viewString = "Thumbnail" Then
                 expLV.View = ExpListView.Thumbnail
-            ElseIf viewString = "Tiles" Then
+            ElseIf viewString = "Tile" Then
                 expLV.View = ExpListView.Tile
             End If
 

@@ -214,7 +214,7 @@ Public Class FileSelector
         End Get
         Set(ByVal Value As Boolean)
             m_browser.AllowRename = Value
-            m_browser.AllowRename = Value
+            m_expList.AllowRename = Value
         End Set
     End Property
 
