@@ -112,7 +112,7 @@ Namespace Global.Scripting
         End Sub
 
         Private Shared Function Norm(ByVal p As String) As String
-            Return p.Replace("\", "/")
+            Return (p & "").Replace("\", "/")
         End Function
 
         Private Shared Function Expand(ByVal Spec As String) As String()

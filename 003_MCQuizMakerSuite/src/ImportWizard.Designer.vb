@@ -38,23 +38,23 @@ Partial Class ImportWizard
         '
         Me.Label1.Location = New System.Drawing.Point(8, 8)
         Me.Label1.Name = "Label1"
-        Me.Label1.Size = New System.Drawing.Size(484, 150)
+        Me.Label1.Size = New System.Drawing.Size(484, 190)
         Me.Label1.TabIndex = 0
         Me.Label1.Text = "Choose the file that holds your questions." & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & _
             "Rich text file (*.rtf): write each question in bold and each answer in italics, with an empty line between them." & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & _
             "Text file (*.txt): write the question on one line and each answer on a line below it; an empty line ends the question." & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & _
-            "Put a * before the correct answer; without it the first answer is the correct one."
+            "Put a + at the end of the correct answer; without it the first answer is the correct one."
         '
         'txtFile
         '
-        Me.txtFile.Location = New System.Drawing.Point(8, 166)
+        Me.txtFile.Location = New System.Drawing.Point(8, 206)
         Me.txtFile.Name = "txtFile"
         Me.txtFile.Size = New System.Drawing.Size(380, 20)
         Me.txtFile.TabIndex = 1
         '
         'btnBrowse
         '
-        Me.btnBrowse.Location = New System.Drawing.Point(396, 164)
+        Me.btnBrowse.Location = New System.Drawing.Point(396, 204)
         Me.btnBrowse.Name = "btnBrowse"
         Me.btnBrowse.Size = New System.Drawing.Size(96, 24)
         Me.btnBrowse.TabIndex = 2
@@ -62,7 +62,7 @@ Partial Class ImportWizard
         '
         'btnNext
         '
-        Me.btnNext.Location = New System.Drawing.Point(296, 204)
+        Me.btnNext.Location = New System.Drawing.Point(296, 244)
         Me.btnNext.Name = "btnNext"
         Me.btnNext.Size = New System.Drawing.Size(96, 24)
         Me.btnNext.TabIndex = 3
@@ -71,7 +71,7 @@ Partial Class ImportWizard
         'btnCancel
         '
         Me.btnCancel.DialogResult = System.Windows.Forms.DialogResult.Cancel
-        Me.btnCancel.Location = New System.Drawing.Point(396, 204)
+        Me.btnCancel.Location = New System.Drawing.Point(396, 244)
         Me.btnCancel.Name = "btnCancel"
         Me.btnCancel.Size = New System.Drawing.Size(96, 24)
         Me.btnCancel.TabIndex = 4
@@ -87,7 +87,7 @@ Partial Class ImportWizard
         Me.AutoScaleBaseSize = New System.Drawing.Size(5, 13)
         Me.BackColor = System.Drawing.Color.White
         Me.CancelButton = Me.btnCancel
-        Me.ClientSize = New System.Drawing.Size(500, 236)
+        Me.ClientSize = New System.Drawing.Size(500, 276)
         Me.Controls.Add(Me.btnCancel)
         Me.Controls.Add(Me.btnNext)
         Me.Controls.Add(Me.btnBrowse)

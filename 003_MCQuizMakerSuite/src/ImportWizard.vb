@@ -9,6 +9,11 @@ Public Class ImportWizard
 
     Public QuestionsAdded As Integer = 0
 
+    Private Sub ImportWizard_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        ' The resource ImportInfo describes the file format; without it the designer's text stays.
+        If My.Resources.ImportInfo <> "" Then Label1.Text = My.Resources.ImportInfo
+    End Sub
+
     Private Sub btnBrowse_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnBrowse.Click
         If OpenFileDialog1.ShowDialog() = DialogResult.OK Then txtFile.Text = OpenFileDialog1.FileName
     End Sub

@@ -9,8 +9,8 @@ Imports System.Text.RegularExpressions
 ''' instance, whose ProgressBar1 RTFtoHTML moves while it converts an RTF file.
 ''' The file holds blocks of a question and its answers. In an RTF file the question is bold and
 ''' each answer italic, with an empty line or plain text between the parts; in a text file a block
-''' is a question line followed by one line an answer, and an empty line ends the block. A "*"
-''' before an answer marks the correct one; without it the first answer is correct.
+''' is a question line followed by one line an answer, and an empty line ends the block. A "+"
+''' at the end of an answer marks the correct one (ImportInfo); without it the first answer is correct.
 ''' </summary>
 Public Class ImportWizard2
 
@@ -121,8 +121,8 @@ Public Class ImportWizard2
 
     Private Shared Sub AddAnswer(ByVal Item As ImportedQuestion, ByVal Answer As String)
         Answer = Answer.Trim
-        Dim correct As Boolean = Answer.StartsWith("*")
-        If correct Then Answer = Answer.Substring(1).Trim
+        Dim correct As Boolean = Answer.EndsWith("+")
+        If correct Then Answer = Answer.Substring(0, Answer.Length - 1).Trim
         If Answer = "" Or Item.Answers.Count >= MAX_ANSWERS Then Exit Sub
         Item.Answers.Add(Answer)
         If correct And Item.CorrectAnswer = 0 Then Item.CorrectAnswer = Item.Answers.Count

@@ -7,6 +7,8 @@ Imports System.Collections.Generic
 ''' Reads and writes the questions of the question bank, table Mcq of mc.mdb, one McqENT a record.
 ''' Every call opens its own connection. A failing call (no database, no OLE DB provider) goes to
 ''' CatchIt and gives Nothing or False, so the calling form shows its own message and goes on.
+''' Table Mcq: IdNo (text, key), RefNo, DateRegistered, QuizTitle, Question, Answer1 to Answer7,
+''' CorrectAnswer, AllowWrittenAnswer, QuizType, Reserve2, Reserve3, Reserve4 (text), Age (integer).
 ''' </summary>
 Public Class McqBUSS
 

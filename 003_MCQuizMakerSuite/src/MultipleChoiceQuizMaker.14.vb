@@ -660,7 +660,12 @@ jump_it:
     End Sub
 
     Private Sub txtQuestion_TextChanged_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles txtQuestion.TextChanged
-
+        ' The question and answer properties need a question; finding a question and making a quiz
+        ' from some of them need more than one stored question.
+        HelpButton1.Visible = (txtQuestion.Text <> "")
+        AnswerProperties.Visible = (txtQuestion.Text <> "")
+        GoToQuestionButton.Visible = (txtQuestion.Text <> "" AndAlso MCQuizObj IsNot Nothing AndAlso MCQuizObj.Count > 1)
+        MakeQuizWithSelectedQuestions.Visible = GoToQuestionButton.Visible
     End Sub
 
     Private Sub MultipleChoiceQuizMaker_MouseCaptureChanged(ByVal sender As Object, ByVal e As System.EventArgs)

@@ -23,6 +23,13 @@ Partial Public Class MultipleChoiceQuizMaker
     Public Sub New()
         MyBase.New()
         InitializeComponent()
+        ' Until Load has finished, changes made while building the form are not quiz edits.
+        isStartup = True
+        ' Where AddAnswer puts the first answer row in panAnswers: the label at the left, the
+        ' answer box right of it, the correct-answer toggle at the right edge.
+        m_LocationLabel = New System.Drawing.Point(8, 8)
+        m_LocationTextBox = New System.Drawing.Point(112, 8)
+        m_LocationCheckBox = New System.Drawing.Point(0, 8)
     End Sub
 
     Private Const CONTROL_WIDTH As Integer = 300             'width for all controls

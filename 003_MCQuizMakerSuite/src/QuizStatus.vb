@@ -31,7 +31,7 @@ Public Class QuizStatus
         Dim Pictures, Explained, Critical, Written, WithTips As Integer
         Dim i, j As Integer
         For i = 0 To Count - 1
-            If MCQuizObj.m_Images IsNot Nothing AndAlso i <= UBound(MCQuizObj.m_Images) AndAlso MCQuizObj.m_Images(i).Path <> "" Then Pictures += 1
+            If MCQuizObj.m_Images IsNot Nothing AndAlso i <= UBound(MCQuizObj.m_Images) AndAlso MCQuizObj.m_Images(i).Path <> "" AndAlso LCase(MCQuizObj.m_Images(i).Path) <> "none" Then Pictures += 1
             If QuestionExplanation IsNot Nothing AndAlso i <= UBound(QuestionExplanation) AndAlso QuestionExplanation(i) <> "" Then Explained += 1
             If MCQuizObj.m_Critical IsNot Nothing AndAlso i <= UBound(MCQuizObj.m_Critical) AndAlso MCQuizObj.m_Critical(i) = 1 Then Critical += 1
             If MCQuizObj.m_WrittenAnswer IsNot Nothing AndAlso i <= UBound(MCQuizObj.m_WrittenAnswer) AndAlso MCQuizObj.m_WrittenAnswer(i) Then Written += 1

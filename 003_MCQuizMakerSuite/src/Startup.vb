@@ -1,3 +1,11 @@
+' The program's version (the reminder screen shows 10.4.0): My.Application.Info reads these, and the
+' start compares the version with the one of the last run.
+<Assembly: System.Reflection.AssemblyTitle("Multiple Choice Quiz Maker")>
+<Assembly: System.Reflection.AssemblyProduct("Multiple Choice Quiz Maker")>
+<Assembly: System.Reflection.AssemblyCompany("TorneNor")>
+<Assembly: System.Reflection.AssemblyVersion("10.4.0.0")>
+<Assembly: System.Runtime.CompilerServices.InternalsVisibleTo("Tests")>
+
 ''' <summary>
 ''' The program's start: the folders, the first-run setup of mdlFileAccess, the language files,
 ''' the registration state, then the reminder screen MCStartup, which runs until the program ends.
@@ -20,10 +28,11 @@ Friend Module Startup
     ''' UpdateTemplates).
     ''' </summary>
     Public Sub PrepareProgram()
-        ' Every setting is read once before anything saves: Mono's settings store writes a setting
-        ' that was not read since the start as empty on My.Settings.Save, losing its value.
+        ' Every setting is given its own value once before anything saves: Mono's settings store
+        ' writes a setting that still holds its default as empty on My.Settings.Save, and the
+        ' next start would read that empty text instead of the default.
         For Each Setting As System.Configuration.SettingsProperty In My.Settings.Properties
-            Dim Value As Object = My.Settings(Setting.Name)
+            My.Settings(Setting.Name) = My.Settings(Setting.Name)
         Next
         If My.Settings.UserCustomProjectsFolder And My.Settings.UserProjectsFolder <> "" And My.Settings.UserProjectsFolder <> "NOTSET" Then
             UserProjectsFolder = My.Settings.UserProjectsFolder

@@ -10,8 +10,10 @@ Imports System.IO
 ''' </summary>
 Public Class frmPrinter
 
-    ' Characters of TxtMain already printed in the current print run.
-    Private m_Printed As Integer
+    ' TxtMain's text broken into lines that fit between the margins (made on the first page of a
+    ' print run), and the index of the next line to print.
+    Private m_Lines As List(Of String)
+    Private m_NextLine As Integer
 
     Private Sub frmPrinter_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Me.Size = My.Settings.FrmPrinterSize
@@ -40,30 +42,71 @@ Public Class frmPrinter
     End Sub
 
     Private Sub PrintDocument1_BeginPrint(ByVal sender As Object, ByVal e As PrintEventArgs) Handles PrintDocument1.BeginPrint
-        m_Printed = 0
+        m_Lines = Nothing
+        m_NextLine = 0
     End Sub
 
     ''' <summary>
-    ''' Draws as many whole lines of the text left as fit within the margins; the rest goes on
-    ''' the next page.
+    ''' Draws as many of the lines left as fit between the top and bottom margins (at least one);
+    ''' the rest goes on the next page.
     ''' </summary>
     Private Sub PrintDocument1_PrintPage(ByVal sender As Object, ByVal e As PrintPageEventArgs) Handles PrintDocument1.PrintPage
-        Dim AllText As String = TxtMain.Text
-        Dim Rest As String = AllText.Substring(Math.Min(m_Printed, AllText.Length))
-        Dim Area As New RectangleF(e.MarginBounds.X, e.MarginBounds.Y, e.MarginBounds.Width, e.MarginBounds.Height)
-        Dim CharsFitted, LinesFilled As Integer
-        Using Format As New StringFormat(StringFormatFlags.LineLimit)
-            e.Graphics.MeasureString(Rest, TxtMain.Font, Area.Size, Format, CharsFitted, LinesFilled)
-            e.Graphics.DrawString(Rest, TxtMain.Font, Brushes.Black, Area, Format)
-        End Using
-        m_Printed += CharsFitted
-        ' A page that takes no character (a line higher than the page) ends the run.
-        e.HasMorePages = CharsFitted > 0 AndAlso m_Printed < AllText.Length
+        Dim PrintFont As Font = TxtMain.Font
+        If m_Lines Is Nothing Then m_Lines = WrapLines(e.Graphics, TxtMain.Text, PrintFont, e.MarginBounds.Width)
+        Dim LineHeight As Single = PrintFont.GetHeight(e.Graphics)
+        ' The text goes on the page as outlines of the font's em size in page units: Mono's
+        ' PostScript printing (file printers) moves and enlarges what DrawString draws.
+        Dim EmSize As Single = LineHeight * PrintFont.FontFamily.GetEmHeight(PrintFont.Style) / PrintFont.FontFamily.GetLineSpacing(PrintFont.Style)
+        Dim Y As Single = e.MarginBounds.Top
+        Do While m_NextLine < m_Lines.Count
+            If Y > e.MarginBounds.Top AndAlso Y + LineHeight > e.MarginBounds.Bottom Then Exit Do
+            Using LinePath As New Drawing2D.GraphicsPath
+                LinePath.AddString(m_Lines(m_NextLine), PrintFont.FontFamily, PrintFont.Style, EmSize, New PointF(e.MarginBounds.Left, Y), StringFormat.GenericDefault)
+                e.Graphics.FillPath(Brushes.Black, LinePath)
+            End Using
+            Y += LineHeight
+            m_NextLine += 1
+        Loop
+        e.HasMorePages = m_NextLine < m_Lines.Count
     End Sub
+
+    ''' <summary>
+    ''' The lines of Text as printed: each line of the text, broken after the last word that fits
+    ''' into Width (a word longer than Width is broken where it reaches the edge).
+    ''' </summary>
+    Private Shared Function WrapLines(ByVal g As Graphics, ByVal Text As String, ByVal PrintFont As Font, ByVal Width As Single) As List(Of String)
+        Dim Lines As New List(Of String)
+        For Each Paragraph As String In Text.Replace(vbCr, "").Split(ChrW(10))
+            Dim Line As String = Nothing
+            For Each Word As String In Paragraph.Split(" "c)
+                ' Spaces, leading ones too, stay as they are.
+                Dim Candidate As String = If(Line Is Nothing, Word, Line & " " & Word)
+                If g.MeasureString(Candidate, PrintFont).Width <= Width Then
+                    Line = Candidate
+                    Continue For
+                End If
+                If Line IsNot Nothing Then Lines.Add(Line)
+                Line = Word
+                Do While Line.Length > 1 AndAlso g.MeasureString(Line, PrintFont).Width > Width
+                    Dim Fit As Integer = Line.Length - 1
+                    Do While Fit > 1 AndAlso g.MeasureString(Line.Substring(0, Fit), PrintFont).Width > Width
+                        Fit -= 1
+                    Loop
+                    Lines.Add(Line.Substring(0, Fit))
+                    Line = Line.Substring(Fit)
+                Loop
+            Next
+            Lines.Add(Line)
+        Next
+        Return Lines
+    End Function
 
     Private Sub MnuPrint_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MnuPrint.Click
         If PrintDialog1.ShowDialog(Me) <> Windows.Forms.DialogResult.OK Then Exit Sub
         Try
+            ' The print goes to the printer even after a preview, and leaves no preview controller
+            ' behind that would send a later preview to the printer (as Mono's does).
+            PrintDocument1.PrintController = New StandardPrintController()
             PrintDocument1.Print()
         Catch ex As InvalidPrinterException
             MsgBox(ex.Message, MsgBoxStyle.Exclamation, Me.Text)

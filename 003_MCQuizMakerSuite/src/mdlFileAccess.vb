@@ -2011,7 +2011,7 @@ Friend Module mdlFileAccess
         If InStr(aStr, "bkground") <> 0 Then
             'Save images in the user library if no aplicable file has been selected
             Try
-                aImage.Save(UserProjectsFolder & "\Resources\Images\" & aStr)
+                SaveImageFile(aImage, UserProjectsFolder & "\Resources\Images\" & aStr)
             Catch 'On problem skip the processing
                 Exit Function
             End Try
@@ -2058,203 +2058,203 @@ Friend Module mdlFileAccess
             ' Each image is written only when no file of that name is there. A user's own
             ' replacement with the same name is kept.
             Objct = My.Resources.correct
-            Objct.Save(UserProjectsFolder & "\Resources\Images\correct.gif")
+            SaveImageFile(Objct, UserProjectsFolder & "\Resources\Images\correct.gif")
         End If
         If (My.Computer.FileSystem.FileExists(UserProjectsFolder & "\Resources\Images\incorrect.gif") = False) Then
             Objct = My.Resources.incorrect
-            Objct.Save(UserProjectsFolder & "\Resources\Images\incorrect.gif")
+            SaveImageFile(Objct, UserProjectsFolder & "\Resources\Images\incorrect.gif")
         End If
         If (My.Computer.FileSystem.FileExists(UserProjectsFolder & "\Resources\Images\arrow1.gif") = False) Then
             Objct = My.Resources.arrow1
-            Objct.Save(UserProjectsFolder & "\Resources\Images\arrow1.gif")
+            SaveImageFile(Objct, UserProjectsFolder & "\Resources\Images\arrow1.gif")
         End If
         If (My.Computer.FileSystem.FileExists(UserProjectsFolder & "\Resources\Images\answer.gif") = False) Then
             Objct = My.Resources.answer
-            Objct.Save(UserProjectsFolder & "\Resources\Images\answer.gif")
+            SaveImageFile(Objct, UserProjectsFolder & "\Resources\Images\answer.gif")
         End If
         If (My.Computer.FileSystem.FileExists(UserProjectsFolder & "\Resources\Images\f.gif") = False) Then
             Objct = My.Resources.f
-            Objct.Save(UserProjectsFolder & "\Resources\Images\f.gif")
+            SaveImageFile(Objct, UserProjectsFolder & "\Resources\Images\f.gif")
         End If
 
         If (My.Computer.FileSystem.FileExists(UserProjectsFolder & "\Resources\Images\info.gif") = False) Then
             Objct = My.Resources.info
-            Objct.Save(UserProjectsFolder & "\Resources\Images\info.gif")
+            SaveImageFile(Objct, UserProjectsFolder & "\Resources\Images\info.gif")
         End If
         If (My.Computer.FileSystem.FileExists(UserProjectsFolder & "\Resources\Images\missing.gif") = False) Then
             Objct = My.Resources.missing
-            Objct.Save(UserProjectsFolder & "\Resources\Images\missing.gif")
+            SaveImageFile(Objct, UserProjectsFolder & "\Resources\Images\missing.gif")
         End If
 
         ' These two are a cosmetic bug will not appear until option is selected
         If (My.Computer.FileSystem.FileExists(UserProjectsFolder & "\Resources\Images\scroller_up.gif") = False) Then
             Objct = My.Resources.scroller_up
-            Objct.Save(UserProjectsFolder & "\Resources\Images\scroller_up.gif")
+            SaveImageFile(Objct, UserProjectsFolder & "\Resources\Images\scroller_up.gif")
         End If
 
         If (My.Computer.FileSystem.FileExists(UserProjectsFolder & "\Resources\Images\scroller_up_button.gif") = False) Then
             Objct = My.Resources.scroller_up_button
-            Objct.Save(UserProjectsFolder & "\Resources\Images\scroller_up_button.gif")
+            SaveImageFile(Objct, UserProjectsFolder & "\Resources\Images\scroller_up_button.gif")
         End If
 
         If (My.Computer.FileSystem.FileExists(UserProjectsFolder & "\Resources\Images\scroller_down.gif") = False) Then
             Objct = My.Resources.scroller_down
-            Objct.Save(UserProjectsFolder & "\Resources\Images\scroller_down.gif")
+            SaveImageFile(Objct, UserProjectsFolder & "\Resources\Images\scroller_down.gif")
         End If
 
         If (My.Computer.FileSystem.FileExists(UserProjectsFolder & "\Resources\Images\scroller_down_button.gif") = False) Then
             Objct = My.Resources.scroller_down_button
-            Objct.Save(UserProjectsFolder & "\Resources\Images\scroller_down_button.gif")
+            SaveImageFile(Objct, UserProjectsFolder & "\Resources\Images\scroller_down_button.gif")
         End If
 
 
         If (My.Computer.FileSystem.FileExists(UserProjectsFolder & "\Resources\Images\malta.gif") = False) Then
             Objct = My.Resources.malta
-            Objct.Save(UserProjectsFolder & "\Resources\Images\malta.gif")
+            SaveImageFile(Objct, UserProjectsFolder & "\Resources\Images\malta.gif")
         End If
         If (My.Computer.FileSystem.FileExists(UserProjectsFolder & "\Resources\Images\mexico.gif") = False) Then
             Objct = My.Resources.mexico
-            Objct.Save(UserProjectsFolder & "\Resources\Images\mexico.gif")
+            SaveImageFile(Objct, UserProjectsFolder & "\Resources\Images\mexico.gif")
         End If
         If (My.Computer.FileSystem.FileExists(UserProjectsFolder & "\Resources\Images\monaco.gif") = False) Then
             Objct = My.Resources.monaco
-            Objct.Save(UserProjectsFolder & "\Resources\Images\monaco.gif")
+            SaveImageFile(Objct, UserProjectsFolder & "\Resources\Images\monaco.gif")
         End If
         If (My.Computer.FileSystem.FileExists(UserProjectsFolder & "\Resources\Images\nepal.gif") = False) Then
             Objct = My.Resources.nepal
-            Objct.Save(UserProjectsFolder & "\Resources\Images\nepal.gif")
+            SaveImageFile(Objct, UserProjectsFolder & "\Resources\Images\nepal.gif")
         End If
 
         If (My.Computer.FileSystem.FileExists(UserProjectsFolder & "\Resources\Images\newzeal.gif") = False) Then
             Objct = My.Resources.newzeal
-            Objct.Save(UserProjectsFolder & "\Resources\Images\newzeal.gif")
+            SaveImageFile(Objct, UserProjectsFolder & "\Resources\Images\newzeal.gif")
         End If
         If (My.Computer.FileSystem.FileExists(UserProjectsFolder & "\Resources\Images\norway.gif") = False) Then
             Objct = My.Resources.norway
-            Objct.Save(UserProjectsFolder & "\Resources\Images\norway.gif")
+            SaveImageFile(Objct, UserProjectsFolder & "\Resources\Images\norway.gif")
         End If
         If (My.Computer.FileSystem.FileExists(UserProjectsFolder & "\Resources\Images\portugal.gif") = False) Then
             Objct = My.Resources.portugal
-            Objct.Save(UserProjectsFolder & "\Resources\Images\portugal.gif")
+            SaveImageFile(Objct, UserProjectsFolder & "\Resources\Images\portugal.gif")
         End If
         If (My.Computer.FileSystem.FileExists(UserProjectsFolder & "\Resources\Images\russia.gif") = False) Then
             Objct = My.Resources.russia
-            Objct.Save(UserProjectsFolder & "\Resources\Images\russia.gif")
+            SaveImageFile(Objct, UserProjectsFolder & "\Resources\Images\russia.gif")
         End If
 
         If (My.Computer.FileSystem.FileExists(UserProjectsFolder & "\Resources\Images\safrica.gif") = False) Then
             Objct = My.Resources.safrica
-            Objct.Save(UserProjectsFolder & "\Resources\Images\safrica.gif")
+            SaveImageFile(Objct, UserProjectsFolder & "\Resources\Images\safrica.gif")
         End If
         If (My.Computer.FileSystem.FileExists(UserProjectsFolder & "\Resources\Images\seychell.gif") = False) Then
             Objct = My.Resources.seychell
-            Objct.Save(UserProjectsFolder & "\Resources\Images\seychell.gif")
+            SaveImageFile(Objct, UserProjectsFolder & "\Resources\Images\seychell.gif")
         End If
         If (My.Computer.FileSystem.FileExists(UserProjectsFolder & "\Resources\Images\tunisia.gif") = False) Then
             Objct = My.Resources.tunisia
-            Objct.Save(UserProjectsFolder & "\Resources\Images\tunisia.gif")
+            SaveImageFile(Objct, UserProjectsFolder & "\Resources\Images\tunisia.gif")
         End If
         If (My.Computer.FileSystem.FileExists(UserProjectsFolder & "\Resources\Images\un.gif") = False) Then
             Objct = My.Resources.un
-            Objct.Save(UserProjectsFolder & "\Resources\Images\un.gif")
+            SaveImageFile(Objct, UserProjectsFolder & "\Resources\Images\un.gif")
         End If
         If (My.Computer.FileSystem.FileExists(UserProjectsFolder & "\Resources\Images\vatican.gif") = False) Then
             Objct = My.Resources.vatican
-            Objct.Save(UserProjectsFolder & "\Resources\Images\vatican.gif")
+            SaveImageFile(Objct, UserProjectsFolder & "\Resources\Images\vatican.gif")
         End If
         If (My.Computer.FileSystem.FileExists(UserProjectsFolder & "\Resources\Images\vietnam.gif") = False) Then
             Objct = My.Resources.vietnam
-            Objct.Save(UserProjectsFolder & "\Resources\Images\vietnam.gif")
+            SaveImageFile(Objct, UserProjectsFolder & "\Resources\Images\vietnam.gif")
         End If
         If (My.Computer.FileSystem.FileExists(UserProjectsFolder & "\Resources\Images\zimbabwe.gif") = False) Then
             Objct = My.Resources.zimbabwe
-            Objct.Save(UserProjectsFolder & "\Resources\Images\zimbabwe.gif")
+            SaveImageFile(Objct, UserProjectsFolder & "\Resources\Images\zimbabwe.gif")
         End If
         If (My.Computer.FileSystem.FileExists(UserProjectsFolder & "\Resources\Images\img6.gif") = False) Then
             Objct = My.Resources.img6
-            Objct.Save(UserProjectsFolder & "\Resources\Images\img6.gif")
+            SaveImageFile(Objct, UserProjectsFolder & "\Resources\Images\img6.gif")
         End If
         If (My.Computer.FileSystem.FileExists(UserProjectsFolder & "\Resources\Images\1a.gif") = False) Then
             Objct = My.Resources._1a
-            Objct.Save(UserProjectsFolder & "\Resources\Images\1a.gif")
+            SaveImageFile(Objct, UserProjectsFolder & "\Resources\Images\1a.gif")
         End If
         If (My.Computer.FileSystem.FileExists(UserProjectsFolder & "\Resources\Images\2a.gif") = False) Then
             Objct = My.Resources._2a
-            Objct.Save(UserProjectsFolder & "\Resources\Images\2a.gif")
+            SaveImageFile(Objct, UserProjectsFolder & "\Resources\Images\2a.gif")
         End If
         If (My.Computer.FileSystem.FileExists(UserProjectsFolder & "\Resources\Images\3a.gif") = False) Then
             Objct = My.Resources._3a
-            Objct.Save(UserProjectsFolder & "\Resources\Images\3a.gif")
+            SaveImageFile(Objct, UserProjectsFolder & "\Resources\Images\3a.gif")
         End If
         If (My.Computer.FileSystem.FileExists(UserProjectsFolder & "\Resources\Images\bulb.gif") = False) Then
             Objct = My.Resources.bulb
-            Objct.Save(UserProjectsFolder & "\Resources\Images\bulb.gif")
+            SaveImageFile(Objct, UserProjectsFolder & "\Resources\Images\bulb.gif")
         End If
         If (My.Computer.FileSystem.FileExists(UserProjectsFolder & "\Resources\Images\money2.gif") = False) Then
             Objct = My.Resources.money2
-            Objct.Save(UserProjectsFolder & "\Resources\Images\money2.gif")
+            SaveImageFile(Objct, UserProjectsFolder & "\Resources\Images\money2.gif")
         End If
         If (My.Computer.FileSystem.FileExists(UserProjectsFolder & "\Resources\Images\p1.gif") = False) Then
             Objct = My.Resources.p1
-            Objct.Save(UserProjectsFolder & "\Resources\Images\p1.gif")
+            SaveImageFile(Objct, UserProjectsFolder & "\Resources\Images\p1.gif")
         End If
         If (My.Computer.FileSystem.FileExists(UserProjectsFolder & "\Resources\Images\p2.gif") = False) Then
             Objct = My.Resources.p2
-            Objct.Save(UserProjectsFolder & "\Resources\Images\p2.gif")
+            SaveImageFile(Objct, UserProjectsFolder & "\Resources\Images\p2.gif")
         End If
         If (My.Computer.FileSystem.FileExists(UserProjectsFolder & "\Resources\Images\p3.gif") = False) Then
             Objct = My.Resources.p3
-            Objct.Save(UserProjectsFolder & "\Resources\Images\p3.gif")
+            SaveImageFile(Objct, UserProjectsFolder & "\Resources\Images\p3.gif")
         End If
         If (My.Computer.FileSystem.FileExists(UserProjectsFolder & "\Resources\Images\p4.gif") = False) Then
             Objct = My.Resources.p4
-            Objct.Save(UserProjectsFolder & "\Resources\Images\p4.gif")
+            SaveImageFile(Objct, UserProjectsFolder & "\Resources\Images\p4.gif")
         End If
         If (My.Computer.FileSystem.FileExists(UserProjectsFolder & "\Resources\Images\p5.gif") = False) Then
             Objct = My.Resources.p5
-            Objct.Save(UserProjectsFolder & "\Resources\Images\p5.gif")
+            SaveImageFile(Objct, UserProjectsFolder & "\Resources\Images\p5.gif")
         End If
         If (My.Computer.FileSystem.FileExists(UserProjectsFolder & "\Resources\Images\play1.gif") = False) Then
             Objct = My.Resources.play1
-            Objct.Save(UserProjectsFolder & "\Resources\Images\play1.gif")
+            SaveImageFile(Objct, UserProjectsFolder & "\Resources\Images\play1.gif")
         End If
         If (My.Computer.FileSystem.FileExists(UserProjectsFolder & "\Resources\Images\play2.gif") = False) Then
             Objct = My.Resources.play2
-            Objct.Save(UserProjectsFolder & "\Resources\Images\play2.gif")
+            SaveImageFile(Objct, UserProjectsFolder & "\Resources\Images\play2.gif")
         End If
         If (My.Computer.FileSystem.FileExists(UserProjectsFolder & "\Resources\Images\quest.gif") = False) Then
             Objct = My.Resources.quest
-            Objct.Save(UserProjectsFolder & "\Resources\Images\quest.gif")
+            SaveImageFile(Objct, UserProjectsFolder & "\Resources\Images\quest.gif")
         End If
         If (My.Computer.FileSystem.FileExists(UserProjectsFolder & "\Resources\Images\w1.gif") = False) Then
             Objct = My.Resources.w1
-            Objct.Save(UserProjectsFolder & "\Resources\Images\w1.gif")
+            SaveImageFile(Objct, UserProjectsFolder & "\Resources\Images\w1.gif")
         End If
         If (My.Computer.FileSystem.FileExists(UserProjectsFolder & "\Resources\Images\w2.gif") = False) Then
             Objct = My.Resources.w2
-            Objct.Save(UserProjectsFolder & "\Resources\Images\w2.gif")
+            SaveImageFile(Objct, UserProjectsFolder & "\Resources\Images\w2.gif")
         End If
         If (My.Computer.FileSystem.FileExists(UserProjectsFolder & "\Resources\Images\w3.gif") = False) Then
             Objct = My.Resources.w3
-            Objct.Save(UserProjectsFolder & "\Resources\Images\w3.gif")
+            SaveImageFile(Objct, UserProjectsFolder & "\Resources\Images\w3.gif")
         End If
         If (My.Computer.FileSystem.FileExists(UserProjectsFolder & "\Resources\Images\w4.gif") = False) Then
             Objct = My.Resources.w4
-            Objct.Save(UserProjectsFolder & "\Resources\Images\w4.gif")
+            SaveImageFile(Objct, UserProjectsFolder & "\Resources\Images\w4.gif")
         End If
         If (My.Computer.FileSystem.FileExists(UserProjectsFolder & "\Resources\Images\w5.gif") = False) Then
             Objct = My.Resources.w5
-            Objct.Save(UserProjectsFolder & "\Resources\Images\w5.gif")
+            SaveImageFile(Objct, UserProjectsFolder & "\Resources\Images\w5.gif")
         End If
         If (My.Computer.FileSystem.FileExists(UserProjectsFolder & "\Resources\Images\w6.gif") = False) Then
             Objct = My.Resources.w6
-            Objct.Save(UserProjectsFolder & "\Resources\Images\w6.gif")
+            SaveImageFile(Objct, UserProjectsFolder & "\Resources\Images\w6.gif")
         End If
         ' bkground1 is the only background restored here. The other backgrounds are written
         ' only when FirstorNewRun has just created the projects folder.
         If (My.Computer.FileSystem.FileExists(UserProjectsFolder & "\Resources\Images\bkground1.gif") = False) Then
             Objct = My.Resources.bkground1
-            Objct.Save(UserProjectsFolder & "\Resources\Images\bkground1.gif")
+            SaveImageFile(Objct, UserProjectsFolder & "\Resources\Images\bkground1.gif")
         End If
 
         'Create the Sounds folder
@@ -2710,6 +2710,15 @@ Friend Module mdlFileAccess
         Catch
         End Try
     End Function
+
+    ''' <summary>
+    ''' Saves picture at FilePath in the picture's own format. Image.Save hands the path to the native
+    ''' graphics library, which does not translate the program's "\" separators on a system whose
+    ''' separator is "/", so the path is given in the form of the system it runs on.
+    ''' </summary>
+    Public Sub SaveImageFile(ByVal picture As System.Drawing.Image, ByVal FilePath As String)
+        picture.Save(FilePath.Replace("\"c, IO.Path.DirectorySeparatorChar))
+    End Sub
 
     ''' <summary>
     ''' Returns an image read from sFile without keeping the file locked. When sFile does not

@@ -189,17 +189,23 @@ Public Module mdlGlobals
 
     ''' <summary>The language code of the quiz program (My.Settings.LangChoice).</summary>
     Public Function GetLangChoice() As String
-        Return My.Settings.LangChoice
+        Return LanguageCode(My.Settings.LangChoice)
     End Function
 
     ''' <summary>The language code of the menus and dialogs ("en", "de", ...).</summary>
     Public Function GetLangChoiceInterface() As String
-        Return My.Settings.LangChoiceInterface
+        Return LanguageCode(My.Settings.LangChoiceInterface)
     End Function
 
     ''' <summary>The language code of the quiz pages the program writes.</summary>
     Public Function GetLangChoiceQuiz() As String
-        Return My.Settings.LangChoiceQuiz
+        Return LanguageCode(My.Settings.LangChoiceQuiz)
+    End Function
+
+    ''' <summary>A stored language code; an empty one (a setting never written) is the default, English.</summary>
+    Private Function LanguageCode(ByVal Code As String) As String
+        If Code Is Nothing OrElse Code.Trim() = "" Then Return "en"
+        Return Code.Trim()
     End Function
 
     ''' <summary>A random whole number from Low to High, both included.</summary>
@@ -258,7 +264,10 @@ Public Module mdlGlobals
         If tipPic <> "" Then content = content & " <br><br><CENTER>" & TipImage(answerpic, "*TP*", tipPic, Template) & "</CENTER>"
 
         Dim infoid As String = "id" & Trim(Str(AnswerNum + 1)) & "x" & Trim(Str(QuestNum))
-        Dim icon As String = "<a onMouseOver= ""showWMTT('" & infoid & "')"" onMouseOut= hideWMTT() > <IMG SRC= Resources/Images/info.gif alt=''>  </a>"
+        ' The single-page layout writes the answer into a double-quoted script string (its double quotes
+        ' become apostrophes), so there the handler goes unquoted, as DealWithQuestionExplanation does.
+        Dim handler As String = If(Template = 3, """showWMTT('" & infoid & "')""", "showWMTT('" & infoid & "')")
+        Dim icon As String = "<a onMouseOver= " & handler & " onMouseOut= hideWMTT() > <IMG SRC= Resources/Images/info.gif alt=''>  </a>"
         If Template = 3 Then
             Return icon & "<span class= tooltip id= " & infoid & " >" & content & " </span>&nbsp;&nbsp;"
         End If

@@ -17,9 +17,9 @@ Public Class ImportTests
 
     <Fact>
     Public Sub TextFileQuestionsAndAnswersAreRecognised()
-        Dim found = ReadFile("import_test.txt", "What is 2 + 2?" & vbCrLf & "3" & vbCrLf & " *4 " & vbCrLf & vbCrLf & _
+        Dim found = ReadFile("import_test.txt", "What is 2 + 2?" & vbCrLf & "3" & vbCrLf & " 4+ " & vbCrLf & vbCrLf & _
             "Capital of France?" & vbCrLf & "Paris" & vbCrLf & "Rome" & vbCrLf & vbCrLf & _
-            "Count" & vbLf & "1" & vbLf & "2" & vbLf & "3" & vbLf & "4" & vbLf & "5" & vbLf & "6" & vbLf & "7" & vbLf & "*8" & vbLf)
+            "Count" & vbLf & "1" & vbLf & "2" & vbLf & "3" & vbLf & "4" & vbLf & "5" & vbLf & "6" & vbLf & "7" & vbLf & "8+" & vbLf)
         Assert.Equal(3, found.Count)
         Assert.Equal("What is 2 + 2?", found(0).Question)
         Assert.Equal(New String() {"3", "4"}, found(0).Answers.ToArray())
@@ -34,7 +34,7 @@ Public Class ImportTests
     <Fact>
     Public Sub RtfFileBoldQuestionsAndItalicAnswersAreRecognised()
         Dim found = ReadFile("import_test.rtf", "{\rtf1\ansi\deff0{\fonttbl{\f0 Arial;}}\f0\fs20 " & _
-            "{\b What is 2 + 2?}\par\par {\i 3}\par\par {\i *4}\par\par plain text\par\par " & _
+            "{\b What is 2 + 2?}\par\par {\i 3}\par\par {\i 4+}\par\par plain text\par\par " & _
             "{\b Capital of France?}\par\par {\i Paris}\par}")
         Assert.Equal(2, found.Count)
         Assert.Equal("What is 2 + 2?", found(0).Question)
@@ -55,7 +55,7 @@ Public Class ImportTests
     Public Sub ImportedQuestionsAreAddedToTheEndOfTheQuiz()
         Dim quiz As New clsMCQuiz
         quiz.Add("Old question", New String() {"x", "y"}, 1, New clsMCQuiz.structPicture)
-        Dim found = ImportWizard2.ReadText("What is 2 + 2?" & vbLf & "3" & vbLf & "*4" & vbLf & "5")
+        Dim found = ImportWizard2.ReadText("What is 2 + 2?" & vbLf & "3" & vbLf & "4+" & vbLf & "5")
         Assert.Equal(1, ImportWizard2.AddToQuiz(found, quiz))
         Assert.Equal(2, quiz.Count)
         Assert.Equal("What is 2 + 2?", quiz.Question(1))

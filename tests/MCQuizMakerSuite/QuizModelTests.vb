@@ -1,3 +1,4 @@
+Imports System.Reflection
 Imports System.Text
 Imports System.Text.RegularExpressions
 Imports MC_Quiz_Maker_Suite
@@ -26,6 +27,8 @@ Public Class QuizModelTests
         ResourcesManager = New LanguageResources(Path.Combine(root, "none.xml"))
         QResourcesManager = New LanguageResources(Path.Combine(root, "none.xml"))
         RegisteredUser = False
+        ' Mono stores settings that were never read as empty values; the main window sets this one at start.
+        SetSetting("EmailWarningHide", "True")
         SaveOption = 0
         m_ProgramType = PROGRAM_TYPE.ProgramQuiz
     End Sub
@@ -35,6 +38,12 @@ Public Class QuizModelTests
             Directory.Delete(root, True)
         Catch ex As IOException
         End Try
+    End Sub
+
+    Private Shared Sub SetSetting(ByVal Name As String, ByVal Value As Object)
+        Dim t As Type = GetType(clsMCQuiz).Assembly.GetType("MC_Quiz_Maker_Suite.My.MySettings")
+        Dim settings As Object = t.GetProperty("Default", BindingFlags.Static Or BindingFlags.Public Or BindingFlags.NonPublic).GetValue(Nothing, Nothing)
+        t.GetProperty(Name).SetValue(settings, Value, Nothing)
     End Sub
 
     ''' <summary>A quiz as the main window keeps it: questions added through Add, the arrays in step.</summary>
