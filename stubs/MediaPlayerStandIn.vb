@@ -63,8 +63,8 @@ Public Class MediaPlayerStandIn
     Private Sub DrawView(ByVal g As Graphics, ByVal Area As Rectangle)
         g.Clear(Me.BackColor)
         Dim Lines As String = Kind & vbLf & Path.GetFileName(m_URL.Replace("\"c, Path.DirectorySeparatorChar))
-        Dim Info As New FileInfo(m_URL.Replace("\"c, Path.DirectorySeparatorChar))
-        If m_URL <> "" AndAlso Info.Exists Then Lines = Lines & vbLf & Format(Info.Length / 1024, "#,##0") & " KB"
+        Dim Local As String = m_URL.Replace("\"c, Path.DirectorySeparatorChar)
+        If File.Exists(Local) Then Lines = Lines & vbLf & Format(New FileInfo(Local).Length / 1024, "#,##0") & " KB"
         Using Layout As New StringFormat()
             Layout.Alignment = StringAlignment.Center
             Layout.LineAlignment = StringAlignment.Center

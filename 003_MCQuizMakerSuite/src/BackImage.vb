@@ -52,7 +52,11 @@ Public Class BackImage
             lblChoice.Text = "Background colour: " & m_Colour
         Else
             lblChoice.Text = "Background image: " & Name
-            If File.Exists(Path.Combine(ImageFolder(), Name)) Then PictureBox1.Image = GetImageFromFile(Path.Combine(ImageFolder(), Name))
+            Try
+                If File.Exists(Path.Combine(ImageFolder(), Name)) Then PictureBox1.Image = GetImageFromFile(Path.Combine(ImageFolder(), Name))
+            Catch ex As ArgumentException
+                ' Not a picture the preview can show; it can still be the background.
+            End Try
         End If
     End Sub
 

@@ -1000,7 +1000,6 @@ Partial Public Class FormHTML1
         Me.txthtml.Size = New System.Drawing.Size(892, 490)
         Me.txthtml.TabIndex = 0
         Me.txthtml.Text = ""
-        Me.txthtml.WordWrap = False
         '
         'Panel1
         '

@@ -573,9 +573,9 @@ Partial Class FrmAnsProperties
         '
         'Button5
         '
-        Me.Button5.Location = New System.Drawing.Point(8, 376)
+        Me.Button5.Location = New System.Drawing.Point(264, 306)
         Me.Button5.Name = "Button5"
-        Me.Button5.Size = New System.Drawing.Size(120, 25)
+        Me.Button5.Size = New System.Drawing.Size(120, 28)
         Me.Button5.TabIndex = 46
         Me.Button5.Text = "Help"
         '

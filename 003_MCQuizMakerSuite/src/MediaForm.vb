@@ -33,6 +33,7 @@ Public Class MediaForm
         Dim Images As String = (UserProjectsFolder & "\Resources\Images").Replace("\"c, Path.DirectorySeparatorChar)
         Dim Source As String = MEDFileName.Replace("\"c, Path.DirectorySeparatorChar)
         Dim Target As String = Path.Combine(Images, Path.GetFileName(Source))
+        Player1.URL = MEDFileName
         Try
             Directory.CreateDirectory(Images)
             If Path.GetFullPath(Source) <> Path.GetFullPath(Target) Then File.Copy(Source, Target, True)

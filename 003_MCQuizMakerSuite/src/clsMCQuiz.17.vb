@@ -92,7 +92,7 @@ Partial Public Class clsMCQuiz
         ' Template 3 always ends at 200x150.
         If InStr(typeimage, "4") Then
             Dim mybitmap As Bitmap
-            mybitmap = New Bitmap(UserProjectsFolder & "\Resources\Images\" & pathpic)
+            mybitmap = New Bitmap((UserProjectsFolder & "\Resources\Images\" & pathpic).Replace("\", "/"))
             w = mybitmap.Width
             h = mybitmap.Height
 

@@ -52,7 +52,13 @@ Public Class dlgUserProjectsFolder
         If Folder <> UserProjectsFolder Then
             UserProjectsFolder = Folder
             UserTempFolder = Folder & "\Resources\Temp"
+            ' A new folder is laid out and filled as on the first run. One that exists already (for
+            ' example just made in the folder dialog) gets the missing subfolders and files.
             FirstorNewRun()
+            Dim SubFolder As String
+            For Each SubFolder In New String() {"Resources\Database", "Resources\Images", "Resources\MyEBook\AddFiles", "Resources\Sounds", "Resources\Temp", "Templates"}
+                My.Computer.FileSystem.CreateDirectory(Folder & "\" & SubFolder)
+            Next
             mustBeThereFiles()
         End If
         Me.DialogResult = DialogResult.OK

@@ -49,10 +49,9 @@ Partial Class frmViewTemplate
         Me.TextBox1.MaxLength = 0
         Me.TextBox1.Multiline = True
         Me.TextBox1.Name = "TextBox1"
-        Me.TextBox1.ScrollBars = System.Windows.Forms.ScrollBars.Both
+        Me.TextBox1.ScrollBars = System.Windows.Forms.ScrollBars.Vertical
         Me.TextBox1.Size = New System.Drawing.Size(632, 446)
         Me.TextBox1.TabIndex = 0
-        Me.TextBox1.WordWrap = False
         '
         'SaveFile1
         '

@@ -47,6 +47,13 @@ Public Class PublishTests
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
+        ' What the dialogs switched on is switched off again for the tests that follow.
+        CGIMailerSet = False
+        DataBaseSaveOption = False
+        SaveOption = 0
+        My_Settings.LocalHostSet = False
+        My_Settings.BackgroundImage = ""
+        My_Settings.BackgroundColor = "silver"
         If server IsNot Nothing AndAlso Not server.HasExited Then server.Kill()
         Try
             Directory.Delete(root, True)

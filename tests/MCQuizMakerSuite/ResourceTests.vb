@@ -38,6 +38,8 @@ Public Class ResourceTests
         QResourcesManager = New LanguageResources(Path.Combine(LanguageFolder("en"), "QResource.xml"))
         RegisteredUser = False
         SaveOption = 0
+        ' Mono stores a setting that was never read as an empty value; the main window sets this one at start.
+        MC_Quiz_Maker_Suite.My.MySettings.Default.EmailWarningHide = "True"
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
