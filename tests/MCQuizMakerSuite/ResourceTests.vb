@@ -58,17 +58,11 @@ Public Class ResourceTests
         MCQuizObj = New clsMCQuiz
         CurrentQuizObject = MCQuizObj
         MCQuizObj.QuizTitle = "Capitals"
-        Dim NoPicture As New clsMCQuiz.structPicture
-        NoPicture.Path = "none"
         For Each q As String() In Questions
-            MCQuizObj.Add(q(0), q.Skip(2).ToArray(), CInt(q(1)), NoPicture)
+            MCQuizObj.Add(q(0), q.Skip(2).ToArray(), CInt(q(1)), New clsMCQuiz.structPicture)
         Next
         Dim last As Integer = Questions.Length - 1
         MCQuizObj.SyncArrays(last)
-        ' Questions without a picture, as a quiz opened from its file has them.
-        For i As Integer = 0 To last
-            MCQuizObj.Image(i) = NoPicture
-        Next
         ReDim AnsTips(7, last)
         ReDim QuestionExplanation(last)
         ReDim MultiAnswers(last)
@@ -142,10 +136,19 @@ Public Class ResourceTests
     <Fact>
     Public Sub AProjectsFolderGetsItsPicturesAndSampleQuizzesAndASampleOpens()
         ' The start tops up an existing projects folder that is already at this program version.
-        MC_Quiz_Maker_Suite.My.MySettings.Default.UserCustomProjectsFolder = True
-        MC_Quiz_Maker_Suite.My.MySettings.Default.UserProjectsFolder = UserProjectsFolder
+        Dim Settings As MC_Quiz_Maker_Suite.My.MySettings = MC_Quiz_Maker_Suite.My.MySettings.Default
+        Dim KeptCustom As Boolean = Settings.UserCustomProjectsFolder
+        Dim KeptFolder As String = Settings.UserProjectsFolder
+        Settings.UserCustomProjectsFolder = True
+        Settings.UserProjectsFolder = UserProjectsFolder
         SaveSetting("MC Quiz Maker Express", "Version", "ProgramVersion", GetType(clsMCQuiz).Assembly.GetName().Version.ToString)
-        Startup.PrepareProgram()
+        Try
+            Startup.PrepareProgram()
+        Finally
+            Settings.UserCustomProjectsFolder = KeptCustom
+            Settings.UserProjectsFolder = KeptFolder
+            Settings.Save()
+        End Try
 
         Dim images As String = Path.Combine(UserProjectsFolder, "Resources", "Images")
         Assert.True(File.Exists(Path.Combine(images, "f.gif")))
