@@ -474,6 +474,8 @@ Partial Friend Class EBooker
             tempstr = "No quiz available"
             If Checked(X) <> tempstr Then
                 Temp1(TC) = Checked(X)
+                ' The quiz's page moves with it, so the link to slot TC opens this quiz.
+                If X <> TC Then My.Computer.FileSystem.MoveFile(MyWhere & "\Resources\MyEBook\EBook" & X & ".html", MyWhere & "\Resources\MyEBook\EBook" & TC & ".html", True)
                 TC = TC + 1
             End If
         Next X

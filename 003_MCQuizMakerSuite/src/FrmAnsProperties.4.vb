@@ -149,16 +149,17 @@ StartLabel1:
             AnsTips(SelectedAnswer, PresQuestNumber) = AnsTips(SelectedAnswer, PresQuestNumber) & "*C*"
         End If
 
-        ' The *PE* and *EP* parts are wrapped around the new tip only when PBCorrect is hidden.
-        ' Otherwise the record is the tip part alone. m_CorrectAnswer is 1-based and
-        ' SelectedAnswer 0-based, hence the + 1.
-        If PBCorrect.Visible = False Then
+        ' The *PE* and *EP* parts are wrapped around the new tip, for a correct answer (PBCorrect
+        ' shown) as well, as PictureSaveRoutine keeps the tip of every answer; an additional
+        ' correct answer keeps its *C*. m_CorrectAnswer is 1-based and SelectedAnswer 0-based,
+        ' hence the + 1.
+        'If PBCorrect.Visible = False Then
             If InStr(AnsTips(SelectedAnswer, PresQuestNumber), "*C*") <> 0 And Not MCQuizObj.m_CorrectAnswer(PresQuestNumber) = SelectedAnswer + 1 Then
                 DisplayTextPic = DisplayText1a & DisplayTextPic & DisplayText2a & DisplayText4a & "*C*"
             Else
                 DisplayTextPic = DisplayText1a & DisplayTextPic & DisplayText2a & DisplayText4a
             End If
-        End If
+        'End If
 
         AnsTips(SelectedAnswer, PresQuestNumber) = DisplayTextPic
 

@@ -155,6 +155,13 @@ Public Class ImportWizard2
         Next
         Dim last As Integer = UBound(Quiz.m_Question)
         Quiz.SyncArrays(last)
+        ' An imported question has no picture: "none", as for a question typed without one.
+        Dim NoPicture As New clsMCQuiz.structPicture
+        NoPicture.Path = "none"
+        Dim k As Integer
+        For k = last - Questions.Count + 1 To last
+            Quiz.Image(k) = NoPicture
+        Next
         ReDim Preserve AnsTips(7, last)
         ReDim Preserve QuestionExplanation(last)
         Return Questions.Count

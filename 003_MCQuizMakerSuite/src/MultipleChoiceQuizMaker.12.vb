@@ -44,8 +44,8 @@ Partial Public Class MultipleChoiceQuizMaker
         valuemade = My.Settings.BackgroundImage
         MCQuizObj.BackgroundImage = valuemade
         ' A saved image path is kept only if the file still exists; otherwise the quiz gets no
-        ' background image.
-        If Not My.Computer.FileSystem.FileExists(valuemade) Then
+        ' background image. The path is relative to the projects folder (Resources/Images/...).
+        If Not My.Computer.FileSystem.FileExists(UserProjectsFolder & "\" & valuemade) Then
             MCQuizObj.BackgroundImage = ""
         End If
 

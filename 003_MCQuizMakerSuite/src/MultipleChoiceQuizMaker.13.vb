@@ -453,7 +453,7 @@ Partial Public Class MultipleChoiceQuizMaker
         Dim MyFSO3 As New Scripting.FileSystemObjectClass()
 
 
-        EbookFileString = UserProjectsFolder & "\Resources\MyEBook\index.html "
+        EbookFileString = UserProjectsFolder & "\Resources\MyEBook\index.html"
         ' Without index.html there is no book to show, so only the message appears.
         If MyFSO3.FileExists(EbookFileString) = False Then
             Dim okForm As New MessageFormOK()

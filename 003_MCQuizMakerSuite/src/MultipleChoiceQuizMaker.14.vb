@@ -321,7 +321,7 @@ L4: Return True
         Dim TestFileSystemObj As New Scripting.FileSystemObject
         Dim FileName As String = ""
 
-        FileName = UserProjectsFolder & "\Resources\MyEBook\index.html "
+        FileName = UserProjectsFolder & "\Resources\MyEBook\index.html"
 
 
         If Not TestFileSystemObj.FileExists(FileName) Then
@@ -350,25 +350,15 @@ L4: Return True
         objebook = New TACEBook
         objebook.Create(UserProjectsFolder & "\Resources\MyEBook\", TestFileSystemObj.GetParentFolderName(strFileName), TestFileSystemObj.GetFileName(strFileName), Application.StartupPath, System.IO.Path.GetTempPath, True)
 
-        ' Only the destination-path code and codes not listed show a message. Every other listed
-        ' code exits with no message.
+        ' The destination-path code has its own text; every other failure shows the message the
+        ' ebook builder reported.
         If objebook.EBookError.CreationStatus = False Then
             Dim MsgBoxForm As New MessageFormOK
             Select Case objebook.EBookError.ErrorNumber
                 Case TACEBook.EBookErrorCodes.DestinationPathDoesNotExist
                     MsgBoxForm.Label1.Text = InterfaceChange("DestinationPathDoesNotExist.Text", MsgBoxForm.Label1.Text)
                     MsgBoxForm.ShowDialog()
-                Case TACEBook.EBookErrorCodes.UnknownError
-                Case TACEBook.EBookErrorCodes.ReadError
-                Case TACEBook.EBookErrorCodes.WriteError
-                Case TACEBook.EBookErrorCodes.EBookDllFilesNotFound
-                Case TACEBook.EBookErrorCodes.MissingArgument
                 Case TACEBook.EBookErrorCodes.NoError
-                Case TACEBook.EBookErrorCodes.FileDoesNotExist
-                Case TACEBook.EBookErrorCodes.FilenameZeroLength
-                Case TACEBook.EBookErrorCodes.SourcePathDoesNotExist
-                Case TACEBook.EBookErrorCodes.RenameFolderDoesNotExist
-                Case TACEBook.EBookErrorCodes.PathDoesNotExist
                 Case Else
                     MsgBoxForm.Label1.Text = objebook.EBookError.ErrorMessage
                     MsgBoxForm.ShowDialog()
@@ -693,7 +683,7 @@ jump_it:
 
         Dim TestFileSystemObj As New Scripting.FileSystemObject
         Dim FileName As String = ""
-        FileName = UserProjectsFolder & "\Resources\MyEBook\index.html "
+        FileName = UserProjectsFolder & "\Resources\MyEBook\index.html"
 
 
         If Not TestFileSystemObj.FileExists(FileName) Then
@@ -774,17 +764,7 @@ jump_it:
                 Case TACEBook.EBookErrorCodes.DestinationPathDoesNotExist
                     MsgBoxForm.Label1.Text = InterfaceChange("DestinationPathDoesNotExist.Text", MsgBoxForm.Label1.Text)
                     MsgBoxForm.ShowDialog()
-                Case TACEBook.EBookErrorCodes.UnknownError
-                Case TACEBook.EBookErrorCodes.ReadError
-                Case TACEBook.EBookErrorCodes.WriteError
-                Case TACEBook.EBookErrorCodes.EBookDllFilesNotFound
-                Case TACEBook.EBookErrorCodes.MissingArgument
                 Case TACEBook.EBookErrorCodes.NoError
-                Case TACEBook.EBookErrorCodes.FileDoesNotExist
-                Case TACEBook.EBookErrorCodes.FilenameZeroLength
-                Case TACEBook.EBookErrorCodes.SourcePathDoesNotExist
-                Case TACEBook.EBookErrorCodes.RenameFolderDoesNotExist
-                Case TACEBook.EBookErrorCodes.PathDoesNotExist
                 Case Else
                     MsgBoxForm.Label1.Text = objebook.EBookError.ErrorMessage
                     MsgBoxForm.ShowDialog()

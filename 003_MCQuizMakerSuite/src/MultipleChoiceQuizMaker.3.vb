@@ -29,7 +29,7 @@ Partial Public Class MultipleChoiceQuizMaker
 
 
             If Me.mnuIRemoveImageBorder.Checked = False Then
-                My.Settings.ImageBorder = False
+                My.Settings.ImageBorder = True
             Else
                 My.Settings.ImageBorder = False
             End If
@@ -194,6 +194,10 @@ Partial Public Class MultipleChoiceQuizMaker
         oneMinute = ""
 
         NotYet = True
+        ' The pass mark box (ComboBox1 with its label) is shown once it holds the stored value, in
+        ' front of the question box it overlaps.
+        Panel1.Visible = True
+        Panel1.BringToFront()
 
         GetMenuSettings()
 

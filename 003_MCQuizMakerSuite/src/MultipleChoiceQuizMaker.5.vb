@@ -14,6 +14,7 @@ Partial Public Class MultipleChoiceQuizMaker
 
         ' A count of -1 leaves nothing to delete.
         If MCQuizObj.Count = -1 Then Exit Sub
+        Dim CountBefore As Integer = MCQuizObj.Count
         MCQuizObj.DeleteQuestion(m_CurrentQuestion)
 
 
@@ -63,6 +64,9 @@ Partial Public Class MultipleChoiceQuizMaker
 
         ' These parallel arrays are all indexed by question, so each one loses exactly one element
         ' here. If any one is skipped, later questions are read against the wrong index.
+        ' DeleteQuestion has already shrunk them when the count went down; shrinking again would
+        ' drop the last question too.
+        If MCQuizObj.Count = CountBefore Then
         ReDim Preserve MCQuizObj.m_Question(UBound(MCQuizObj.m_Question) - 1)
         ReDim Preserve MCQuizObj.m_WrittenAnswer(UBound(MCQuizObj.m_WrittenAnswer) - 1)
         ReDim Preserve MCQuizObj.m_Answers(UBound(MCQuizObj.m_Answers) - 1)
@@ -77,6 +81,7 @@ Partial Public Class MultipleChoiceQuizMaker
         ' shrunk, so the two stay the same length.
         ReDim Preserve AnsTips(7, UBound(MCQuizObj.m_Question))
         ReDim Preserve MultiAnswers(UBound(MultiAnswers) - 1)
+        End If
 
 
         If MCQuizObj.Count < m_CurrentQuestion Then
@@ -323,6 +328,9 @@ Partial Public Class MultipleChoiceQuizMaker
                 GetQuizStatus()
 
             End If
+        Else
+            ' An earlier stored question keeps its edits, as Next and Last keep them.
+            GetQuizStatus()
         End If
 
         If MCQuizObj.Count >= 0 Then

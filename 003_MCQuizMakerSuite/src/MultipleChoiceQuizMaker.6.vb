@@ -47,6 +47,9 @@ Yes:
 
             'check to see if question is defined if question is in edit mode
             GetQuizStatus()
+        Else
+            ' An earlier stored question keeps its edits, as Next and Last keep them.
+            GetQuizStatus()
         End If
 
 bypass:

@@ -368,7 +368,7 @@ Partial Class MultipleChoiceQuizMaker
         'LblQuestionNumber
         '
         Me.LblQuestionNumber.Anchor = CType((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
-        Me.LblQuestionNumber.AutoSize = True
+        Me.LblQuestionNumber.AutoSize = False
         Me.LblQuestionNumber.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
         Me.LblQuestionNumber.Font = New System.Drawing.Font("Microsoft Sans Serif", 12.0!, System.Drawing.FontStyle.Bold)
         Me.LblQuestionNumber.ImeMode = System.Windows.Forms.ImeMode.NoControl
@@ -435,23 +435,23 @@ Partial Class MultipleChoiceQuizMaker
         '
         'lblImageHeight
         '
-        Me.lblImageHeight.AutoSize = True
+        Me.lblImageHeight.AutoSize = False
         Me.lblImageHeight.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
         Me.lblImageHeight.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.lblImageHeight.Location = New System.Drawing.Point(61, 419)
         Me.lblImageHeight.Name = "lblImageHeight"
-        Me.lblImageHeight.Size = New System.Drawing.Size(40, 15)
+        Me.lblImageHeight.Size = New System.Drawing.Size(40, 17)
         Me.lblImageHeight.TabIndex = 44
         Me.lblImageHeight.Text = "Height"
         '
         'lblImageWidth
         '
-        Me.lblImageWidth.AutoSize = True
+        Me.lblImageWidth.AutoSize = False
         Me.lblImageWidth.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
         Me.lblImageWidth.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.lblImageWidth.Location = New System.Drawing.Point(215, 419)
         Me.lblImageWidth.Name = "lblImageWidth"
-        Me.lblImageWidth.Size = New System.Drawing.Size(37, 15)
+        Me.lblImageWidth.Size = New System.Drawing.Size(37, 17)
         Me.lblImageWidth.TabIndex = 45
         Me.lblImageWidth.Text = "Width"
         '
@@ -507,7 +507,7 @@ Partial Class MultipleChoiceQuizMaker
         '
         Me.BtnMax.Location = New System.Drawing.Point(245, 440)
         Me.BtnMax.Name = "BtnMax"
-        Me.BtnMax.Size = New System.Drawing.Size(48, 21)
+        Me.BtnMax.Size = New System.Drawing.Size(48, 23)
         Me.BtnMax.TabIndex = 1
         Me.BtnMax.Text = "Max."
         Me.BtnMax.UseVisualStyleBackColor = True

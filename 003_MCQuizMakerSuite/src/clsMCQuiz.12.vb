@@ -726,9 +726,9 @@ Partial Public Class clsMCQuiz
 
         ' Setup the dynamic parameters
         imps = ""
-        ' The pass mark is read from the registry, and a missing value counts as 0%. Example:
-        ' '75%' becomes 'var PassCent = 75;'.
-        imps = GetSetting("Teaching Templates Quiz Maker", "Version", "Percentage", "xxx")
+        ' The pass mark is read from the registry, where the main window's pass mark box stores it,
+        ' and a missing value counts as 0%. Example: '75%' becomes 'var PassCent = 75;'.
+        imps = GetSetting("MC Quiz Maker Express", "Version", "Percentage", "xxx")
         If imps = "xxx" Then imps = "0%"
         PassPercent = imps
         PassPercent = Replace(PassPercent, "%", "")
@@ -916,7 +916,8 @@ Partial Public Class clsMCQuiz
 
 9:
         ' The standard form without Unicode
-        If UnicodeEnabled = False Then
+        ' (also for the print run, SaveOption 50, which skipped the Unicode path above)
+        If UnicodeEnabled = False Or SaveOption = 50 Then
             For l = 0 To val1
                 MyArray(l) = Question(l)
 

@@ -121,10 +121,11 @@ Partial Public Class clsMCQuiz
     ''' <summary>
     ''' The HTML export (SaveAsHTML): builds the page, writes it as FilePath's base name with .html next
     ''' to FilePath, or into UserTempFolder\FTPUpload for the upload (SaveOption 71), and copies the
-    ''' pictures, sounds and template graphics it uses into Resources beside it.
+    ''' pictures, sounds and template graphics it uses into Resources beside it. A SCORM export goes to
+    ''' FTPUpload too, as index.html (the page imsmanifest.xml launches), where ProcessScorm zips it.
     ''' </summary>
     Private Sub htmlWorker_DoWork(ByVal sender As Object, ByVal e As DoWorkEventArgs) Handles htmlWorker.DoWork
-        ExportPage(htmlWorker, ".html", SaveOption, SaveOption = 71)
+        ExportPage(htmlWorker, ".html", SaveOption, SaveOption = 71 Or SCORM)
     End Sub
 
     ''' <summary>
@@ -173,6 +174,7 @@ Partial Public Class clsMCQuiz
                 fs.CreateFolder(UserTempFolder)
                 fs.CreateFolder(UserTempFolder & "\FTPUpload")
                 destFolder = UserTempFolder & "\FTPUpload"
+                If SCORM Then baseName = "index"
                 FTPQuizFilePath = destFolder & "\"
                 FTPQuizFileName = baseName & Extension
             End If

@@ -242,6 +242,8 @@ Partial Public Class clsMCQuiz
             Message1 = New MessageForm
             Message1.Label1.Text = (InterfaceChange("WriteSuccess.Text", Message1.Label1.Text))
             Message1.ShowDialog()
+            ' Yes on the message (FeedBack) asks for the ebook to be started.
+            ShowEBook = mdlGlobals.FeedBack
 
 
             ' Opens the written file minimized with focus; DoEvents first lets the closed message

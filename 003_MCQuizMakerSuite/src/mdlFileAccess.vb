@@ -118,7 +118,8 @@ Friend Module mdlFileAccess
                     ' trailing separator, so an InitialFolder ending in a backslash, or
                     ' differing only in letter case, never matches, and every try counts as
                     ' rejected.
-                    If folder = InitialFolder Then
+                    ' (InitialFolder's backslashes are read as the system's separator.)
+                    If folder = InitialFolder.Replace("\"c, System.IO.Path.DirectorySeparatorChar) Then
                         'Carry on
                         Exit Do
                     Else
@@ -1454,6 +1455,7 @@ Friend Module mdlFileAccess
                 fs.CreateFolder(CommonApplicationFolder & "\Tornenor\language\cs")
                 fs.CreateFolder(CommonApplicationFolder & "\Tornenor\language\tr")
                 fs.CreateFolder(CommonApplicationFolder & "\Tornenor\language\fr")
+                fs.CreateFolder(CommonApplicationFolder & "\Tornenor\language\es")
                 fs.CreateFolder(CommonApplicationFolder & "\Tornenor\List")
             Else
                 Exit Function
@@ -2418,7 +2420,7 @@ Friend Module mdlFileAccess
         imgStream = My.Resources.cuckoo
 
         Try
-            ' The folders created here are en, bg, de, el, nl, pt, cs and List, a different
+            ' The folders created here are en, bg, de, el, nl, pt, cs, es and List, a different
             ' set from the one FirstorNewRun creates. A change to the language list has to be
             ' made in both functions and in the writes below.
             If fs.FolderExists(CommonApplicationFolder & "\Tornenor") = False Then
@@ -2431,6 +2433,7 @@ Friend Module mdlFileAccess
                 fs.CreateFolder(CommonApplicationFolder & "\Tornenor\language\nl")
                 fs.CreateFolder(CommonApplicationFolder & "\Tornenor\language\pt")
                 fs.CreateFolder(CommonApplicationFolder & "\Tornenor\language\cs")
+                fs.CreateFolder(CommonApplicationFolder & "\Tornenor\language\es")
                 fs.CreateFolder(CommonApplicationFolder & "\Tornenor\List")
             Else
                 Exit Function
@@ -2740,8 +2743,8 @@ Friend Module mdlFileAccess
             ' Image.FromFile keeps missing.gif open until the returned image is disposed, so
             ' while it is shown missing.gif itself cannot be replaced. This call throws when
             ' missing.gif is absent; mustBeThereFiles is what writes it into the Images
-            ' folder.
-            Dim mImagenot As System.Drawing.Image = System.Drawing.Image.FromFile(UserProjectsFolder & "\Resources\Images\missing.gif")
+            ' folder. The path goes to the native graphics library in the system's own form.
+            Dim mImagenot As System.Drawing.Image = System.Drawing.Image.FromFile((UserProjectsFolder & "\Resources\Images\missing.gif").Replace("\"c, IO.Path.DirectorySeparatorChar))
             GetImageFromFile = mImagenot
             Exit Function
         End If
@@ -2751,7 +2754,7 @@ Friend Module mdlFileAccess
         Dim FileOpenTest As Boolean = IsFileOpen(sFile)
         If FileOpenTest = False Then
             sFile = UserProjectsFolder & "\Resources\Images\missing.gif"
-            Dim mImagenot As System.Drawing.Image = System.Drawing.Image.FromFile(UserProjectsFolder & "\Resources\Images\missing.gif")
+            Dim mImagenot As System.Drawing.Image = System.Drawing.Image.FromFile((UserProjectsFolder & "\Resources\Images\missing.gif").Replace("\"c, IO.Path.DirectorySeparatorChar))
             GetImageFromFile = mImagenot
             Exit Function
         End If

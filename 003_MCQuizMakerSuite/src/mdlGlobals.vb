@@ -155,7 +155,7 @@ Public Module mdlGlobals
     Public BackGroundWorkerSuccess As Boolean
     Public HideQuestionHints As Boolean
     Public MultipleAnswers As Boolean
-    Public RandomisationSuccess As Boolean
+    Public RandomisationSuccess As Boolean = True
     Public ReleaseMe As Boolean
     Public RemoveCalculateResultsButton As Boolean
     Public SaveToFileOption As Boolean

@@ -155,6 +155,8 @@ Public Class taskManager
     Private Sub SaveToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SaveToolStripMenuItem.Click
 
         TMmakeHTML("John", 1)
+        ' As after View: the page build leaves its placeholder in the box, the address comes back.
+        RichTextBox1.Text = My.Settings.TmMailAdress
 
     End Sub
 
@@ -377,6 +379,7 @@ EmailSkip:
         Dim SaveFileDialog1 As New SaveFileDialog
         Dim fs As New Scripting.FileSystemObject
         TMmakeHTML("John", 1)
+        RichTextBox1.Text = My.Settings.TmMailAdress
         Dim defaultName = "TaskManager.html"
         Dim filename As String
         Dim FileName1 As String

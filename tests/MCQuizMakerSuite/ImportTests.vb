@@ -63,6 +63,8 @@ Public Class ImportTests
         Assert.Equal("4", quiz.Answers(1, 1))
         Assert.Equal(2, quiz.CorrectAnswer(1))
         Assert.False(quiz.WrittenAnswer(1))
+        ' No picture, as for a question typed without one, so no file is reported missing.
+        Assert.Equal("none", quiz.Image(1).Path)
         ' The tips and explanations grow with the quiz.
         Assert.Equal(1, UBound(AnsTips, 2))
         Assert.Equal(1, UBound(QuestionExplanation))

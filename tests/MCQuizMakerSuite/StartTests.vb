@@ -59,4 +59,27 @@ Public Class StartTests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub FirstRunWritesTheQuizLanguageFileOfEachLanguageItWrites()
+        ' A machine without the shared language folder; the projects folder is there already.
+        Dim Common As String = Path.Combine(Path.GetTempPath(), "common_" & Guid.NewGuid().ToString("N"))
+        Dim Projects As String = Path.Combine(Common, "My Quizzes")
+        Directory.CreateDirectory(Projects)
+        Dim OldCommon As String = CommonApplicationFolder
+        Dim OldProjects As String = UserProjectsFolder
+        CommonApplicationFolder = Common
+        UserProjectsFolder = Projects
+        Try
+            FirstorNewRun()
+            For Each Code As String In New String() {"en", "de", "es", "fr"}
+                Assert.True(File.Exists(Path.Combine(Common, "Tornenor", "language", Code, "QResource.xml")), Code)
+            Next
+            Assert.True(File.Exists(Path.Combine(Common, "Tornenor", "language", "en", "Resource.xml")))
+        Finally
+            CommonApplicationFolder = OldCommon
+            UserProjectsFolder = OldProjects
+            Directory.Delete(Common, True)
+        End Try
+    End Sub
+
 End Class

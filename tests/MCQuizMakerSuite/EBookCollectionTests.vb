@@ -1,0 +1,85 @@
+Imports System.Windows.Forms
+Imports MC_Quiz_Maker_Suite
+
+''' <summary>
+''' The e-book collection in the projects folder (Resources\MyEBook: index.html lists the quiz
+''' titles, EBookN.html holds the page of slot N): the EBook menu finds it, and EBooker removes
+''' ticked quizzes from it.
+''' </summary>
+Public Class EBookCollectionTests
+    Implements IDisposable
+
+    Private ReadOnly root As String = Path.Combine(Path.GetTempPath(), "ebook_" & Guid.NewGuid().ToString("N"))
+    Private ReadOnly book As String = Path.Combine(root, "Resources", "MyEBook")
+
+    Public Sub New()
+        UserProjectsFolder = root
+        ResourcesManager = New LanguageResources(Path.Combine(root, "none.xml"))
+        Directory.CreateDirectory(book)
+        Dim Titles As String = "Capitals|Rivers|"
+        Dim i As Integer
+        For i = 3 To 10
+            Titles &= "No quiz available|"
+        Next
+        File.WriteAllText(Path.Combine(book, "index.html"), "<html><body><!--<KEY>" & Titles & "*--><!--<PCE>--></body></html>")
+        File.WriteAllText(Path.Combine(book, "EBook1.html"), "page of Capitals")
+        File.WriteAllText(Path.Combine(book, "EBook2.html"), "page of Rivers")
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Try
+            Directory.Delete(root, True)
+        Catch ex As IOException
+        End Try
+    End Sub
+
+    ''' <summary>Runs Action and closes the first dialog it opens; returns that dialog's type name.</summary>
+    Private Shared Function DialogOpenedBy(ByVal Action As Action) As String
+        Dim Seen As String = ""
+        Dim Watch As New Timer With {.Interval = 200}
+        AddHandler Watch.Tick, Sub()
+                                   For Each Dialog As Form In Application.OpenForms
+                                       If Dialog.Modal Then
+                                           Seen = Dialog.GetType().Name
+                                           Watch.Stop()
+                                           Dialog.Close()
+                                           Exit For
+                                       End If
+                                   Next
+                               End Sub
+        Watch.Start()
+        Action()
+        Watch.Stop()
+        Watch.Dispose()
+        Return Seen
+    End Function
+
+    <Fact>
+    Public Sub ViewingTheCollectionOpensTheCollectionDialog()
+        Dim Main As New MultipleChoiceQuizMaker
+        Try
+            Assert.Equal("EBooker", DialogOpenedBy(Sub() Main.mnuIViewEBokk.PerformClick()))
+        Finally
+            Main.Dispose()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub RemovingAQuizMovesTheLaterPagesUpWithTheirTitles()
+        Dim Books As New EBooker
+        Books.Show()
+        Try
+            Assert.Equal("Capitals", Books.Label2.Text)
+            Books.Check1.Checked = True
+            Books.Command1.Enabled = True
+            Books.Command1.PerformClick()
+        Finally
+            Books.Dispose()
+        End Try
+        Dim Index As String = File.ReadAllText(Path.Combine(book, "index.html"))
+        Assert.Contains("<!--<KEY>Rivers|No quiz available|", Index)
+        Assert.Contains("<A HREF=""EBook1.html"">Rivers</A>", Index)
+        Assert.Equal("page of Rivers", File.ReadAllText(Path.Combine(book, "EBook1.html")))
+    End Sub
+
+End Class

@@ -1,0 +1,157 @@
+Imports System.Reflection
+Imports System.Windows.Forms
+Imports MC_Quiz_Maker_Suite
+
+''' <summary>
+''' Files and output of the main window: saving into the projects folder and opening through the
+''' file dialogs, the print copy (makeHTML's print run) and the SCORM package's page.
+''' </summary>
+Public Class OutputTests
+    Implements IDisposable
+
+    Private ReadOnly root As String = Path.Combine(Path.GetTempPath(), "output_" & Guid.NewGuid().ToString("N"))
+    Private ReadOnly messages As New List(Of String)
+
+    Public Sub New()
+        ' The projects folder as the program names it: Personal & "\My Quizzes".
+        UserProjectsFolder = root & "\My Quizzes"
+        UserTempFolder = UserProjectsFolder & "\Resources\Temp"
+        Directory.CreateDirectory(Path.Combine(root, "My Quizzes", "Resources", "Images"))
+        Directory.CreateDirectory(Path.Combine(root, "My Quizzes", "Resources", "Sounds"))
+        For Each name As String In New String() {"arrow1.gif", "correct.gif", "incorrect.gif", "f.gif", "missing.gif", "info.gif"}
+            File.WriteAllBytes(Path.Combine(root, "My Quizzes", "Resources", "Images", name), New Byte() {71, 73, 70, 56, 57, 97})
+        Next
+        File.WriteAllBytes(Path.Combine(root, "My Quizzes", "Resources", "Sounds", "tt.wav"), New Byte() {82, 73, 70, 70})
+        ResourcesManager = New LanguageResources(Path.Combine(root, "none.xml"))
+        QResourcesManager = New LanguageResources(Path.Combine(root, "none.xml"))
+        RegisteredUser = False
+        MC_Quiz_Maker_Suite.My.MySettings.Default.EmailWarningHide = "True"
+        SCORM = False
+        SaveOption = 0
+        m_ProgramType = PROGRAM_TYPE.ProgramQuiz
+        MCQuizObj = New clsMCQuiz
+        CurrentQuizObject = MCQuizObj
+        MCQuizObj.QuizTitle = "Addition quiz"
+        MCQuizObj.Add("What is 2 + 2?", New String() {"4", "5"}, 1, New clsMCQuiz.structPicture)
+        MCQuizObj.Add("Which is a colour?", New String() {"dog", "red"}, 2, New clsMCQuiz.structPicture)
+        MCQuizObj.SyncArrays(1)
+        ' Questions without a picture, as the main window stores them.
+        MCQuizObj.Image(0) = New clsMCQuiz.structPicture With {.Path = "none"}
+        MCQuizObj.Image(1) = MCQuizObj.Image(0)
+        ReDim AnsTips(7, 1)
+        ReDim QuestionExplanation(1)
+        ReDim MultiAnswers(1)
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        SCORM = False
+        SaveOption = 0
+        Try
+            Directory.Delete(root, True)
+        Catch ex As IOException
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Answers the program's dialogs while Action runs, as the user would: the file dialog gets Path
+    ''' and its Save/Open button; a message is noted in messages and closed.
+    ''' </summary>
+    Private Sub WithDialogs(ByVal FilePath As String, ByVal Action As Action)
+        Dim answerer As New Timer With {.Interval = 200}
+        AddHandler answerer.Tick,
+            Sub()
+                For Each f As Form In Application.OpenForms.Cast(Of Form)().ToArray()
+                    If Not f.Visible Then Continue For
+                    If f.GetType().Name = "DialogForm" Then
+                        Dim all As New List(Of Control)
+                        Dim pending As New Queue(Of Control)(f.Controls.Cast(Of Control)())
+                        While pending.Count > 0
+                            Dim c As Control = pending.Dequeue()
+                            all.Add(c)
+                            For Each k As Control In c.Controls
+                                pending.Enqueue(k)
+                            Next
+                        End While
+                        all.OfType(Of ComboBox)().First(Function(c) c.GetType() Is GetType(ComboBox) AndAlso c.DropDownStyle = ComboBoxStyle.DropDown).Text = FilePath
+                        all.OfType(Of Button)().First(Function(b) b.Text.Replace("&", "") = "Save" Or b.Text.Replace("&", "") = "Open").PerformClick()
+                    ElseIf TypeOf f Is MessageFormOK Then
+                        messages.Add(CType(f, MessageFormOK).Label1.Text)
+                        CType(f, MessageFormOK).btnOK.PerformClick()
+                    ElseIf f.GetType().Name = "MessageBoxForm" Then
+                        messages.Add(CStr(f.GetType().GetField("msgbox_text", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(f)))
+                        f.Close()
+                    End If
+                Next
+            End Sub
+        answerer.Start()
+        Try
+            Action()
+        Finally
+            answerer.Stop()
+            answerer.Dispose()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub QuizSavedInTheProjectsFolderOpensAgainThroughTheFileDialog()
+        Dim quizFile As String = Path.Combine(root, "My Quizzes", "addition.MCQuiz")
+
+        ' The save dialog accepts a file in the projects folder on the first try.
+        WithDialogs(quizFile, Sub() Assert.True(MCQuizObj.Save()))
+
+        Assert.Empty(messages)
+        Assert.True(File.Exists(quizFile))
+
+        ' After the start, opening asks for the file instead of reloading the emergency copy.
+        MCQuizObj = New clsMCQuiz
+        CurrentQuizObject = MCQuizObj
+        WithDialogs(quizFile, Sub() Assert.True(MCQuizObj.Open()))
+
+        Assert.Empty(messages)
+        Assert.Equal("Addition quiz", MCQuizObj.QuizTitle)
+        Assert.Equal("Which is a colour?", MCQuizObj.Question(1))
+        Assert.Equal("red", MCQuizObj.Answers(1, 1))
+        Assert.Equal(2, MCQuizObj.CorrectAnswer(1))
+    End Sub
+
+    <Fact>
+    Public Sub PrintCopyHoldsTheQuestionsAndAnswersAndLeavesTheQuizAsItWas()
+        Dim keptUnicode As Boolean = UnicodeEnabled
+        UnicodeEnabled = True
+        SaveOption = 50
+        Dim printed As String
+        Try
+            printed = MCQuizObj.makeHTML("")
+        Finally
+            UnicodeEnabled = keptUnicode
+        End Try
+
+        Assert.Contains(" 1. What is 2 + 2?" & vbCrLf & Space(10) & "a) 4" & vbCrLf & Space(10) & "b) 5", printed)
+        Assert.Contains(" 2. Which is a colour?" & vbCrLf & Space(10) & "a) dog" & vbCrLf & Space(10) & "b) red", printed)
+        Assert.Equal("What is 2 + 2?", MCQuizObj.Question(0))
+        Assert.Equal("red", MCQuizObj.Answers(1, 1))
+    End Sub
+
+    <Fact>
+    Public Sub ScormExportStagesThePageTheManifestLaunchesBesideTheWrapper()
+        Dim manifest As String
+        Using reader As New StreamReader(MC_Quiz_Maker_Suite.My.Resources.imsmanifest)
+            manifest = reader.ReadToEnd()
+        End Using
+        Dim launched As String = Text.RegularExpressions.Regex.Match(manifest, "<resource [^>]*href=""([^""]+)""").Groups(1).Value
+        Directory.CreateDirectory(Path.Combine(root, "out"))
+        SCORM = True
+        SaveOption = 1
+
+        Assert.True(MCQuizObj.SaveAsHTML(Path.Combine(root, "out", "addition.zip")))
+
+        ' ProcessScorm zips the FTPUpload folder: the page the manifest launches must be there.
+        Dim staged As String = Path.Combine(root, "My Quizzes", "Resources", "Temp", "FTPUpload")
+        Dim page As String = File.ReadAllText(Path.Combine(staged, launched))
+        Assert.Contains("var SCORM = true;", page)
+        Assert.Contains("SCORM_API_wrapper.js", page)
+        Assert.Contains("Which is a colour?", page)
+        Assert.True(File.Exists(Path.Combine(staged, "Resources", "Images", "correct.gif")))
+    End Sub
+
+End Class
