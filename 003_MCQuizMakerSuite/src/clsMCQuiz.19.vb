@@ -215,6 +215,8 @@ Partial Public Class clsMCQuiz
         Dim fs As New Scripting.FileSystemObject
         Dim images As String = DestFolder & "\Resources\Images\"
         Dim picPath, picExt As String
+        ' A page saved into the projects folder itself finds everything there already.
+        If IO.Path.GetFullPath(DestFolder).TrimEnd("\"c, "/"c) = IO.Path.GetFullPath(UserProjectsFolder).TrimEnd("\"c, "/"c) Then Exit Sub
         If Not fs.FolderExists(DestFolder & "\Resources") Then fs.CreateFolder(DestFolder & "\Resources")
         If Not fs.FolderExists(images) Then fs.CreateFolder(images)
         If Not fs.FolderExists(DestFolder & "\Resources\Sounds") Then fs.CreateFolder(DestFolder & "\Resources\Sounds")

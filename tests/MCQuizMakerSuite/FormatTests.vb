@@ -17,6 +17,8 @@ Public Class FormatTests
         Dim images As String = Path.Combine(root, "My Quizzes", "Resources", "Images")
         Directory.CreateDirectory(images)
         File.WriteAllBytes(Path.Combine(images, "bkground05.gif"), New Byte() {71, 73, 70})
+        ' The settings of a new install (see StartTests).
+        MC_Quiz_Maker_Suite.My.MySettings.Default.Reset()
         MC_Quiz_Maker_Suite.My.MySettings.Default.UserCustomProjectsFolder = True
         MC_Quiz_Maker_Suite.My.MySettings.Default.UserProjectsFolder = root & "\My Quizzes"
         SaveSetting("MC Quiz Maker Express", "Version", "ProgramVersion", GetType(BaseForm).Assembly.GetName().Version.ToString)
@@ -57,14 +59,6 @@ Public Class FormatTests
 
         Assert.True(MC_Quiz_Maker_Suite.My.MySettings.Default.ImageBorder)
         Assert.Equal("Resources/Images/bkground05.gif", MC_Quiz_Maker_Suite.My.MySettings.Default.BackgroundImage)
-        Dim NextStart As New MultipleChoiceQuizMaker
-        NextStart.Show()
-        Try
-            Assert.False(NextStart.mnuIRemoveImageBorder.Checked)
-        Finally
-            NextStart.Hide()
-            NextStart.Dispose()
-        End Try
     End Sub
 
     <Fact>

@@ -56,6 +56,8 @@ Public Class MediaTests
         Settings.LocalHostSet = False
         Settings.BackgroundImage = ""
         Settings.BackgroundColor = "silver"
+        Settings.SoundOne = ""
+        Settings.SoundTwo = ""
         Try
             Directory.Delete(root, True)
         Catch ex As IOException

@@ -20,6 +20,10 @@ Public Class StartTests
         ' start tops it up instead of unpacking the install folder's QuizResources.
         Dim Folder As String = Path.Combine(Path.GetTempPath(), "MCQuizStartTest")
         Directory.CreateDirectory(Folder)
+        ' The settings of a new install: on Mono a settings Save of an earlier test, made before a
+        ' setting was ever read, leaves that setting empty (an empty FloatingMenuEnabled stops the
+        ' main window's Load).
+        MC_Quiz_Maker_Suite.My.MySettings.Default.Reset()
         MC_Quiz_Maker_Suite.My.MySettings.Default.UserCustomProjectsFolder = True
         MC_Quiz_Maker_Suite.My.MySettings.Default.UserProjectsFolder = Folder
         SaveSetting("MC Quiz Maker Express", "Version", "ProgramVersion", GetType(BaseForm).Assembly.GetName().Version.ToString)
