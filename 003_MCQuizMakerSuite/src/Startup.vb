@@ -28,12 +28,6 @@ Friend Module Startup
     ''' UpdateTemplates).
     ''' </summary>
     Public Sub PrepareProgram()
-        ' Every setting is given its own value once before anything saves: Mono's settings store
-        ' writes a setting that still holds its default as empty on My.Settings.Save, and the
-        ' next start would read that empty text instead of the default.
-        For Each Setting As System.Configuration.SettingsProperty In My.Settings.Properties
-            My.Settings(Setting.Name) = My.Settings(Setting.Name)
-        Next
         If My.Settings.UserCustomProjectsFolder And My.Settings.UserProjectsFolder <> "" And My.Settings.UserProjectsFolder <> "NOTSET" Then
             UserProjectsFolder = My.Settings.UserProjectsFolder
         Else
