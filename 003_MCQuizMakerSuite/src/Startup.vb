@@ -58,6 +58,9 @@ Friend Module Startup
         ResourcesManager = New LanguageResources(CommonApplicationFolder & "\Tornenor\language\" & LangChoiceInterface & "\Resource.xml")
         QResourcesManager = New LanguageResources(CommonApplicationFolder & "\Tornenor\language\" & LangChoiceQuiz & "\QResource.xml")
 
+        ' Mono cannot open a page by its file name (Process.Start of a .html file fails), so on
+        ' Linux pages are shown in the desktop's browser through xdg-open.
+        If Environment.OSVersion.Platform = PlatformID.Unix Then DefaultViewer = "xdg-open"
         ShowAutoUpdateReminder = True
         RegisteredUser = MCStartup.IsCorrect(GetSetting("TTQuizMaker", "Version", "Regkey", "xxx")) = "Yes" _
             OrElse MCStartup.ExamineEntries(GetSetting("MC Quiz Maker Global", "Version", "Regkey", "xxx"), "")
