@@ -1,7 +1,7 @@
 ' Stand-in for Windows' Shell32 COM library (Microsoft Shell Controls and Automation), which Mono does not have.
 ' Only what MCQuizMakerSuite calls to build the SCORM package: ShellClass.NameSpace(path).Items and
 ' Folder.CopyHere(items, options). As in the Windows shell, a path that names a .zip file is opened as a
-' folder, and CopyHere into it really zips the items (System.IO.Compression); into a plain folder it copies.
+' folder, and CopyHere of a folder's Items into it really zips them (System.IO.Compression).
 ' The options flags (4 = no progress dialog, 16 = yes to all) only silence the shell's dialogs: there are none.
 Imports System.IO
 Imports System.IO.Compression
@@ -35,18 +35,6 @@ Namespace Global.Shell32
                 Return m_Path
             End Get
         End Property
-
-        Public ReadOnly Property Name() As String
-            Get
-                Return IO.Path.GetFileName(m_Path)
-            End Get
-        End Property
-
-        Public ReadOnly Property IsFolder() As Boolean
-            Get
-                Return Directory.Exists(m_Path)
-            End Get
-        End Property
     End Class
 
     Public Class FolderItems
@@ -62,16 +50,6 @@ Namespace Global.Shell32
                 m_Items.Add(New FolderItem(f))
             Next
         End Sub
-
-        Public ReadOnly Property Count() As Integer
-            Get
-                Return m_Items.Count
-            End Get
-        End Property
-
-        Public Function Item(ByVal index As Integer) As FolderItem
-            Return m_Items(index)
-        End Function
 
         Public Function GetEnumerator() As IEnumerator Implements IEnumerable.GetEnumerator
             Return m_Items.GetEnumerator()
@@ -96,44 +74,15 @@ Namespace Global.Shell32
             Return New FolderItems(m_Path)
         End Function
 
-        ''' <summary>Copies a FolderItems list, a FolderItem or a path into this folder (or .zip file).</summary>
+        ''' <summary>Zips the files and subfolders of a FolderItems list into this folder, a .zip file.</summary>
         Public Sub CopyHere(ByVal vItem As Object, Optional ByVal vOptions As Object = Nothing)
-            Dim sources As New List(Of String)
-            If TypeOf vItem Is FolderItems Then
-                For Each it As FolderItem In CType(vItem, FolderItems)
-                    sources.Add(it.Path)
-                Next
-            ElseIf TypeOf vItem Is FolderItem Then
-                sources.Add(CType(vItem, FolderItem).Path)
-            Else
-                sources.Add(Norm(CStr(vItem)))
-            End If
-
-            If Directory.Exists(m_Path) Then
-                For Each s As String In sources
-                    CopyToFolder(s, System.IO.Path.Combine(m_Path, System.IO.Path.GetFileName(s)))
-                Next
-                Exit Sub
-            End If
-
             Using fs As New FileStream(m_Path, FileMode.Open, FileAccess.ReadWrite)
                 Using zip As New ZipArchive(fs, ZipArchiveMode.Update)
-                    For Each s As String In sources
-                        AddToZip(zip, s, System.IO.Path.GetFileName(s))
+                    For Each it As FolderItem In CType(vItem, FolderItems)
+                        AddToZip(zip, it.Path, System.IO.Path.GetFileName(it.Path))
                     Next
                 End Using
             End Using
-        End Sub
-
-        Private Shared Sub CopyToFolder(ByVal src As String, ByVal dst As String)
-            If Directory.Exists(src) Then
-                Directory.CreateDirectory(dst)
-                For Each e As String In Directory.GetFileSystemEntries(src)
-                    CopyToFolder(e, System.IO.Path.Combine(dst, System.IO.Path.GetFileName(e)))
-                Next
-            Else
-                File.Copy(src, dst, True)
-            End If
         End Sub
 
         Private Shared Sub AddToZip(ByVal zip As ZipArchive, ByVal src As String, ByVal entryName As String)

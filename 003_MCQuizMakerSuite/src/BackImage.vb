@@ -18,7 +18,7 @@ Public Class BackImage
 
     Private Sub BackImage_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim Place As Point = My.Settings.BackImageLocation
-        If Place.X >= 0 And Place.Y >= 0 And Place.X < Screen.PrimaryScreen.Bounds.Width And Place.Y < Screen.PrimaryScreen.Bounds.Height Then
+        If Screen.PrimaryScreen.Bounds.Contains(Place) Then
             Me.StartPosition = FormStartPosition.Manual
             Me.Location = Place
         End If
@@ -34,7 +34,7 @@ Public Class BackImage
             Names.Sort(StringComparer.OrdinalIgnoreCase)
             ListBox1.Items.AddRange(Names.ToArray())
         End If
-        SelectImage(Path.GetFileName(If(MCQuizObj.BackgroundImage, "").Replace("\"c, "/"c).Replace("/"c, Path.DirectorySeparatorChar)))
+        SelectImage(Path.GetFileName(If(MCQuizObj.BackgroundImage, "").Replace("\"c, "/"c)))
     End Sub
 
     ''' <summary>Selects Name in the list, adding it when it is not there; "" selects no image.</summary>

@@ -70,13 +70,7 @@ Public MustInherit Class BaseForm
                 Dim page As String = TempHTMLFile
                 If CurrentQuizObject IsNot Nothing AndAlso CurrentQuizObject.SavedFileToLocation <> "" Then page = CurrentQuizObject.SavedFileToLocation
                 If page = "" Then page = UserTempFolder & "\temp.html"
-                page = page.Replace("\"c, Path.DirectorySeparatorChar)
-                Dim browser As Process
-                If DefaultViewer <> "" Then
-                    browser = Process.Start(DefaultViewer, """" & page & """")
-                Else
-                    browser = Process.Start(page)
-                End If
+                Dim browser As Process = ShowPage(page)
                 If browser IsNot Nothing Then browser.WaitForExit()
             Catch ex As Exception
                 MsgBox("The quiz could not be shown in your Internet browser." & vbCrLf & ex.Message, MsgBoxStyle.Exclamation, "Multiple Choice Quiz Maker")

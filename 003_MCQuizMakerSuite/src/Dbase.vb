@@ -1,6 +1,5 @@
 Option Explicit On
 
-Imports System.IO
 ''' <summary>
 ''' Chooses the questions of the open quiz to put into the question bank. The questions come from
 ''' tempques.txt in the projects folder, written by mnuIPutQuestions as " 1|;text*|* 2|;text*|*".
@@ -15,26 +14,13 @@ Public Class Dbase
         CheckedListBox1.Items.Clear()
         Try
             Dim entry As String
-            For Each entry In ReadQuestionList(File.ReadAllText(UserProjectsFolder & "\tempques.txt"))
+            For Each entry In QuestionFinder.ReadQuestionList(UserProjectsFolder & "\tempques.txt")
                 CheckedListBox1.Items.Add(entry, True)
             Next
         Catch ex As Exception
             CatchIt(ex)
         End Try
     End Sub
-
-    ''' <summary>
-    ''' The question texts of a question list in the tempques.txt form, in their order.
-    ''' </summary>
-    Public Shared Function ReadQuestionList(ByVal List As String) As String()
-        Dim Questions As New System.Collections.Generic.List(Of String)
-        Dim entry As String
-        For Each entry In Split(List, "*|*")
-            Dim mark As Integer = entry.IndexOf("|;")
-            If mark >= 0 Then Questions.Add(entry.Substring(mark + 2).Trim)
-        Next
-        Return Questions.ToArray()
-    End Function
 
     Private Sub btnSelectAll_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSelectAll.Click
         Dim i As Integer

@@ -59,30 +59,11 @@ Partial Public Class FrmAnsProperties
     End Sub
 
     ''' <summary>
-    ''' Lets the user pick a picture file, copies it into the project's Resources\Images folder
-    ''' under its lower-case name (the name GetPictureName expects) and returns that name, or ""
-    ''' when nothing was picked.
-    ''' </summary>
-    Private Function CopyImageToProject() As String
-        Dim Dlg As New OpenFileDialog
-        Dlg.Filter = "Image Files(*.gif;*.jpg;*.jpeg;*.png;*.bmp)|*.gif;*.jpg;*.jpeg;*.png;*.bmp|All files(*.*)|*.*"
-        If Dlg.ShowDialog(Me) <> DialogResult.OK Then Return ""
-        Dim ImageName As String = LCase(IO.Path.GetFileName(Dlg.FileName))
-        Dim ImageFolder As String = IO.Path.Combine(UserProjectsFolder, "Resources", "Images")
-        IO.Directory.CreateDirectory(ImageFolder)
-        Dim Target As String = IO.Path.Combine(ImageFolder, ImageName)
-        If IO.Path.GetFullPath(Dlg.FileName) <> IO.Path.GetFullPath(Target) Then
-            My.Computer.FileSystem.CopyFile(Dlg.FileName, Target, True)
-        End If
-        Return ImageName
-    End Function
-
-    ''' <summary>
     ''' Picks the picture of the selected answer and shows it at its own size. PictureSaveRoutine
     ''' writes it into AnsTips (Save, another answer, another tab or closing).
     ''' </summary>
     Private Sub GetImage()
-        Dim ImageName As String = CopyImageToProject()
+        Dim ImageName As String = CopyImageToProject(Me)
         If ImageName = "" Then Exit Sub
         SelectedPictureName = ImageName
         SelectedImageName = ImageName
@@ -98,7 +79,7 @@ Partial Public Class FrmAnsProperties
     ''' PictureTipSaveRoutine writes it into AnsTips.
     ''' </summary>
     Private Sub GetTipImage()
-        Dim ImageName As String = CopyImageToProject()
+        Dim ImageName As String = CopyImageToProject(Me)
         If ImageName = "" Then Exit Sub
         SelectedTipPictureName = ImageName
         SelectedTipImageName = ImageName

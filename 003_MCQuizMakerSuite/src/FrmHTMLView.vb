@@ -1,5 +1,3 @@
-Imports System.IO
-
 ''' <summary>
 ''' The program's own browser window: it shows the quiz page written last (the file the save
 ''' reported, else temp.html in the projects folder) through the web-browser control.
@@ -9,10 +7,7 @@ Public Class FrmHTMLView
     Private Sub FrmHTMLView_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Me.Size = My.Settings.FrmHTMLViewSize
         Me.Location = My.Settings.FmrHTMLViewLocation
-        Dim Page As String = ""
-        If CurrentQuizObject IsNot Nothing Then Page = CurrentQuizObject.SavedFileToLocation
-        If Page = "" Then Page = TempHTMLFile
-        If Page = "" OrElse Not File.Exists(Page) Then Page = UserProjectsFolder & "\temp.html"
+        Dim Page As String = LastSavedPage()
         Me.Text = Me.Text & " - " & Page
         AxWebBrowser1.Navigate(Page)
     End Sub

@@ -83,21 +83,12 @@ Partial Public Class FrmQuestProperties
     End Sub
 
     ''' <summary>
-    ''' Lets the user pick the explanation picture, copies it into the project's Resources\Images
-    ''' folder under its lower-case name and shows it at its own size. PictureSaveRoutine writes it
-    ''' into QuestionExplanation.
+    ''' Lets the user pick the explanation picture (copied into the project's Resources\Images
+    ''' folder) and shows it at its own size. PictureSaveRoutine writes it into QuestionExplanation.
     ''' </summary>
     Private Sub GetImage()
-        Dim Dlg As New OpenFileDialog
-        Dlg.Filter = "Image Files(*.gif;*.jpg;*.jpeg;*.png;*.bmp)|*.gif;*.jpg;*.jpeg;*.png;*.bmp|All files(*.*)|*.*"
-        If Dlg.ShowDialog(Me) <> DialogResult.OK Then Exit Sub
-        Dim ImageName As String = LCase(IO.Path.GetFileName(Dlg.FileName))
-        Dim ImageFolder As String = IO.Path.Combine(UserProjectsFolder, "Resources", "Images")
-        IO.Directory.CreateDirectory(ImageFolder)
-        Dim Target As String = IO.Path.Combine(ImageFolder, ImageName)
-        If IO.Path.GetFullPath(Dlg.FileName) <> IO.Path.GetFullPath(Target) Then
-            My.Computer.FileSystem.CopyFile(Dlg.FileName, Target, True)
-        End If
+        Dim ImageName As String = CopyImageToProject(Me)
+        If ImageName = "" Then Exit Sub
         SelectedPictureName = ImageName
         SelectedImageName = ImageName
         PictureSizeMarker = False

@@ -11,7 +11,7 @@ Public Class FrmSound
 
     Private Sub FrmSound_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim Place As Point = My.Settings.frmSoundLocation
-        If Place.X >= 0 And Place.Y >= 0 And Place.X < Screen.PrimaryScreen.Bounds.Width And Place.Y < Screen.PrimaryScreen.Bounds.Height Then
+        If Screen.PrimaryScreen.Bounds.Contains(Place) Then
             Me.StartPosition = FormStartPosition.Manual
             Me.Location = Place
         End If

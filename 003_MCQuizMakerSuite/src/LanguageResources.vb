@@ -9,14 +9,12 @@ Imports System.Data
 Public Class LanguageResources
 
     Private ReadOnly m_Texts As New Dictionary(Of String, String)(StringComparer.Ordinal)
-    Private ReadOnly m_FileName As String
 
     ''' <summary>
     ''' Reads the language file at xmlPath. A missing or unreadable file leaves the table empty, so
     ''' every GetString returns Nothing and the callers keep their own default texts.
     ''' </summary>
     Public Sub New(ByVal xmlPath As String)
-        m_FileName = xmlPath
         If xmlPath = "" OrElse Not IO.File.Exists(xmlPath) Then Exit Sub
         Dim ds As New DataSet()
         Try
@@ -34,13 +32,6 @@ Public Class LanguageResources
             m_Texts(CStr(row("name"))) = If(row.IsNull("value"), "", CStr(row("value")))
         Next
     End Sub
-
-    ''' <summary>The language file this table was read from.</summary>
-    Public ReadOnly Property FileName() As String
-        Get
-            Return m_FileName
-        End Get
-    End Property
 
     ''' <summary>The text stored under key, or Nothing when the file has no such entry.</summary>
     Public Function GetString(ByVal key As String) As String

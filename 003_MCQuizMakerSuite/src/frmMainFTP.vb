@@ -7,7 +7,7 @@ Public Class frmMainFTP
 
     Private Sub frmMainFTP_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim Place As Point = My.Settings.frmMainFTPLocation
-        If Place.X >= 0 And Place.Y >= 0 And Place.X < Screen.PrimaryScreen.Bounds.Width And Place.Y < Screen.PrimaryScreen.Bounds.Height Then
+        If Screen.PrimaryScreen.Bounds.Contains(Place) Then
             Me.StartPosition = FormStartPosition.Manual
             Me.Location = Place
         End If

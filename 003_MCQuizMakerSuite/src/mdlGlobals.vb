@@ -214,23 +214,34 @@ Public Module mdlGlobals
     End Function
 
     ''' <summary>
-    ''' Shows the page of the quiz just saved: the file the save reported through
-    ''' SavedFileToLocation, else temp.html in the projects folder, in DefaultViewer when one is set,
-    ''' otherwise in the program the system opens .html files with.
+    ''' The page of the quiz written last: the file the save reported through SavedFileToLocation,
+    ''' else TempHTMLFile, else (when that file is not there) temp.html in the projects folder.
     ''' </summary>
-    Public Sub GetMeAfterSave()
+    Public Function LastSavedPage() As String
         Dim page As String = ""
         If CurrentQuizObject IsNot Nothing Then page = CurrentQuizObject.SavedFileToLocation
         If page = "" Then page = TempHTMLFile
         If page = "" OrElse Not File.Exists(page) Then page = UserProjectsFolder & "\temp.html"
+        Return page
+    End Function
+
+    ''' <summary>
+    ''' Opens a page in DefaultViewer when one is set, otherwise in the program the system opens
+    ''' .html files with. Returns the process started (Nothing when the system handed the page to a
+    ''' running one).
+    ''' </summary>
+    Public Function ShowPage(ByVal page As String) As Process
+        page = page.Replace("\"c, Path.DirectorySeparatorChar)
+        If DefaultViewer <> "" Then Return Process.Start(DefaultViewer, """" & page & """")
+        Return Process.Start(page)
+    End Function
+
+    ''' <summary>Shows the page of the quiz just saved (LastSavedPage) through ShowPage.</summary>
+    Public Sub GetMeAfterSave()
+        Dim page As String = LastSavedPage()
         If Not File.Exists(page) Then Exit Sub
-        If Path.DirectorySeparatorChar = "/"c Then page = page.Replace("\"c, "/"c)
         Try
-            If DefaultViewer <> "" Then
-                Process.Start(DefaultViewer, """" & page & """")
-            Else
-                Process.Start(page)
-            End If
+            ShowPage(page)
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Exclamation, "MC Quiz Maker")
         End Try
@@ -317,6 +328,25 @@ Public Module mdlGlobals
         End Select
 
         Return "<IMG SRC='Resources/Images/" & pic & "' HEIGHT=" & Trim(Str(h)) & " WIDTH= " & Trim(Str(w)) & " BORDER=0 ALIGN=MIDDLE alt='' >"
+    End Function
+
+    ''' <summary>
+    ''' Lets the user pick a picture file, copies it into the projects folder's Resources\Images
+    ''' under its lower-case name (the name the property dialogs store) and returns that name, or ""
+    ''' when nothing was picked.
+    ''' </summary>
+    Public Function CopyImageToProject(ByVal Owner As IWin32Window) As String
+        Dim Dlg As New OpenFileDialog
+        Dlg.Filter = "Image Files(*.gif;*.jpg;*.jpeg;*.png;*.bmp)|*.gif;*.jpg;*.jpeg;*.png;*.bmp|All files(*.*)|*.*"
+        If Dlg.ShowDialog(Owner) <> DialogResult.OK Then Return ""
+        Dim ImageName As String = LCase(Path.GetFileName(Dlg.FileName))
+        Dim ImageFolder As String = Path.Combine(UserProjectsFolder, "Resources", "Images")
+        Directory.CreateDirectory(ImageFolder)
+        Dim Target As String = Path.Combine(ImageFolder, ImageName)
+        If Path.GetFullPath(Dlg.FileName) <> Path.GetFullPath(Target) Then
+            My.Computer.FileSystem.CopyFile(Dlg.FileName, Target, True)
+        End If
+        Return ImageName
     End Function
 
     ''' <summary>The full path of a picture in the projects folder's Resources\Images.</summary>

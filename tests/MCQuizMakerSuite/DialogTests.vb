@@ -13,13 +13,6 @@ Public Class DialogTests
 
     Private Const Flags As BindingFlags = BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public
 
-    ''' <summary>A private field or a Friend control (a WithEvents property) of a form.</summary>
-    Private Shared Function Member(ByVal Form As Object, ByVal Name As String) As Object
-        Dim Prop As PropertyInfo = Form.GetType().GetProperty(Name, Flags)
-        If Prop IsNot Nothing Then Return Prop.GetValue(Form, Nothing)
-        Return Form.GetType().GetField(Name, Flags).GetValue(Form)
-    End Function
-
     Private Shared Sub SetField(ByVal Form As Object, ByVal Name As String, ByVal Value As Object)
         Form.GetType().GetField(Name, Flags).SetValue(Form, Value)
     End Sub
@@ -30,17 +23,9 @@ Public Class DialogTests
 
     ''' <summary>A quiz of the given questions, each with answers a, b, c (a correct).</summary>
     Private Shared Function NewQuiz(ByVal ParamArray Questions() As String) As clsMCQuiz
-        MCQuizObj = New clsMCQuiz
-        Dim Question As String
-        For Each Question In Questions
-            MCQuizObj.Add(Question, New String() {Question & "a", Question & "b", Question & "c"}, 1, New clsMCQuiz.structPicture)
-        Next
-        ReDim AnsTips(7, Questions.Length - 1)
-        ReDim QuestionExplanation(Questions.Length - 1)
-        ReDim MultiAnswers(Questions.Length - 1)
         PresQuestNumber = 0
         UserProjectsFolder = Path.GetTempPath()
-        Return MCQuizObj
+        Return QuizSetup.NewQuiz("", Questions.Select(Function(q) New String() {q, "1", q & "a", q & "b", q & "c"}).ToArray())
     End Function
 
     <Fact>

@@ -11,6 +11,7 @@ Public Class EBookCollectionTests
 
     Private ReadOnly root As String = Path.Combine(Path.GetTempPath(), "ebook_" & Guid.NewGuid().ToString("N"))
     Private ReadOnly book As String = Path.Combine(root, "Resources", "MyEBook")
+    Private ReadOnly dialogs As New DialogWatch
 
     Public Sub New()
         UserProjectsFolder = root
@@ -27,41 +28,16 @@ Public Class EBookCollectionTests
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
-        Try
-            Directory.Delete(root, True)
-        Catch ex As IOException
-        End Try
+        CleanUp(root, dialogs)
     End Sub
-
-    ''' <summary>Runs Action and closes the first dialog it opens; returns that dialog's type name.</summary>
-    Private Shared Function DialogOpenedBy(ByVal Action As Action) As String
-        Dim Seen As String = ""
-        Dim Watch As New Timer With {.Interval = 200}
-        AddHandler Watch.Tick, Sub()
-                                   For Each Dialog As Form In Application.OpenForms
-                                       If Dialog.Modal Then
-                                           Seen = Dialog.GetType().Name
-                                           Watch.Stop()
-                                           Dialog.Close()
-                                           Exit For
-                                       End If
-                                   Next
-                               End Sub
-        Watch.Start()
-        Action()
-        Watch.Stop()
-        Watch.Dispose()
-        Return Seen
-    End Function
 
     <Fact>
     Public Sub ViewingTheCollectionOpensTheCollectionDialog()
         Dim Main As New MultipleChoiceQuizMaker
-        Try
-            Assert.Equal("EBooker", DialogOpenedBy(Sub() Main.mnuIViewEBokk.PerformClick()))
-        Finally
-            Main.Dispose()
-        End Try
+        Main.mnuIViewEBokk.PerformClick()
+        Main.Dispose()
+        Assert.Equal(New String() {"EBooker"}, dialogs.Seen)
+        dialogs.Seen.Clear()
     End Sub
 
     <Fact>

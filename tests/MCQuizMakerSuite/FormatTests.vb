@@ -10,41 +10,27 @@ Public Class FormatTests
     Implements IDisposable
 
     Private ReadOnly root As String = Path.Combine(Path.GetTempPath(), "format_" & Guid.NewGuid().ToString("N"))
+    Private ReadOnly dialogs As New DialogWatch
 
     Public Sub New()
-        ' The start as Sub Main runs it, in an own projects folder that is there already and at
-        ' this program version (so the install folder's QuizResources are not needed).
+        ' The start as Sub Main runs it, in an own projects folder that holds a background picture.
         Dim images As String = Path.Combine(root, "My Quizzes", "Resources", "Images")
         Directory.CreateDirectory(images)
         File.WriteAllBytes(Path.Combine(images, "bkground05.gif"), New Byte() {71, 73, 70})
-        ' The settings of a new install (see StartTests).
-        MC_Quiz_Maker_Suite.My.MySettings.Default.Reset()
-        MC_Quiz_Maker_Suite.My.MySettings.Default.UserCustomProjectsFolder = True
-        MC_Quiz_Maker_Suite.My.MySettings.Default.UserProjectsFolder = root & "\My Quizzes"
-        SaveSetting("MC Quiz Maker Express", "Version", "ProgramVersion", GetType(BaseForm).Assembly.GetName().Version.ToString)
-        Startup.PrepareProgram()
+        StartInstall(root & "\My Quizzes")
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
-        With MC_Quiz_Maker_Suite.My.MySettings.Default
-            .UserCustomProjectsFolder = False
-            .UserProjectsFolder = ""
-            .BackgroundImage = ""
-            .ImageBorder = False
-            .Save()
-        End With
-        Try
-            Directory.Delete(root, True)
-        Catch ex As IOException
-        End Try
+        ForgetInstall()
+        CleanUp(root, dialogs)
     End Sub
 
     <Fact>
     Public Sub BackgroundImageAndImageBorderAreKeptForTheNextStart()
         ' The background picture chosen in an earlier session (BackImage stores it relative to
         ' the projects folder, as the quiz pages use it).
-        MC_Quiz_Maker_Suite.My.MySettings.Default.BackgroundImage = "Resources/Images/bkground05.gif"
-        MC_Quiz_Maker_Suite.My.MySettings.Default.ImageBorder = False
+        Settings.BackgroundImage = "Resources/Images/bkground05.gif"
+        Settings.ImageBorder = False
         Dim Main As New MultipleChoiceQuizMaker
         Main.Show()
         Assert.Equal("Resources/Images/bkground05.gif", MCQuizObj.BackgroundImage)
@@ -57,8 +43,8 @@ Public Class FormatTests
         Main.Close()
         MC_Quiz_Maker_Suite.My.MyProject.Forms.MCStartup.Hide()
 
-        Assert.True(MC_Quiz_Maker_Suite.My.MySettings.Default.ImageBorder)
-        Assert.Equal("Resources/Images/bkground05.gif", MC_Quiz_Maker_Suite.My.MySettings.Default.BackgroundImage)
+        Assert.True(Settings.ImageBorder)
+        Assert.Equal("Resources/Images/bkground05.gif", Settings.BackgroundImage)
     End Sub
 
     <Fact>

@@ -16,19 +16,15 @@ Public Class HtmlEditorTests
 
     Private Const Flags As BindingFlags = BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public
     Private ReadOnly Folder As String = Path.Combine(Path.GetTempPath(), "htmleditor_" & Guid.NewGuid().ToString("N"))
+    Private ReadOnly dialogs As New DialogWatch
 
     Public Sub New()
         Directory.CreateDirectory(Folder)
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
-        Directory.Delete(Folder, True)
+        CleanUp(Folder, dialogs)
     End Sub
-
-    ''' <summary>A Friend control of a form (a WithEvents property).</summary>
-    Private Shared Function Member(ByVal Form As Object, ByVal Name As String) As Object
-        Return Form.GetType().GetProperty(Name, Flags).GetValue(Form, Nothing)
-    End Function
 
     ''' <summary>Raises Click as a mouse click on the control would; its Handles clauses answer.</summary>
     Private Shared Sub ClickOn(ByVal Target As Control)

@@ -17,7 +17,8 @@ Public Class ImportTests
 
     <Fact>
     Public Sub TextFileQuestionsAndAnswersAreRecognised()
-        Dim found = ReadFile("import_test.txt", "What is 2 + 2?" & vbCrLf & "3" & vbCrLf & " 4+ " & vbCrLf & vbCrLf & _
+        ' A single line has no answers, so it is no question.
+        Dim found = ReadFile("import_test.txt", "Just a title" & vbCrLf & vbCrLf & "What is 2 + 2?" & vbCrLf & "3" & vbCrLf & " 4+ " & vbCrLf & vbCrLf & _
             "Capital of France?" & vbCrLf & "Paris" & vbCrLf & "Rome" & vbCrLf & vbCrLf & _
             "Count" & vbLf & "1" & vbLf & "2" & vbLf & "3" & vbLf & "4" & vbLf & "5" & vbLf & "6" & vbLf & "7" & vbLf & "8+" & vbLf)
         Assert.Equal(3, found.Count)
@@ -42,13 +43,6 @@ Public Class ImportTests
         Assert.Equal(2, found(0).CorrectAnswer)
         Assert.Equal("Capital of France?", found(1).Question)
         Assert.Equal(New String() {"Paris"}, found(1).Answers.ToArray())
-    End Sub
-
-    <Fact>
-    Public Sub FileWithoutQuestionsGivesNone()
-        ' Single lines have no answers, so nothing here is a question.
-        Assert.Empty(ReadFile("import_none.txt", "Just a title" & vbCrLf & vbCrLf & "Another line" & vbCrLf))
-        Assert.Empty(ReadFile("import_empty.txt", ""))
     End Sub
 
     <Fact>

@@ -3,72 +3,24 @@ Imports MC_Quiz_Maker_Suite
 
 ''' <summary>
 ''' The media and format dialogs and what they hand to the quiz: a media file inserted through a
-''' viewer (MediaForm) and FindExecutable's answer before it, the sounds of FrmSound, the
-''' background of BackImage and the question marker of QuestionMarker, each seen in the exported
-''' quiz page or the files beside it.
+''' viewer (MediaForm), the sounds of FrmSound, the background of BackImage and the question
+''' marker of QuestionMarker, each seen in the exported quiz page or the files beside it.
 ''' </summary>
 Public Class MediaTests
     Implements IDisposable
 
     Private ReadOnly root As String = Path.Combine(Path.GetTempPath(), "media_" & Guid.NewGuid().ToString("N"))
-    Private ReadOnly images As String
+    Private ReadOnly dialogs As New DialogWatch
+    Private ReadOnly images As String = Path.Combine(root, "My Quizzes", "Resources", "Images")
 
     Public Sub New()
-        UserProjectsFolder = Path.Combine(root, "projects")
-        UserTempFolder = Path.Combine(root, "temp")
-        images = Path.Combine(UserProjectsFolder, "Resources", "Images")
-        Directory.CreateDirectory(images)
-        Directory.CreateDirectory(Path.Combine(UserProjectsFolder, "Resources", "Sounds"))
-        Directory.CreateDirectory(Path.Combine(UserProjectsFolder, "Templates"))
-        For Each name As String In New String() {"arrow1.gif", "correct.gif", "incorrect.gif", "f.gif", "missing.gif", "info.gif", "bkground3.gif"}
-            File.WriteAllBytes(Path.Combine(images, name), New Byte() {71, 73, 70, 56, 57, 97})
-        Next
-        For Each name As String In New String() {"tt.wav", "cuckoo.wav", "gong.wav"}
-            File.WriteAllBytes(Path.Combine(UserProjectsFolder, "Resources", "Sounds", name), New Byte() {82, 73, 70, 70})
-        Next
-        ResourcesManager = New LanguageResources(Path.Combine(root, "none.xml"))
-        QResourcesManager = New LanguageResources(Path.Combine(root, "none.xml"))
-        RegisteredUser = False
-        Settings.EmailWarningHide = "True"
-        Settings.BackgroundImage = ""
-        Settings.BackgroundColor = "silver"
-        Settings.LocalHostSet = False
-        CGIMailerSet = False
-        DataBaseSaveOption = False
-        SCORM = False
-        SaveOption = 0
-        m_ProgramType = PROGRAM_TYPE.ProgramQuiz
-        MCQuizObj = New clsMCQuiz
-        CurrentQuizObject = MCQuizObj
-        MCQuizObj.QuizTitle = "Media"
-        MCQuizObj.Add("Which animal?", New String() {"cat", "dog"}, 1, New clsMCQuiz.structPicture)
-        MCQuizObj.SyncArrays(0)
-        ReDim AnsTips(7, 0)
-        ReDim QuestionExplanation(0)
-        ReDim MultiAnswers(0)
+        PrepareProjects(root, "bkground3.gif", "cuckoo.wav", "gong.wav")
+        NewQuiz("Media", New String() {"Which animal?", "1", "cat", "dog"})
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
-        ' What the dialogs switched on is switched off again for the tests that follow.
-        CGIMailerSet = False
-        DataBaseSaveOption = False
-        SaveOption = 0
-        Settings.LocalHostSet = False
-        Settings.BackgroundImage = ""
-        Settings.BackgroundColor = "silver"
-        Settings.SoundOne = ""
-        Settings.SoundTwo = ""
-        Try
-            Directory.Delete(root, True)
-        Catch ex As IOException
-        End Try
+        CleanUp(root, dialogs)
     End Sub
-
-    Private Shared ReadOnly Property Settings As MC_Quiz_Maker_Suite.My.MySettings
-        Get
-            Return MC_Quiz_Maker_Suite.My.MySettings.Default
-        End Get
-    End Property
 
     ''' <summary>The HTML export into root\out: the page's text.</summary>
     Private Function ExportedPage() As String
@@ -104,21 +56,6 @@ Public Class MediaTests
         Assert.Contains("clip.wmv',200,200)>Media #1 show - hide</BUTTON>", page)
         Assert.True(File.Exists(Path.Combine(root, "out", "Resources", "Images", "clip.wmv")))
         viewer.Dispose()
-    End Sub
-
-    <Fact>
-    Public Sub FindExecutableAnswersForMediaFilesOnly()
-        Dim result As String = "unchanged"
-        Assert.Equal(2L, FindExecutable(Path.Combine(root, "absent.mov"), Nothing, result))
-        Assert.Equal("", result)
-
-        File.WriteAllText(Path.Combine(root, "notes.txt"), "x")
-        Assert.Equal(31L, FindExecutable("notes.txt", root, result))
-
-        File.WriteAllText(Path.Combine(root, "movie.MOV"), "x")
-        Assert.True(FindExecutable("movie.MOV", root, result) > 32)
-        Assert.NotEqual("", result)
-        Assert.DoesNotContain("wmplayer", result)
     End Sub
 
     <Fact>

@@ -13,43 +13,15 @@ Public Class OutputTests
     Private ReadOnly messages As New List(Of String)
 
     Public Sub New()
-        ' The projects folder as the program names it: Personal & "\My Quizzes".
-        UserProjectsFolder = root & "\My Quizzes"
-        UserTempFolder = UserProjectsFolder & "\Resources\Temp"
-        Directory.CreateDirectory(Path.Combine(root, "My Quizzes", "Resources", "Images"))
-        Directory.CreateDirectory(Path.Combine(root, "My Quizzes", "Resources", "Sounds"))
-        For Each name As String In New String() {"arrow1.gif", "correct.gif", "incorrect.gif", "f.gif", "missing.gif", "info.gif"}
-            File.WriteAllBytes(Path.Combine(root, "My Quizzes", "Resources", "Images", name), New Byte() {71, 73, 70, 56, 57, 97})
-        Next
-        File.WriteAllBytes(Path.Combine(root, "My Quizzes", "Resources", "Sounds", "tt.wav"), New Byte() {82, 73, 70, 70})
-        ResourcesManager = New LanguageResources(Path.Combine(root, "none.xml"))
-        QResourcesManager = New LanguageResources(Path.Combine(root, "none.xml"))
-        RegisteredUser = False
-        MC_Quiz_Maker_Suite.My.MySettings.Default.EmailWarningHide = "True"
-        SCORM = False
-        SaveOption = 0
-        m_ProgramType = PROGRAM_TYPE.ProgramQuiz
-        MCQuizObj = New clsMCQuiz
-        CurrentQuizObject = MCQuizObj
-        MCQuizObj.QuizTitle = "Addition quiz"
-        MCQuizObj.Add("What is 2 + 2?", New String() {"4", "5"}, 1, New clsMCQuiz.structPicture)
-        MCQuizObj.Add("Which is a colour?", New String() {"dog", "red"}, 2, New clsMCQuiz.structPicture)
-        MCQuizObj.SyncArrays(1)
+        PrepareProjects(root)
+        NewQuiz("Addition quiz", New String() {"What is 2 + 2?", "1", "4", "5"}, New String() {"Which is a colour?", "2", "dog", "red"})
         ' Questions without a picture, as the main window stores them.
         MCQuizObj.Image(0) = New clsMCQuiz.structPicture With {.Path = "none"}
         MCQuizObj.Image(1) = MCQuizObj.Image(0)
-        ReDim AnsTips(7, 1)
-        ReDim QuestionExplanation(1)
-        ReDim MultiAnswers(1)
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
-        SCORM = False
-        SaveOption = 0
-        Try
-            Directory.Delete(root, True)
-        Catch ex As IOException
-        End Try
+        CleanUp(root)
     End Sub
 
     ''' <summary>
@@ -72,8 +44,14 @@ Public Class OutputTests
                                 pending.Enqueue(k)
                             Next
                         End While
-                        all.OfType(Of ComboBox)().First(Function(c) c.GetType() Is GetType(ComboBox) AndAlso c.DropDownStyle = ComboBoxStyle.DropDown).Text = FilePath
-                        all.OfType(Of Button)().First(Function(b) b.Text.Replace("&", "") = "Save" Or b.Text.Replace("&", "") = "Open").PerformClick()
+                        ' A file dialog this cannot work is noted and closed: a throw here would hang the run.
+                        Try
+                            all.OfType(Of ComboBox)().First(Function(c) c.GetType() Is GetType(ComboBox) AndAlso c.DropDownStyle = ComboBoxStyle.DropDown).Text = FilePath
+                            all.OfType(Of Button)().First(Function(b) b.Text.Replace("&", "") = "Save" Or b.Text.Replace("&", "") = "Open").PerformClick()
+                        Catch ex As InvalidOperationException
+                            messages.Add("file dialog: " & ex.Message)
+                            f.Close()
+                        End Try
                     ElseIf TypeOf f Is MessageFormOK Then
                         messages.Add(CType(f, MessageFormOK).Label1.Text)
                         CType(f, MessageFormOK).btnOK.PerformClick()

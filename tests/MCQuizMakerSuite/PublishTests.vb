@@ -14,58 +14,18 @@ Public Class PublishTests
     Implements IDisposable
 
     Private ReadOnly root As String = Path.Combine(Path.GetTempPath(), "publish_" & Guid.NewGuid().ToString("N"))
+    Private ReadOnly dialogs As New DialogWatch
     Private server As Process
 
     Public Sub New()
-        UserProjectsFolder = Path.Combine(root, "projects")
-        UserTempFolder = Path.Combine(root, "temp")
-        Directory.CreateDirectory(Path.Combine(UserProjectsFolder, "Resources", "Images"))
-        Directory.CreateDirectory(Path.Combine(UserProjectsFolder, "Resources", "Sounds"))
-        Directory.CreateDirectory(Path.Combine(UserProjectsFolder, "Templates"))
-        For Each name As String In New String() {"arrow1.gif", "correct.gif", "incorrect.gif", "f.gif", "missing.gif", "info.gif"}
-            File.WriteAllBytes(Path.Combine(UserProjectsFolder, "Resources", "Images", name), New Byte() {71, 73, 70, 56, 57, 97})
-        Next
-        File.WriteAllBytes(Path.Combine(UserProjectsFolder, "Resources", "Sounds", "tt.wav"), New Byte() {82, 73, 70, 70})
-        ResourcesManager = New LanguageResources(Path.Combine(root, "none.xml"))
-        QResourcesManager = New LanguageResources(Path.Combine(root, "none.xml"))
-        RegisteredUser = False
-        My_Settings.EmailWarningHide = "True"
-        My_Settings.LocalHostSet = False
-        CGIMailerSet = False
-        DataBaseSaveOption = False
-        SCORM = False
-        SaveOption = 0
-        m_ProgramType = PROGRAM_TYPE.ProgramQuiz
-        MCQuizObj = New clsMCQuiz
-        CurrentQuizObject = MCQuizObj
-        MCQuizObj.QuizTitle = "Published"
-        MCQuizObj.Add("Two plus two?", New String() {"three", "four"}, 2, New clsMCQuiz.structPicture)
-        MCQuizObj.SyncArrays(0)
-        ReDim AnsTips(7, 0)
-        ReDim QuestionExplanation(0)
-        ReDim MultiAnswers(0)
+        PrepareProjects(root)
+        NewQuiz("Published", New String() {"Two plus two?", "2", "three", "four"})
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
-        ' What the dialogs switched on is switched off again for the tests that follow.
-        CGIMailerSet = False
-        DataBaseSaveOption = False
-        SaveOption = 0
-        My_Settings.LocalHostSet = False
-        My_Settings.BackgroundImage = ""
-        My_Settings.BackgroundColor = "silver"
         If server IsNot Nothing AndAlso Not server.HasExited Then server.Kill()
-        Try
-            Directory.Delete(root, True)
-        Catch ex As IOException
-        End Try
+        CleanUp(root, dialogs)
     End Sub
-
-    Private Shared ReadOnly Property My_Settings As MC_Quiz_Maker_Suite.My.MySettings
-        Get
-            Return MC_Quiz_Maker_Suite.My.MySettings.Default
-        End Get
-    End Property
 
     ''' <summary>An FTP server on this machine serving Folder to the user quizzer (password secret); the settings point at it.</summary>
     Private Sub StartFtpServer(ByVal Folder As String)
@@ -91,12 +51,12 @@ Public Class PublishTests
                 Threading.Thread.Sleep(100)
             End Try
         Next
-        My_Settings.FtpSetting = "127.0.0.1"
-        My_Settings.FtpPort = CStr(port)
-        My_Settings.FtpUser = "quizzer"
-        My_Settings.FtpPassword = "secret"
-        My_Settings.FtpRemoteDir = "/"
-        My_Settings.ftpPassiveConnection = "1"
+        Settings.FtpSetting = "127.0.0.1"
+        Settings.FtpPort = CStr(port)
+        Settings.FtpUser = "quizzer"
+        Settings.FtpPassword = "secret"
+        Settings.FtpRemoteDir = "/"
+        Settings.ftpPassiveConnection = "1"
     End Sub
 
     ''' <summary>A quiz page and a picture staged for the upload, as the exports leave them.</summary>
@@ -128,7 +88,7 @@ Public Class PublishTests
         Dim served As String = Path.Combine(root, "server")
         Directory.CreateDirectory(Path.Combine(served, "quizzes"))
         StartFtpServer(served)
-        My_Settings.FtpRemoteDir = "quizzes"
+        Settings.FtpRemoteDir = "quizzes"
         StageQuiz()
 
         Dim uploader As New MainForm
@@ -151,14 +111,14 @@ Public Class PublishTests
 
         ' A wrong password: the server's refusal is the last line of the list, nothing arrives.
         StageQuiz()
-        My_Settings.FtpPassword = "wrong"
-        My_Settings.ftpPassiveConnection = "0"
+        Settings.FtpPassword = "wrong"
+        Settings.ftpPassiveConnection = "0"
         Assert.False(uploader.UploadQuiz())
         Assert.Contains("530", CStr(uploader.lstFiles.Items(uploader.lstFiles.Items.Count - 1)))
         Assert.Empty(Directory.GetFileSystemEntries(served))
 
         ' An address that is no address.
-        My_Settings.FtpSetting = "My server's internet address"
+        Settings.FtpSetting = "My server's internet address"
         Assert.False(uploader.UploadQuiz())
         uploader.Dispose()
     End Sub
@@ -188,7 +148,7 @@ Public Class PublishTests
         options.txtDBase.Text = "quizmaker"
         options.txtTable.Text = "results"
         For n As Integer = 1 To 12
-            My_Settings("CatChoice" & n) = If(n = 1 Or n = 9, "0", "1")
+            Settings("CatChoice" & n) = If(n = 1 Or n = 9, "0", "1")
         Next
         Assert.True(options.StoreChoice())
         Assert.Equal(5, SaveOption)
@@ -233,7 +193,7 @@ Public Class PublishTests
         dialog.Text2.Text = "teacher@school.example"
         Assert.True(dialog.StoreAddresses())
         Assert.True(CGIMailerSet)
-        Assert.Equal("http://www.school.example/cgi-bin/FormMail.pl", My_Settings.CGILocationAddress)
+        Assert.Equal("http://www.school.example/cgi-bin/FormMail.pl", Settings.CGILocationAddress)
 
         Dim page As String = ExportedPage()
         Assert.Contains("var cgiloc=""http://www.school.example/cgi-bin/FormMail.pl"";", page)
@@ -263,7 +223,7 @@ Public Class PublishTests
         lan.Text1.Text = "localhost/QRM/getresults.php"
         lan.Text2.Text = "teacher"
         Assert.False(lan.StoreLocalHost())
-        Assert.False(My_Settings.LocalHostSet)
+        Assert.False(Settings.LocalHostSet)
         cgi.Dispose()
         database.Dispose()
         lan.Dispose()
@@ -287,7 +247,7 @@ Public Class PublishTests
         dialog.Text1.Text = "http://intranet.school.example/QRM/getresults.php"
         dialog.Text2.Text = "class5"
         Assert.True(dialog.StoreLocalHost())
-        Assert.True(My_Settings.LocalHostSet)
+        Assert.True(Settings.LocalHostSet)
 
         Dim page As String = ExportedPage()
         Assert.Contains("http://intranet.school.example/QRM/getresults.php", page)

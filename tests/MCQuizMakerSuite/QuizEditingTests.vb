@@ -1,70 +1,27 @@
 Imports System.Drawing
-Imports System.Drawing.Imaging
-Imports System.Reflection
 Imports System.Windows.Forms
 Imports MC_Quiz_Maker_Suite
 
 ''' <summary>
 ''' Editing a quiz in the main window as the user does it (typing, the toolbar, the pass mark box)
-''' and the answer properties dialog: deleting a question, the pass mark that goes into the quiz
-''' page, the tip of a correct answer, and the placeholder for a picture that is gone.
+''' and the answer properties dialog: going back to an edited question and deleting a question,
+''' the pass mark that goes into the quiz page, the tip of a correct answer, and the placeholder
+''' for a picture that is gone.
 ''' </summary>
 Public Class QuizEditingTests
     Implements IDisposable
 
     Private ReadOnly root As String = Path.Combine(Path.GetTempPath(), "editing_" & Guid.NewGuid().ToString("N"))
-    ''' <summary>The dialogs that opened while a main window test ran (they are closed at once).</summary>
-    Private ReadOnly dialogs As New List(Of String)
-    Private ReadOnly closer As New Timer With {.Interval = 200}
+    Private ReadOnly dialogs As New DialogWatch
 
     Public Sub New()
-        ' The projects folder as the program names it: Personal & "\My Quizzes".
-        UserProjectsFolder = root & "\My Quizzes"
-        UserTempFolder = UserProjectsFolder & "\Resources\Temp"
-        Dim images As String = Path.Combine(root, "My Quizzes", "Resources", "Images")
-        Directory.CreateDirectory(images)
-        Directory.CreateDirectory(Path.Combine(root, "My Quizzes", "Resources", "Sounds"))
-        For Each name As String In New String() {"arrow1.gif", "correct.gif", "incorrect.gif", "f.gif", "missing.gif", "info.gif", "cat.gif"}
-            Using picture As New Bitmap(3, 2)
-                picture.Save(Path.Combine(images, name), ImageFormat.Gif)
-            End Using
-        Next
-        File.WriteAllBytes(Path.Combine(root, "My Quizzes", "Resources", "Sounds", "tt.wav"), New Byte() {82, 73, 70, 70})
-        ResourcesManager = New LanguageResources(Path.Combine(root, "none.xml"))
-        QResourcesManager = New LanguageResources(Path.Combine(root, "none.xml"))
-        RegisteredUser = False
-        MC_Quiz_Maker_Suite.My.MySettings.Default.EmailWarningHide = "True"
-        ' The main window takes the quiz sounds from the settings; these quizzes have none.
-        MC_Quiz_Maker_Suite.My.MySettings.Default.SoundOne = ""
-        MC_Quiz_Maker_Suite.My.MySettings.Default.SoundTwo = ""
-        SaveOption = 0
-        m_ProgramType = PROGRAM_TYPE.ProgramQuiz
+        PrepareProjects(root, "cat.gif")
         SaveSetting("MC Quiz Maker Express", "Version", "Percentage", "0%")
-        AddHandler closer.Tick, Sub()
-                                    For Each f As Form In Application.OpenForms.Cast(Of Form)().ToArray()
-                                        If f.Modal Then
-                                            dialogs.Add(f.GetType().Name)
-                                            f.Close()
-                                        End If
-                                    Next
-                                End Sub
-        closer.Start()
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
-        closer.Stop()
-        closer.Dispose()
         SaveSetting("MC Quiz Maker Express", "Version", "Percentage", "0%")
-        SaveOption = 0
-        Try
-            Directory.Delete(root, True)
-        Catch ex As IOException
-        End Try
-    End Sub
-
-    Private Shared Sub ClickToolbar(ByVal Main As MultipleChoiceQuizMaker, ByVal Button As ToolBarButton)
-        GetType(ToolBar).GetMethod("OnButtonClick", BindingFlags.Instance Or BindingFlags.NonPublic) _
-            .Invoke(Main.tlbBaseForm, New Object() {New ToolBarButtonClickEventArgs(Button)})
+        CleanUp(root, dialogs)
     End Sub
 
     ''' <summary>Types a question with its answers and marks answer Correct (from 1), then clicks Next.</summary>
@@ -81,47 +38,33 @@ Public Class QuizEditingTests
     End Sub
 
     <Fact>
-    Public Sub DeletingAQuestionInTheMainWindowKeepsTheOthers()
+    Public Sub EditedQuestionIsKeptWhenGoingBackAndDeletingAQuestionKeepsTheOthers()
         Dim Main As New MultipleChoiceQuizMaker
         Main.Show()
         Try
             Main.txtQuizTitle.Text = "Three"
             TypeQuestion(Main, "A?", 1, "a1", "a2")
             TypeQuestion(Main, "B?", 2, "b1", "b2")
-            TypeQuestion(Main, "C?", 1, "c1", "c2")
-            ClickToolbar(Main, Main.tlbBGoFirstQuestion)
-            ClickToolbar(Main, Main.tlbBNextQuestion)
-            Assert.Equal("B?", Main.txtQuestion.Text)
-
-            ClickToolbar(Main, Main.tlbBDeleteQuestion)
-
-            Assert.Empty(dialogs)
-            Assert.Equal(New String() {"A?", "C?"}, MCQuizObj.m_Question)
-            Assert.Equal("C?", Main.txtQuestion.Text)
-            Assert.Equal("c1", MCQuizObj.Answers(1, 0))
-        Finally
-            Main.Hide()
-            Main.Dispose()
-        End Try
-    End Sub
-
-    <Fact>
-    Public Sub EditOfAnEarlierQuestionIsKeptWhenGoingBack()
-        Dim Main As New MultipleChoiceQuizMaker
-        Main.Show()
-        Try
-            Main.txtQuizTitle.Text = "Three"
-            TypeQuestion(Main, "A?", 1, "a1", "a2")
-            TypeQuestion(Main, "B?", 2, "b1", "b2")
-            TypeQuestion(Main, "C?", 1, "c1", "c2")
+            TypeQuestion(Main, "C?", 1, "c1", "c2", "c3")
             ClickToolbar(Main, Main.tlbBGoFirstQuestion)
             ClickToolbar(Main, Main.tlbBNextQuestion)
             Main.txtQuestion.Text = "B edited?"
 
             ClickToolbar(Main, Main.tlbBPreviousQuestion)
-
             Assert.Equal("A?", Main.txtQuestion.Text)
             Assert.Equal("B edited?", MCQuizObj.Question(1))
+
+            ' The next questions move up with their answers and answer tips.
+            ClickToolbar(Main, Main.tlbBNextQuestion)
+            AnsTips(2, 2) = "*TM*tip of c3*TME*"
+            ClickToolbar(Main, Main.tlbBDeleteQuestion)
+
+            Assert.Empty(dialogs.Seen)
+            Assert.Equal(New String() {"A?", "C?"}, MCQuizObj.m_Question)
+            Assert.Equal("C?", Main.txtQuestion.Text)
+            Assert.Equal("c3", MCQuizObj.Answers(1, 2))
+            Assert.Equal(1, MCQuizObj.CorrectAnswer(1))
+            Assert.Equal("*TM*tip of c3*TME*", AnsTips(2, 1))
         Finally
             Main.Hide()
             Main.Dispose()
@@ -136,7 +79,8 @@ Public Class QuizEditingTests
             Assert.True(Main.ComboBox1.Visible)
             ' Choosing a pass mark asks for the passed / not passed messages.
             Main.ComboBox1.SelectedItem = "70%"
-            Assert.Equal(New String() {"FeedbackMessage"}, dialogs)
+            Assert.Equal(New String() {"FeedbackMessage"}, dialogs.Seen)
+            dialogs.Seen.Clear()
             Main.txtQuizTitle.Text = "Pass mark"
             TypeQuestion(Main, "Two plus two?", 2, "three", "four")
         Finally

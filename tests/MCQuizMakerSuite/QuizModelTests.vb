@@ -1,67 +1,25 @@
-Imports System.Reflection
 Imports System.Text
 Imports System.Text.RegularExpressions
 Imports MC_Quiz_Maker_Suite
 
 ''' <summary>
 ''' The quiz model clsMCQuiz as the main window drives it (MCQuizObj and the per-question globals of
-''' mdlGlobals): saving and opening a quiz, the HTML export, randomising and deleting questions, and
+''' mdlGlobals): saving and opening a quiz, the HTML export, randomising questions, and
 ''' the page formats the exports write (coded page, web archive).
 ''' </summary>
 Public Class QuizModelTests
     Implements IDisposable
 
     Private ReadOnly root As String = Path.Combine(Path.GetTempPath(), "quizmodel_" & Guid.NewGuid().ToString("N"))
+    Private ReadOnly dialogs As New DialogWatch
 
     Public Sub New()
-        ' A projects folder as the first run leaves it: the pictures and the sound every page uses.
-        UserProjectsFolder = Path.Combine(root, "projects")
-        UserTempFolder = Path.Combine(root, "temp")
-        Directory.CreateDirectory(Path.Combine(UserProjectsFolder, "Resources", "Images"))
-        Directory.CreateDirectory(Path.Combine(UserProjectsFolder, "Resources", "Sounds"))
-        Directory.CreateDirectory(Path.Combine(UserProjectsFolder, "Templates"))
-        For Each name As String In New String() {"arrow1.gif", "correct.gif", "incorrect.gif", "f.gif", "missing.gif", "info.gif"}
-            File.WriteAllBytes(Path.Combine(UserProjectsFolder, "Resources", "Images", name), New Byte() {71, 73, 70, 56, 57, 97})
-        Next
-        File.WriteAllBytes(Path.Combine(UserProjectsFolder, "Resources", "Sounds", "tt.wav"), New Byte() {82, 73, 70, 70})
-        ResourcesManager = New LanguageResources(Path.Combine(root, "none.xml"))
-        QResourcesManager = New LanguageResources(Path.Combine(root, "none.xml"))
-        RegisteredUser = False
-        ' Mono stores settings that were never read as empty values; the main window sets this one at start.
-        SetSetting("EmailWarningHide", "True")
-        SaveOption = 0
-        m_ProgramType = PROGRAM_TYPE.ProgramQuiz
+        PrepareProjects(root)
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
-        Try
-            Directory.Delete(root, True)
-        Catch ex As IOException
-        End Try
+        CleanUp(root, dialogs)
     End Sub
-
-    Private Shared Sub SetSetting(ByVal Name As String, ByVal Value As Object)
-        Dim t As Type = GetType(clsMCQuiz).Assembly.GetType("MC_Quiz_Maker_Suite.My.MySettings")
-        Dim settings As Object = t.GetProperty("Default", BindingFlags.Static Or BindingFlags.Public Or BindingFlags.NonPublic).GetValue(Nothing, Nothing)
-        t.GetProperty(Name).SetValue(settings, Value, Nothing)
-    End Sub
-
-    ''' <summary>A quiz as the main window keeps it: questions added through Add, the arrays in step.</summary>
-    Private Shared Function NewQuiz(ByVal Title As String, ByVal ParamArray Questions()() As String) As clsMCQuiz
-        MCQuizObj = New clsMCQuiz
-        CurrentQuizObject = MCQuizObj
-        MCQuizObj.QuizTitle = Title
-        For Each q As String() In Questions
-            ' q(0) is the question, q(1) the number of the correct answer, the rest the answers.
-            MCQuizObj.Add(q(0), q.Skip(2).ToArray(), CInt(q(1)), New clsMCQuiz.structPicture)
-        Next
-        Dim last As Integer = Questions.Length - 1
-        MCQuizObj.SyncArrays(last)
-        ReDim AnsTips(7, last)
-        ReDim QuestionExplanation(last)
-        ReDim MultiAnswers(last)
-        Return MCQuizObj
-    End Function
 
     Private Shared Function Texts(ByVal Quiz As clsMCQuiz, ByVal Question As Integer) As String()
         Dim list As New List(Of String)
@@ -133,24 +91,6 @@ Public Class QuizModelTests
         Next
         seen.Sort(Function(a, b) CInt(a).CompareTo(CInt(b)))
         Assert.Equal(Enumerable.Range(1, 12).Select(Function(i) CStr(i)), seen)
-    End Sub
-
-    <Fact>
-    Public Sub DeleteQuestionRemovesThatQuestionAndMovesTheNextOnesUp()
-        NewQuiz("Delete", New String() {"First", "1", "f1", "f2"},
-                          New String() {"Second", "2", "s1", "s2", "s3", "s4"},
-                          New String() {"Third", "3", "t1", "t2", "t3"})
-        AnsTips(1, 2) = "*TM*tip of t2*TME*"
-
-        ' The main window numbers questions from 1.
-        MCQuizObj.DeleteQuestion(2)
-
-        Assert.Equal(2, MCQuizObj.Count)
-        Assert.Equal("First", MCQuizObj.Question(0))
-        Assert.Equal("Third", MCQuizObj.Question(1))
-        Assert.Equal(3, MCQuizObj.CorrectAnswer(1))
-        Assert.Equal(New String() {"t1", "t2", "t3"}, Texts(MCQuizObj, 1).Where(Function(a) a <> "").ToArray())
-        Assert.Equal("*TM*tip of t2*TME*", AnsTips(1, 1))
     End Sub
 
     <Fact>

@@ -12,6 +12,7 @@ Public Class ResourceTests
     Implements IDisposable
 
     Private ReadOnly root As String = Path.Combine(Path.GetTempPath(), "resources_" & Guid.NewGuid().ToString("N"))
+    Private ReadOnly dialogs As New DialogWatch
     Private Shared ReadOnly Resources As New ResourceManager("MC_Quiz_Maker_Suite.Resources", GetType(clsMCQuiz).Assembly)
 
     Public Sub New()
@@ -38,35 +39,15 @@ Public Class ResourceTests
         QResourcesManager = New LanguageResources(Path.Combine(LanguageFolder("en"), "QResource.xml"))
         RegisteredUser = False
         SaveOption = 0
-        ' Mono stores a setting that was never read as an empty value; the main window sets this one at start.
-        MC_Quiz_Maker_Suite.My.MySettings.Default.EmailWarningHide = "True"
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
-        Try
-            Directory.Delete(root, True)
-        Catch ex As IOException
-        End Try
+        CleanUp(root, dialogs)
     End Sub
 
     Private Function LanguageFolder(ByVal Code As String) As String
         Return Path.Combine(CommonApplicationFolder, "Tornenor", "language", Code)
     End Function
-
-    ''' <summary>A quiz as the main window keeps it, questions added through Add.</summary>
-    Private Shared Sub NewQuiz(ByVal ParamArray Questions()() As String)
-        MCQuizObj = New clsMCQuiz
-        CurrentQuizObject = MCQuizObj
-        MCQuizObj.QuizTitle = "Capitals"
-        For Each q As String() In Questions
-            MCQuizObj.Add(q(0), q.Skip(2).ToArray(), CInt(q(1)), New clsMCQuiz.structPicture)
-        Next
-        Dim last As Integer = Questions.Length - 1
-        MCQuizObj.SyncArrays(last)
-        ReDim AnsTips(7, last)
-        ReDim QuestionExplanation(last)
-        ReDim MultiAnswers(last)
-    End Sub
 
     ''' <summary>The page's text as a browser shows it: character references decoded.</summary>
     Private Shared Function Shown(ByVal Page As String) As String
@@ -79,7 +60,7 @@ Public Class ResourceTests
     <InlineData(3)>
     <InlineData(4)>
     Public Sub EachQuizTypeMakesAPageWithTheQuestionsAndAnswersFromItsBuiltInTemplate(ByVal QuizType As Integer)
-        NewQuiz(New String() {"What is the capital of France?", "2", "Rome", "Paris", "Berlin", "Madrid"},
+        NewQuiz("Capitals", New String() {"What is the capital of France?", "2", "Rome", "Paris", "Berlin", "Madrid"},
                 New String() {"What is the capital of Norway?", "1", "Oslo", "Bergen", "Tromsø", "Narvik"})
         m_ProgramType = QuizType
         File.Delete(Path.Combine(UserProjectsFolder, "temp.html"))
@@ -135,19 +116,10 @@ Public Class ResourceTests
 
     <Fact>
     Public Sub AProjectsFolderGetsItsPicturesAndSampleQuizzesAndASampleOpens()
-        ' The start tops up an existing projects folder that is already at this program version.
-        Dim Settings As MC_Quiz_Maker_Suite.My.MySettings = MC_Quiz_Maker_Suite.My.MySettings.Default
-        Dim KeptCustom As Boolean = Settings.UserCustomProjectsFolder
-        Dim KeptFolder As String = Settings.UserProjectsFolder
-        Settings.UserCustomProjectsFolder = True
-        Settings.UserProjectsFolder = UserProjectsFolder
-        SaveSetting("MC Quiz Maker Express", "Version", "ProgramVersion", GetType(clsMCQuiz).Assembly.GetName().Version.ToString)
         Try
-            Startup.PrepareProgram()
+            StartInstall(UserProjectsFolder)
         Finally
-            Settings.UserCustomProjectsFolder = KeptCustom
-            Settings.UserProjectsFolder = KeptFolder
-            Settings.Save()
+            ForgetInstall()
         End Try
 
         Dim images As String = Path.Combine(UserProjectsFolder, "Resources", "Images")

@@ -8,27 +8,11 @@ Imports MC_Quiz_Maker_Suite
 ''' </summary>
 Public Class StartTests
 
-    ''' <summary>Raises the toolbar's ButtonClick for one of its buttons, as a click on it does.</summary>
-    Private Shared Sub ClickToolbar(ByVal Bar As ToolBar, ByVal Button As ToolBarButton)
-        GetType(ToolBar).GetMethod("OnButtonClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic) _
-            .Invoke(Bar, New Object() {New ToolBarButtonClickEventArgs(Button)})
-    End Sub
-
     <Fact>
     Public Sub StartOpensTheMainWindowAndTheToolbarsNextStartsASecondQuestion()
-        ' An existing install in its own projects folder, already at this program version, so the
-        ' start tops it up instead of unpacking the install folder's QuizResources.
-        Dim Folder As String = Path.Combine(Path.GetTempPath(), "MCQuizStartTest")
-        Directory.CreateDirectory(Folder)
-        ' The settings of a new install: on Mono a settings Save of an earlier test, made before a
-        ' setting was ever read, leaves that setting empty (an empty FloatingMenuEnabled stops the
-        ' main window's Load).
-        MC_Quiz_Maker_Suite.My.MySettings.Default.Reset()
-        MC_Quiz_Maker_Suite.My.MySettings.Default.UserCustomProjectsFolder = True
-        MC_Quiz_Maker_Suite.My.MySettings.Default.UserProjectsFolder = Folder
-        SaveSetting("MC Quiz Maker Express", "Version", "ProgramVersion", GetType(BaseForm).Assembly.GetName().Version.ToString)
-
-        Startup.PrepareProgram()
+        Dim Folder As String = Path.Combine(Path.GetTempPath(), "MCQuizStartTest_" & Guid.NewGuid().ToString("N"))
+        Dim Dialogs As New DialogWatch
+        StartInstall(Folder)
         Assert.Equal(Folder, UserProjectsFolder)
         Assert.Equal(Folder & "\Resources\Temp", UserTempFolder)
         Assert.False(RegisteredUser)
@@ -50,7 +34,7 @@ Public Class StartTests
             Answers(0).Text = "Paris"
             Answers(1).Text = "Lyon"
 
-            ClickToolbar(Main.tlbBaseForm, Main.tlbBNextQuestion)
+            ClickToolbar(Main, Main.tlbBNextQuestion)
 
             Assert.Equal("2", Main.LblQuestionNumber.Text)
             Assert.Equal("", Main.txtQuestion.Text)
@@ -60,7 +44,11 @@ Public Class StartTests
         Finally
             Main.Hide()
             Reminder.Hide()
+            Dialogs.Dispose()
+            ForgetInstall()
+            Directory.Delete(Folder, True)
         End Try
+        Assert.Empty(Dialogs.Seen)
     End Sub
 
     <Fact>

@@ -8,6 +8,7 @@ Public Class TaskManagerTests
     Implements IDisposable
 
     Private ReadOnly root As String = Path.Combine(Path.GetTempPath(), "taskman_" & Guid.NewGuid().ToString("N"))
+    Private ReadOnly dialogs As New DialogWatch
     Private ReadOnly savedAddress As String = MC_Quiz_Maker_Suite.My.MySettings.Default.TmMailAdress
 
     Public Sub New()
@@ -22,10 +23,7 @@ Public Class TaskManagerTests
     Public Sub Dispose() Implements IDisposable.Dispose
         MC_Quiz_Maker_Suite.My.MySettings.Default.TmMailAdress = savedAddress
         MC_Quiz_Maker_Suite.My.MySettings.Default.Save()
-        Try
-            Directory.Delete(root, True)
-        Catch ex As IOException
-        End Try
+        CleanUp(root, dialogs)
     End Sub
 
     <Fact>
