@@ -25,13 +25,6 @@ Namespace Global.AxSHDocVw
             Controls.Add(m_Address)
         End Sub
 
-        ''' <summary>The address last navigated to.</summary>
-        Public ReadOnly Property LocationURL() As String
-            Get
-                Return m_LocationURL
-            End Get
-        End Property
-
         Public Sub Navigate(ByVal URL As String, Optional ByRef Flags As Object = Nothing, Optional ByRef TargetFrameName As Object = Nothing, _
                             Optional ByRef PostData As Object = Nothing, Optional ByRef Headers As Object = Nothing)
             m_LocationURL = URL

@@ -88,30 +88,9 @@ Public MustInherit Class BaseForm
     ''' </summary>
     Public Sub AddImageToQuestionButton()
         Dim main As MultipleChoiceQuizMaker = DirectCast(Me, MultipleChoiceQuizMaker)
-        Dim imagesFolder As String = UserProjectsFolder & "\Resources\Images"
-        Dim startFolder As String = My.Settings.ImagesInitialDir
-        If startFolder = "" Or startFolder = "C:\" OrElse Not My.Computer.FileSystem.DirectoryExists(startFolder) Then
-            startFolder = imagesFolder
-        End If
-
-        Dim chooser As New OpenFileDialog
-        chooser.CheckFileExists = True
-        chooser.Multiselect = False
-        chooser.InitialDirectory = startFolder
-        chooser.Title = "Please choose an image"
-        chooser.Filter = "Images (*.gif;*.jpg;*.jpeg;*.png;*.bmp)|*.gif;*.jpg;*.jpeg;*.png;*.bmp|All files (*.*)|*.*"
-        If chooser.ShowDialog(Me) <> DialogResult.OK Then Exit Sub
-
-        Dim source As String = chooser.FileName
-        My.Settings.ImagesInitialDir = Path.GetDirectoryName(source)
-        My.Settings.Save()
-
-        If Not My.Computer.FileSystem.DirectoryExists(imagesFolder) Then My.Computer.FileSystem.CreateDirectory(imagesFolder)
-        Dim target As String = imagesFolder & "\" & Path.GetFileName(source)
-        If Path.GetFullPath(source.Replace("\"c, Path.DirectorySeparatorChar)) <> Path.GetFullPath(target.Replace("\"c, Path.DirectorySeparatorChar)) Then
-            My.Computer.FileSystem.CopyFile(source, target, True)
-        End If
-
+        Dim name As String = CopyImageToProject(Me)
+        If name = "" Then Exit Sub
+        Dim target As String = UserProjectsFolder & "\Resources\Images\" & name
         Dim picture As Image = GetImageFromFile(target)
         ImageMaxWidth = picture.Width
         ImageMaxHeight = picture.Height
@@ -119,6 +98,7 @@ Public MustInherit Class BaseForm
 
         ' Small pictures are previewed at their own size; larger ones start at the thumbnail size
         ' and offer the original-size choice, as when a question with a picture is shown.
+        main.OriginalImageSize.Checked = False
         If ImageMaxHeight > 174 Or ImageMaxWidth > 268 Then
             main.pbPreview.Width = 100
             main.pbPreview.Height = 75
@@ -126,7 +106,6 @@ Public MustInherit Class BaseForm
             If LangChoiceInterface = "de" Then
                 main.OriginalImageSize.Text = "Originalbildgrösse in dem Quiz ...? (" & ImageMaxWidth & " x" & ImageMaxHeight & ")"
             End If
-            main.OriginalImageSize.Checked = False
             main.OriginalImageSize.Visible = True
         Else
             main.pbPreview.Width = ImageMaxWidth

@@ -477,6 +477,9 @@ Partial Friend Class EBooker
                 ' The quiz's page moves with it, so the link to slot TC opens this quiz.
                 If X <> TC Then My.Computer.FileSystem.MoveFile(MyWhere & "\Resources\MyEBook\EBook" & X & ".html", MyWhere & "\Resources\MyEBook\EBook" & TC & ".html", True)
                 TC = TC + 1
+            ElseIf My.Computer.FileSystem.FileExists(MyWhere & "\Resources\MyEBook\EBook" & X & ".html") Then
+                ' A removed quiz's page goes with it, so the next collection does not pack it.
+                My.Computer.FileSystem.DeleteFile(MyWhere & "\Resources\MyEBook\EBook" & X & ".html")
             End If
         Next X
         TC = TC

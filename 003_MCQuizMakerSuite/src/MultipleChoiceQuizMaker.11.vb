@@ -243,6 +243,10 @@ Partial Public Class MultipleChoiceQuizMaker
         ' The background image is cleared and the colour is set to silver.
         MCQuizObj.BackgroundImage = ""
         MCQuizObj.BackgroundColour = "silver"
+        ' the page is made from the settings, which BackImage also sets
+        My.Settings.BackgroundImage = ""
+        My.Settings.BackgroundColor = "silver"
+        My.Settings.Save()
 
     End Sub
 

@@ -252,7 +252,7 @@ Partial Public Class clsMCQuiz
         If datholder = 0 Then ContentMC = PageTemplate(0)
 4:
         ' the unregistered version only runs the original templates
-        If Not RegisteredUser And Not m_OnePageQuiz Then
+        If Not RegisteredUser Then
             ' The template length must fall inside a fixed window for its type, for example
             ' 39700 to 39800 characters for the plain template. Any other length is taken as
             ' an edited or corrupt template and ends at label 5.

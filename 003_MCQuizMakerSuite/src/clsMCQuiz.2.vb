@@ -597,9 +597,6 @@ skippy:
                         End If
                     End If
 
-                    MultiAnswers(UBound(m_Question)) = False
-                    QuestionExplanation(UBound(m_Question)) = ""
-
                 Next
 
             Catch
@@ -651,11 +648,6 @@ skippy:
                     m_Hints(Counter) = ""
                 Next
             End If
-
-            ReDim m_Hints(UBound(m_Question))
-            For Counter = 0 To UBound(m_Question)
-                m_Hints(Counter) = ""
-            Next
 
             ' Get CorrectAnswer.
             xmlElements = Nothing
@@ -731,12 +723,6 @@ skippy:
 
             End If
 
-            ReDim m_Critical(UBound(m_Question))
-
-            For Counter = 0 To UBound(m_Question)
-                m_Critical(Counter) = 0
-            Next
-
             ' Get Answers
             Try
 
@@ -744,6 +730,7 @@ skippy:
                 ' appended, for indices 0 to NodeCount - 1. The answers of each question are
                 ' collected in m_AnswerObj, stored as that question's row of m_Answers, and then
                 ' reset. A question with no non-empty answers leaves its row as Nothing.
+                ReDim AnsTips(7, UBound(m_Question) + 1)
                 For Counter = 0 To NodeCount - 1
 
                     ' Get Answer.
@@ -779,6 +766,8 @@ skippy:
 
                             If TacOne <> 0 Then
                                 AnswerForFile = Mid(xmlElelement.FirstChild.Value, 1, TacOne - 1)
+                                ' what follows "*x*" is the answer's tip
+                                AnsTips(UBound(m_AnswerObj), Counter) = Mid(xmlElelement.FirstChild.Value, TacOne + 3)
                             End If
 
                             m_AnswerObj(UBound(m_AnswerObj)).Answer = AnswerForFile

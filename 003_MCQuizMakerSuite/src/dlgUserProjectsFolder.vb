@@ -46,9 +46,6 @@ Public Class dlgUserProjectsFolder
         Else
             Folder = StandardProjectsFolder()
         End If
-        My.Settings.UserCustomProjectsFolder = RadioButton2.Checked And Trim(TextBox1.Text) <> ""
-        My.Settings.UserProjectsFolder = Folder
-        My.Settings.Save()
         If Folder <> UserProjectsFolder Then
             UserProjectsFolder = Folder
             UserTempFolder = Folder & "\Resources\Temp"
@@ -61,6 +58,11 @@ Public Class dlgUserProjectsFolder
             Next
             mustBeThereFiles()
         End If
+        ' Saved only once the folder is laid out: FirstorNewRun ends the program when it cannot be
+        ' made, and the next start then keeps the folder that worked.
+        My.Settings.UserCustomProjectsFolder = RadioButton2.Checked And Trim(TextBox1.Text) <> ""
+        My.Settings.UserProjectsFolder = Folder
+        My.Settings.Save()
         Me.DialogResult = DialogResult.OK
         Me.Close()
     End Sub

@@ -371,7 +371,7 @@ EmailSkip:
         sSource = UserProjectsFolder
         sDestination = sSource & "\temp.html"
         SaveOption = 0
-        System.Diagnostics.Process.Start(sDestination)
+        ShowPage(sDestination)
     End Sub
 
     Private Sub SaveAsToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SaveAsToolStripMenuItem.Click
@@ -393,7 +393,7 @@ EmailSkip:
         ' When the target is the projects folder itself, only the page is copied. Running the
         ' steps below there would delete the projects folder's own Resources, which are the source
         ' of the later copies.
-        If fs.FileExists(FileName1) And fs.GetParentFolderName(filename) = UserProjectsFolder Then
+        If fs.FileExists(FileName1) And fs.GetParentFolderName(filename) = UserProjectsFolder.Replace("\"c, System.IO.Path.DirectorySeparatorChar) Then
             fs.CopyFile(FileName1, filename, True)
             Exit Sub
         Else

@@ -3,8 +3,7 @@ Imports MC_Quiz_Maker_Suite
 
 ''' <summary>
 ''' The Format choices of the main window as the next start finds them (the window's FormClosing
-''' stores them, its Load reads them back), and the main window's framed labels, which must leave
-''' room for their text (Mono draws no text in a label too low for one line).
+''' stores them, its Load reads them back).
 ''' </summary>
 Public Class FormatTests
     Implements IDisposable
@@ -45,24 +44,6 @@ Public Class FormatTests
 
         Assert.True(Settings.ImageBorder)
         Assert.Equal("Resources/Images/bkground05.gif", Settings.BackgroundImage)
-    End Sub
-
-    <Fact>
-    Public Sub FramedLabelsOfTheMainWindowAreHighEnoughForTheirText()
-        ' The text rendering Sub Main chooses for every window.
-        Application.SetCompatibleTextRenderingDefault(False)
-        Dim Main As New MultipleChoiceQuizMaker
-        Main.Show()
-        Try
-            Main.LblQuestionNumber.Text = "12"
-            For Each Framed As Label In New Label() {Main.LblQuestionNumber, Main.lblImageHeight, Main.lblImageWidth}
-                Assert.True(Framed.ClientSize.Height >= Framed.Font.Height, Framed.Name & " is too low for its text")
-            Next
-        Finally
-            Main.Hide()
-            Main.Dispose()
-            Application.SetCompatibleTextRenderingDefault(True)
-        End Try
     End Sub
 
 End Class

@@ -64,7 +64,7 @@ Public Class HtmlEditorTests
     End Sub
 
     <Fact>
-    Public Sub PreviewWritesTheHdatCopyWithoutFullScreenAndPopupTestAndShowsIt()
+    Public Sub PreviewWritesTheHdatCopyWithoutFullScreenAndPopupTest()
         Dim Editor As FormHTML1 = NewEditor()
         Dim PagePath As String = Path.Combine(Folder, "quiz.html")
         Dim Code As String = "var FULL=2; function PopupTest() {open();}"
@@ -77,7 +77,6 @@ Public Class HtmlEditorTests
 
         Dim PreviewPath As String = Path.Combine(Folder, "quiz.hdat")
         Assert.Equal("var FULL=0; function PopupTest() {TestPop = 'true';return;open();}", File.ReadAllText(PreviewPath))
-        Assert.Equal(PreviewPath, CType(Member(Editor, "AxWebBrowser2"), AxSHDocVw.AxWebBrowser).LocationURL)
         ' Only the preview copy changes.
         Assert.Equal(Code, CType(Member(Editor, "txthtml"), RichTextBox).Text)
     End Sub

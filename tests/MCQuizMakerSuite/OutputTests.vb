@@ -24,58 +24,12 @@ Public Class OutputTests
         CleanUp(root)
     End Sub
 
-    ''' <summary>
-    ''' Answers the program's dialogs while Action runs, as the user would: the file dialog gets Path
-    ''' and its Save/Open button; a message is noted in messages and closed.
-    ''' </summary>
-    Private Sub WithDialogs(ByVal FilePath As String, ByVal Action As Action)
-        Dim answerer As New Timer With {.Interval = 200}
-        AddHandler answerer.Tick,
-            Sub()
-                For Each f As Form In Application.OpenForms.Cast(Of Form)().ToArray()
-                    If Not f.Visible Then Continue For
-                    If f.GetType().Name = "DialogForm" Then
-                        Dim all As New List(Of Control)
-                        Dim pending As New Queue(Of Control)(f.Controls.Cast(Of Control)())
-                        While pending.Count > 0
-                            Dim c As Control = pending.Dequeue()
-                            all.Add(c)
-                            For Each k As Control In c.Controls
-                                pending.Enqueue(k)
-                            Next
-                        End While
-                        ' A file dialog this cannot work is noted and closed: a throw here would hang the run.
-                        Try
-                            all.OfType(Of ComboBox)().First(Function(c) c.GetType() Is GetType(ComboBox) AndAlso c.DropDownStyle = ComboBoxStyle.DropDown).Text = FilePath
-                            all.OfType(Of Button)().First(Function(b) b.Text.Replace("&", "") = "Save" Or b.Text.Replace("&", "") = "Open").PerformClick()
-                        Catch ex As InvalidOperationException
-                            messages.Add("file dialog: " & ex.Message)
-                            f.Close()
-                        End Try
-                    ElseIf TypeOf f Is MessageFormOK Then
-                        messages.Add(CType(f, MessageFormOK).Label1.Text)
-                        CType(f, MessageFormOK).btnOK.PerformClick()
-                    ElseIf f.GetType().Name = "MessageBoxForm" Then
-                        messages.Add(CStr(f.GetType().GetField("msgbox_text", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(f)))
-                        f.Close()
-                    End If
-                Next
-            End Sub
-        answerer.Start()
-        Try
-            Action()
-        Finally
-            answerer.Stop()
-            answerer.Dispose()
-        End Try
-    End Sub
-
     <Fact>
     Public Sub QuizSavedInTheProjectsFolderOpensAgainThroughTheFileDialog()
         Dim quizFile As String = Path.Combine(root, "My Quizzes", "addition.MCQuiz")
 
         ' The save dialog accepts a file in the projects folder on the first try.
-        WithDialogs(quizFile, Sub() Assert.True(MCQuizObj.Save()))
+        WithDialogs(quizFile, messages, Sub() Assert.True(MCQuizObj.Save()))
 
         Assert.Empty(messages)
         Assert.True(File.Exists(quizFile))
@@ -83,7 +37,7 @@ Public Class OutputTests
         ' After the start, opening asks for the file instead of reloading the emergency copy.
         MCQuizObj = New clsMCQuiz
         CurrentQuizObject = MCQuizObj
-        WithDialogs(quizFile, Sub() Assert.True(MCQuizObj.Open()))
+        WithDialogs(quizFile, messages, Sub() Assert.True(MCQuizObj.Open()))
 
         Assert.Empty(messages)
         Assert.Equal("Addition quiz", MCQuizObj.QuizTitle)

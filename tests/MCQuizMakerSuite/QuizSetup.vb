@@ -120,6 +120,55 @@ Friend Module QuizSetup
         Settings.Save()
     End Sub
 
+    ''' <summary>
+    ''' Answers the program's dialogs while Action runs, as the user would: a file dialog gets FilePath
+    ''' and its Save/Open button; a message is noted in Messages and closed; any other dialog that
+    ''' shows is handed to Other (which answers it).
+    ''' </summary>
+    Friend Sub WithDialogs(ByVal FilePath As String, ByVal Messages As List(Of String), ByVal Action As Action, Optional ByVal Other As Action(Of Form) = Nothing)
+        Dim answerer As New Timer With {.Interval = 200}
+        AddHandler answerer.Tick,
+            Sub()
+                For Each f As Form In Application.OpenForms.Cast(Of Form)().ToArray()
+                    If Not f.Visible Then Continue For
+                    If f.GetType().Name = "DialogForm" Then
+                        Dim all As New List(Of Control)
+                        Dim pending As New Queue(Of Control)(f.Controls.Cast(Of Control)())
+                        While pending.Count > 0
+                            Dim c As Control = pending.Dequeue()
+                            all.Add(c)
+                            For Each k As Control In c.Controls
+                                pending.Enqueue(k)
+                            Next
+                        End While
+                        ' A file dialog this cannot work is noted and closed: a throw here would hang the run.
+                        Try
+                            all.OfType(Of ComboBox)().First(Function(c) c.GetType() Is GetType(ComboBox) AndAlso c.DropDownStyle = ComboBoxStyle.DropDown).Text = FilePath
+                            all.OfType(Of Button)().First(Function(b) b.Text.Replace("&", "") = "Save" Or b.Text.Replace("&", "") = "Open").PerformClick()
+                        Catch ex As InvalidOperationException
+                            Messages.Add("file dialog: " & ex.Message)
+                            f.Close()
+                        End Try
+                    ElseIf TypeOf f Is MessageFormOK Then
+                        Messages.Add(CType(f, MessageFormOK).Label1.Text)
+                        CType(f, MessageFormOK).btnOK.PerformClick()
+                    ElseIf f.GetType().Name = "MessageBoxForm" Then
+                        Messages.Add(CStr(f.GetType().GetField("msgbox_text", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).GetValue(f)))
+                        f.Close()
+                    ElseIf f.Modal AndAlso Other IsNot Nothing Then
+                        Other(f)
+                    End If
+                Next
+            End Sub
+        answerer.Start()
+        Try
+            Action()
+        Finally
+            answerer.Stop()
+            answerer.Dispose()
+        End Try
+    End Sub
+
 End Module
 
 ''' <summary>
