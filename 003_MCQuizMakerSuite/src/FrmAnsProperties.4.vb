@@ -153,13 +153,11 @@ StartLabel1:
         ' shown) as well, as PictureSaveRoutine keeps the tip of every answer; an additional
         ' correct answer keeps its *C*. m_CorrectAnswer is 1-based and SelectedAnswer 0-based,
         ' hence the + 1.
-        'If PBCorrect.Visible = False Then
             If InStr(AnsTips(SelectedAnswer, PresQuestNumber), "*C*") <> 0 And Not MCQuizObj.m_CorrectAnswer(PresQuestNumber) = SelectedAnswer + 1 Then
                 DisplayTextPic = DisplayText1a & DisplayTextPic & DisplayText2a & DisplayText4a & "*C*"
             Else
                 DisplayTextPic = DisplayText1a & DisplayTextPic & DisplayText2a & DisplayText4a
             End If
-        'End If
 
         AnsTips(SelectedAnswer, PresQuestNumber) = DisplayTextPic
 

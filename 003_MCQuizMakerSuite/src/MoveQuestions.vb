@@ -14,7 +14,7 @@ Public Class MoveQuestions
     ''' questions in their new order. Each question is moved with ReOrder, so everything that
     ''' belongs to it goes along.
     ''' </summary>
-    Public Shared Sub ApplyOrder(ByVal Quiz As clsMCQuiz, ByVal NewOrder As IList(Of Integer))
+    Private Shared Sub ApplyOrder(ByVal Quiz As clsMCQuiz, ByVal NewOrder As IList(Of Integer))
         ' Where each original question stands at present.
         Dim Current As New List(Of Integer)
         Dim Place As Integer

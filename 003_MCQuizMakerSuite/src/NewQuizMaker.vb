@@ -9,7 +9,7 @@ Public Class NewQuizMaker
     ''' Keeps only the questions of Quiz whose zero-based numbers are in Kept, in their present
     ''' order: they are moved to the front with ReOrder and the rest is deleted from the end.
     ''' </summary>
-    Public Shared Sub KeepQuestions(ByVal Quiz As clsMCQuiz, ByVal Kept As IList(Of Integer))
+    Private Shared Sub KeepQuestions(ByVal Quiz As clsMCQuiz, ByVal Kept As IList(Of Integer))
         Dim Place As Integer = 0
         Dim Question As Integer
         For Question = 0 To Quiz.Count - 1

@@ -336,12 +336,13 @@ Public Module mdlGlobals
     ''' when nothing was picked.
     ''' </summary>
     Public Function CopyImageToProject(ByVal Owner As IWin32Window) As String
+        Dim ImageFolder As String = Path.Combine(UserProjectsFolder.Replace("\"c, Path.DirectorySeparatorChar), "Resources", "Images")
+        Directory.CreateDirectory(ImageFolder)
         Dim Dlg As New OpenFileDialog
         Dlg.Filter = "Image Files(*.gif;*.jpg;*.jpeg;*.png;*.bmp)|*.gif;*.jpg;*.jpeg;*.png;*.bmp|All files(*.*)|*.*"
+        Dlg.InitialDirectory = ImageFolder
         If Dlg.ShowDialog(Owner) <> DialogResult.OK Then Return ""
         Dim ImageName As String = LCase(Path.GetFileName(Dlg.FileName))
-        Dim ImageFolder As String = Path.Combine(UserProjectsFolder, "Resources", "Images")
-        Directory.CreateDirectory(ImageFolder)
         Dim Target As String = Path.Combine(ImageFolder, ImageName)
         If Path.GetFullPath(Dlg.FileName) <> Path.GetFullPath(Target) Then
             My.Computer.FileSystem.CopyFile(Dlg.FileName, Target, True)

@@ -1,4 +1,3 @@
-Imports System.Collections.Generic
 Imports System.Reflection
 Imports System.Windows.Forms
 Imports MC_Quiz_Maker_Suite
@@ -6,7 +5,7 @@ Imports MC_Quiz_Maker_Suite
 ''' <summary>
 ''' The rules the question and answer dialogs rest on: the picture and tip markers that
 ''' FrmAnsProperties writes into AnsTips and FrmQuestProperties into QuestionExplanation, and the
-''' reordering of questions (MoveQuestions, NewQuizMaker through clsMCQuiz.ReOrder).
+''' password as the quiz page's script takes it.
 ''' The forms are created but not shown, so every answer counts as not correct (PBCorrect hidden).
 ''' </summary>
 Public Class DialogTests
@@ -99,56 +98,6 @@ Public Class DialogTests
         Run(Dialog, "PictureSaveRoutine")
         Assert.Equal("*PM*Because", QuestionExplanation(1))
         Dialog.Dispose()
-    End Sub
-
-    <Fact>
-    Public Sub ReorderedQuestionsTakeTheirAnswersTipsAndExplanationsAlong()
-        Dim Quiz As clsMCQuiz = NewQuiz("A", "B", "C", "D")
-        AnsTips(0, 0) = "tipA" : AnsTips(1, 3) = "tipD"
-        QuestionExplanation(0) = "*PM*whyA" : QuestionExplanation(3) = "*PM*whyD"
-        Quiz.CorrectAnswer(3) = 3
-        MultiAnswers(3) = True
-
-        ' New order D, A, C, B (the current numbers in the new order).
-        MoveQuestions.ApplyOrder(Quiz, New List(Of Integer)(New Integer() {3, 0, 2, 1}))
-
-        Assert.Equal(New String() {"D", "A", "C", "B"}, New String() {Quiz.Question(0), Quiz.Question(1), Quiz.Question(2), Quiz.Question(3)})
-        Assert.Equal("Da", Quiz.Answers(0, 0))
-        Assert.Equal("Bc", Quiz.Answers(3, 2))
-        Assert.Equal(3, Quiz.CorrectAnswer(0))
-        Assert.True(MultiAnswers(0))
-        Assert.False(MultiAnswers(1))
-        Assert.Equal("tipD", AnsTips(1, 0))
-        Assert.Equal("tipA", AnsTips(0, 1))
-        Assert.Equal("*PM*whyD", QuestionExplanation(0))
-        Assert.Equal("*PM*whyA", QuestionExplanation(1))
-        ' Indexes outside the quiz are refused and change nothing.
-        Assert.False(Quiz.ReOrder(0, 4))
-        Assert.Equal("D", Quiz.Question(0))
-    End Sub
-
-    <Fact>
-    Public Sub NewQuizKeepsOnlyTheTickedQuestionsInTheirOrder()
-        Dim Quiz As clsMCQuiz = NewQuiz("A", "B", "C", "D")
-        QuestionExplanation(2) = "*PM*whyC"
-        NewQuizMaker.KeepQuestions(Quiz, New List(Of Integer)(New Integer() {1, 2}))
-        Assert.Equal(2, Quiz.Count)
-        Assert.Equal("B", Quiz.Question(0))
-        Assert.Equal("C", Quiz.Question(1))
-        Assert.Equal("Ca", Quiz.Answers(1, 0))
-        Assert.Equal("*PM*whyC", QuestionExplanation(1))
-    End Sub
-
-    <Fact>
-    Public Sub QuestionListWrittenForTheDialogsIsReadBack()
-        Dim FileName As String = Path.Combine(Path.GetTempPath(), "tempques_test.txt")
-        ' As the main window writes it: Str(number) & "|;" & question & "*|*", on one line.
-        File.WriteAllText(FileName, " 1|;What is 2 + 2?*|* 2|;Capital of France?*|*" & vbCrLf)
-        Try
-            Assert.Equal(New String() {"What is 2 + 2?", "Capital of France?"}, QuestionFinder.ReadQuestionList(FileName).ToArray())
-        Finally
-            File.Delete(FileName)
-        End Try
     End Sub
 
     <Fact>

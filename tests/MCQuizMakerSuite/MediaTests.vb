@@ -87,6 +87,12 @@ Public Class MediaTests
         Dim page As String = ExportedPage()
         Assert.Contains("<body background =""Resources/Images/bkground3.gif""", page)
 
+        ' Format > Quiz background > Default background colour takes the picture away again.
+        Dim Main As New MultipleChoiceQuizMaker
+        Main.mnuISetDefaultBackgroundColour.PerformClick()
+        Main.Dispose()
+        Assert.DoesNotContain("bkground3", ExportedPage())
+
         ' A colour means no picture.
         dialog.SetColour(Color.FromArgb(255, 17, 34, 51))
         dialog.StoreChoice()

@@ -27,6 +27,13 @@ Public Class OutputTests
     <Fact>
     Public Sub QuizSavedInTheProjectsFolderOpensAgainThroughTheFileDialog()
         Dim quizFile As String = Path.Combine(root, "My Quizzes", "addition.MCQuiz")
+        ' What the question and answer property dialogs store.
+        MCQuizObj.Critical(1) = 1
+        MCQuizObj.m_Hints(1) = "Think of the sky"
+        MultiAnswers(1) = True
+        QuestionExplanation(1) = "*PM*Red is a colour"
+        AnsTips(1, 1) = "*TM*Right*TME*"
+        AnsTips(0, 1) = "*C*"
 
         ' The save dialog accepts a file in the projects folder on the first try.
         WithDialogs(quizFile, messages, Sub() Assert.True(MCQuizObj.Save()))
@@ -44,6 +51,15 @@ Public Class OutputTests
         Assert.Equal("Which is a colour?", MCQuizObj.Question(1))
         Assert.Equal("red", MCQuizObj.Answers(1, 1))
         Assert.Equal(2, MCQuizObj.CorrectAnswer(1))
+        Assert.Equal(1, MCQuizObj.Critical(1))
+        Assert.Equal(0, MCQuizObj.Critical(0))
+        Assert.Equal("Think of the sky", MCQuizObj.Hints(1))
+        Assert.True(MultiAnswers(1))
+        Assert.False(MultiAnswers(0))
+        Assert.Equal("*PM*Red is a colour", QuestionExplanation(1))
+        Assert.Equal("*TM*Right*TME*", AnsTips(1, 1))
+        Assert.Equal("*C*", AnsTips(0, 1))
+        Assert.True(String.IsNullOrEmpty(AnsTips(0, 0)))
     End Sub
 
     <Fact>

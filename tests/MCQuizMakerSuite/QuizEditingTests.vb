@@ -3,10 +3,10 @@ Imports System.Windows.Forms
 Imports MC_Quiz_Maker_Suite
 
 ''' <summary>
-''' Editing a quiz in the main window as the user does it (typing, the toolbar, the pass mark box)
-''' and the answer properties dialog: going back to an edited question and deleting a question,
-''' the pass mark that goes into the quiz page, the tip of a correct answer, and the placeholder
-''' for a picture that is gone.
+''' Editing a quiz in the main window as the user does it (typing, the toolbar, the pass mark box,
+''' the question order, new quiz and finder dialogs) and the answer properties dialog: going back
+''' to an edited question and deleting a question, the pass mark that goes into the quiz page, the
+''' tip of a correct answer, pictures of two sizes, and the placeholder for a picture that is gone.
 ''' </summary>
 Public Class QuizEditingTests
     Implements IDisposable
@@ -37,9 +37,14 @@ Public Class QuizEditingTests
         ClickToolbar(Main, Main.tlbBNextQuestion)
     End Sub
 
-    <Fact>
-    Public Sub EditedQuestionIsKeptWhenGoingBackAndDeletingAQuestionKeepsTheOthers()
+    ''' <summary>
+    ''' Types questions A?, B? and C? into the main window and shows question 1 again, then makes
+    ''' the Click (a menu or button of the window), answers a dialog that opens with Answer, and
+    ''' hands the window to Check. No message may show.
+    ''' </summary>
+    Private Shared Sub OnThreeQuestions(ByVal Click As Action(Of MultipleChoiceQuizMaker), ByVal Answer As Action(Of Form), ByVal Check As Action(Of MultipleChoiceQuizMaker))
         Dim Main As New MultipleChoiceQuizMaker
+        Dim messages As New List(Of String)
         Main.Show()
         Try
             Main.txtQuizTitle.Text = "Three"
@@ -47,28 +52,92 @@ Public Class QuizEditingTests
             TypeQuestion(Main, "B?", 2, "b1", "b2")
             TypeQuestion(Main, "C?", 1, "c1", "c2", "c3")
             ClickToolbar(Main, Main.tlbBGoFirstQuestion)
-            ClickToolbar(Main, Main.tlbBNextQuestion)
-            Main.txtQuestion.Text = "B edited?"
-
-            ClickToolbar(Main, Main.tlbBPreviousQuestion)
-            Assert.Equal("A?", Main.txtQuestion.Text)
-            Assert.Equal("B edited?", MCQuizObj.Question(1))
-
-            ' The next questions move up with their answers and answer tips.
-            ClickToolbar(Main, Main.tlbBNextQuestion)
             AnsTips(2, 2) = "*TM*tip of c3*TME*"
-            ClickToolbar(Main, Main.tlbBDeleteQuestion)
-
-            Assert.Empty(dialogs.Seen)
-            Assert.Equal(New String() {"A?", "C?"}, MCQuizObj.m_Question)
-            Assert.Equal("C?", Main.txtQuestion.Text)
-            Assert.Equal("c3", MCQuizObj.Answers(1, 2))
-            Assert.Equal(1, MCQuizObj.CorrectAnswer(1))
-            Assert.Equal("*TM*tip of c3*TME*", AnsTips(2, 1))
+            QuestionExplanation(2) = "*PM*why C"
+            WithDialogs("", messages, Sub() Click(Main), Answer)
+            Assert.Empty(messages)
+            Check(Main)
         Finally
             Main.Hide()
             Main.Dispose()
         End Try
+    End Sub
+
+    <Fact>
+    Public Sub EditedQuestionIsKeptWhenGoingBackAndDeletingAQuestionKeepsTheOthers()
+        OnThreeQuestions(Sub(Main)
+                             ClickToolbar(Main, Main.tlbBNextQuestion)
+                             Main.txtQuestion.Text = "B edited?"
+                             ClickToolbar(Main, Main.tlbBPreviousQuestion)
+                             Assert.Equal("A?", Main.txtQuestion.Text)
+                             Assert.Equal("B edited?", MCQuizObj.Question(1))
+                             ' The next questions move up with their answers and answer tips.
+                             ClickToolbar(Main, Main.tlbBNextQuestion)
+                             ClickToolbar(Main, Main.tlbBDeleteQuestion)
+                         End Sub, Nothing,
+                         Sub(Main)
+                             Assert.Equal(New String() {"A?", "C?"}, MCQuizObj.m_Question)
+                             Assert.Equal("C?", Main.txtQuestion.Text)
+                             Assert.Equal("c3", MCQuizObj.Answers(1, 2))
+                             Assert.Equal(1, MCQuizObj.CorrectAnswer(1))
+                             Assert.Equal("*TM*tip of c3*TME*", AnsTips(2, 1))
+                         End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub ChangedQuestionOrderTakesAnswersTipsAndExplanationsAlong()
+        ' Quiz > Change question order: C? moved to the top.
+        OnThreeQuestions(Sub(Main) Main.MenuItem8.PerformClick(),
+                         Sub(f)
+                             Dim Order As MoveQuestions = CType(f, MoveQuestions)
+                             Order.ListBox1.SelectedIndex = 2
+                             Order.btnUp.PerformClick()
+                             Order.btnUp.PerformClick()
+                             Order.btnOK.PerformClick()
+                         End Sub,
+                         Sub(Main)
+                             Assert.Equal(New String() {"C?", "A?", "B?"}, MCQuizObj.m_Question.Take(3).ToArray())
+                             Assert.Equal("c3", MCQuizObj.Answers(0, 2))
+                             Assert.Equal(2, MCQuizObj.CorrectAnswer(2))
+                             Assert.Equal("*TM*tip of c3*TME*", AnsTips(2, 0))
+                             Assert.Equal("*PM*why C", QuestionExplanation(0))
+                             Assert.Equal("C?", Main.txtQuestion.Text)
+                         End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub NewQuizFromSelectedQuestionsKeepsTheTickedOnes()
+        OnThreeQuestions(Sub(Main) Main.MakeQuizWithSelectedQuestions.PerformClick(),
+                         Sub(f)
+                             Dim Maker As NewQuizMaker = CType(f, NewQuizMaker)
+                             Maker.CheckedListBox1.SetItemChecked(1, True)
+                             Maker.CheckedListBox1.SetItemChecked(2, True)
+                             Maker.TextBox1.Text = "Two"
+                             Maker.btnOK.PerformClick()
+                         End Sub,
+                         Sub(Main)
+                             Assert.Equal(2, MCQuizObj.Count)
+                             Assert.Equal("B?", MCQuizObj.Question(0))
+                             Assert.Equal("c3", MCQuizObj.Answers(1, 2))
+                             Assert.Equal("*PM*why C", QuestionExplanation(1))
+                             Assert.Equal("Two", Main.txtQuizTitle.Text)
+                             Assert.Equal("Untitled.MCQuiz", MCQuizObj.m_Filename)
+                         End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub QuestionFinderGoesToTheQuestionFound()
+        OnThreeQuestions(Sub(Main) Main.GoToQuestionButton.PerformClick(),
+                         Sub(f)
+                             Dim Finder As QuestionFinder = CType(f, QuestionFinder)
+                             Finder.TextBox1.Text = "C"
+                             Assert.Equal(New Object() {"3. C?"}, Finder.ListBox1.Items.Cast(Of Object)().ToArray())
+                             Finder.btnGo.PerformClick()
+                         End Sub,
+                         Sub(Main)
+                             Assert.Equal("C?", Main.txtQuestion.Text)
+                             Assert.Equal("3", Main.LblQuestionNumber.Text)
+                         End Sub)
     End Sub
 
     <Fact>
@@ -120,6 +189,36 @@ Public Class QuizEditingTests
             Assert.Equal("2*P*cat.gif*PE**TM*Look closer*TME*", AnsTips(0, 0))
         Finally
             Dialog.Dispose()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub SmallPictureAfterALargeOneLeavesTheOriginalSizeBoxUnticked()
+        ' 300 x 200 is over the preview's size, 90 x 60 within it.
+        Dim large As String = Path.Combine(root, "large.png")
+        Dim small As String = Path.Combine(root, "small.png")
+        Using picture As New Bitmap(300, 200)
+            picture.Save(large, Imaging.ImageFormat.Png)
+        End Using
+        Using picture As New Bitmap(90, 60)
+            picture.Save(small, Imaging.ImageFormat.Png)
+        End Using
+        Dim messages As New List(Of String)
+        Dim Main As New MultipleChoiceQuizMaker
+        Main.Show()
+        Try
+            WithDialogs(large, messages, Sub() ClickToolbar(Main, Main.tlbBInsertImage))
+            Assert.True(Main.OriginalImageSize.Visible)
+            Main.OriginalImageSize.Checked = True
+
+            WithDialogs(small, messages, Sub() ClickToolbar(Main, Main.tlbBInsertImage))
+            Assert.Empty(messages)
+            Assert.Equal(90, Main.pbPreview.Width)
+            Assert.False(Main.OriginalImageSize.Visible)
+            Assert.False(Main.OriginalImageSize.Checked)
+        Finally
+            Main.Hide()
+            Main.Dispose()
         End Try
     End Sub
 

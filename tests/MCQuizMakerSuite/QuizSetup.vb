@@ -120,13 +120,17 @@ Friend Module QuizSetup
         Settings.Save()
     End Sub
 
+    ''' <summary>True while WithDialogs answers the dialogs (DialogWatch then leaves them alone).</summary>
+    Friend Answering As Boolean
+
     ''' <summary>
     ''' Answers the program's dialogs while Action runs, as the user would: a file dialog gets FilePath
     ''' and its Save/Open button; a message is noted in Messages and closed; any other dialog that
-    ''' shows is handed to Other (which answers it).
+    ''' shows is handed to Other (which answers it), or without one noted and closed.
     ''' </summary>
     Friend Sub WithDialogs(ByVal FilePath As String, ByVal Messages As List(Of String), ByVal Action As Action, Optional ByVal Other As Action(Of Form) = Nothing)
         Dim answerer As New Timer With {.Interval = 200}
+        Answering = True
         AddHandler answerer.Tick,
             Sub()
                 For Each f As Form In Application.OpenForms.Cast(Of Form)().ToArray()
@@ -157,6 +161,9 @@ Friend Module QuizSetup
                         f.Close()
                     ElseIf f.Modal AndAlso Other IsNot Nothing Then
                         Other(f)
+                    ElseIf f.Modal Then
+                        Messages.Add(f.GetType().Name)
+                        f.Close()
                     End If
                 Next
             End Sub
@@ -164,6 +171,7 @@ Friend Module QuizSetup
         Try
             Action()
         Finally
+            Answering = False
             answerer.Stop()
             answerer.Dispose()
         End Try
@@ -184,6 +192,7 @@ Friend Class DialogWatch
 
     Public Sub New()
         AddHandler Watch.Tick, Sub()
+                                   If Answering Then Return
                                    For Each Dialog As Form In Application.OpenForms.Cast(Of Form)().ToArray()
                                        If Dialog.Modal Then
                                            Dim Text As Reflection.FieldInfo = Dialog.GetType().GetField("msgbox_text", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic)

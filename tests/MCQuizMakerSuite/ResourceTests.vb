@@ -84,6 +84,21 @@ Public Class ResourceTests
     End Sub
 
     <Fact>
+    Public Sub OnePageQuizBuildsFromEachOfItsBuiltInTemplatesForAnUnregisteredUser()
+        NewQuiz("Capitals", New String() {"What is the capital of France?", "2", "Rome", "Paris"})
+        m_ProgramType = 1
+        ' The plain page and the two PHP pages (SaveOption 4 and 5), with and without the floating menu.
+        For Each floating As Boolean In New Boolean() {False, True}
+            MCQuizObj.FloatingMenu = floating
+            For Each form As Integer In New Integer() {0, 4, 5}
+                SaveOption = form
+                MCQuizObj.makeHTML("hallo")
+                Assert.True(BackGroundWorkerSuccess, "template refused: floating " & floating & ", SaveOption " & form)
+            Next
+        Next
+    End Sub
+
+    <Fact>
     Public Sub BrowserConfigOfABuiltInTemplateFailsWhenOneOfItsMarkersIsMissing()
         Dim quiz As New clsMCQuiz
         For Each name As String In New String() {"EMCTemplate", "MCTemplate", "RMCTemplate", "PTTemplate"}

@@ -48,4 +48,51 @@ Public Class TaskManagerTests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub ViewHandsThePageToTheViewer()
+        ' A viewer that notes the page it is given.
+        Dim Viewer As String = Path.Combine(root, "viewer.sh")
+        Dim Viewed As String = Path.Combine(root, "viewed.txt")
+        File.WriteAllText(Viewer, "#!/bin/sh" & vbLf & "echo ""$1"" > """ & Viewed & """" & vbLf)
+        Process.Start("chmod", "+x """ & Viewer & """").WaitForExit()
+        Dim KeptViewer As String = DefaultViewer
+        DefaultViewer = Viewer
+        Dim Manager As New taskManager
+        Manager.Show()
+        Try
+            Manager.clb_Models.SetItemChecked(0, True)
+            Manager.ViewTheTaskManagerToolStripMenuItem.PerformClick()
+        Finally
+            DefaultViewer = KeptViewer
+            Manager.Close()
+            Manager.Dispose()
+        End Try
+        Dim Waited As Integer = 0
+        Do While Not File.Exists(Viewed) And Waited < 50
+            Threading.Thread.Sleep(100)
+            Waited += 1
+        Loop
+        Assert.Equal(Path.Combine(root, "temp.html"), File.ReadAllText(Viewed).Trim())
+    End Sub
+
+    <Fact>
+    Public Sub PageSavedIntoTheProjectsFolderLeavesItsPicturesAndSounds()
+        ' The projects folder as the program names it (with a backslash).
+        PrepareProjects(root)
+        Dim Projects As String = Path.Combine(root, "My Quizzes")
+        Dim messages As New List(Of String)
+        Dim Manager As New taskManager
+        Manager.Show()
+        Try
+            WithDialogs(Path.Combine(Projects, "Tasks.html"), messages, Sub() Manager.SaveAsToolStripMenuItem.PerformClick())
+        Finally
+            Manager.Close()
+            Manager.Dispose()
+        End Try
+        Assert.Empty(messages)
+        Assert.True(File.Exists(Path.Combine(Projects, "Tasks.html")))
+        Assert.True(File.Exists(Path.Combine(Projects, "Resources", "Images", "correct.gif")))
+        Assert.True(File.Exists(Path.Combine(Projects, "Resources", "Sounds", "tt.wav")))
+    End Sub
+
 End Class
