@@ -47,15 +47,24 @@ Public Class dlgUserProjectsFolder
             Folder = StandardProjectsFolder()
         End If
         If Folder <> UserProjectsFolder Then
+            Dim OldFolder As String = UserProjectsFolder
             UserProjectsFolder = Folder
             UserTempFolder = Folder & "\Resources\Temp"
             ' A new folder is laid out and filled as on the first run. One that exists already (for
             ' example just made in the folder dialog) gets the missing subfolders and files.
             FirstorNewRun()
-            Dim SubFolder As String
-            For Each SubFolder In New String() {"Resources\Database", "Resources\Images", "Resources\MyEBook\AddFiles", "Resources\Sounds", "Resources\Temp", "Templates"}
-                My.Computer.FileSystem.CreateDirectory(Folder & "\" & SubFolder)
-            Next
+            Try
+                Dim SubFolder As String
+                For Each SubFolder In New String() {"Resources\Database", "Resources\Images", "Resources\MyEBook\AddFiles", "Resources\Sounds", "Resources\Temp", "Templates"}
+                    My.Computer.FileSystem.CreateDirectory(Folder & "\" & SubFolder)
+                Next
+            Catch ex As Exception
+                ' A folder that cannot be written to is not taken.
+                UserProjectsFolder = OldFolder
+                UserTempFolder = OldFolder & "\Resources\Temp"
+                MsgBox(ex.Message, MsgBoxStyle.Exclamation, Me.Text)
+                Exit Sub
+            End Try
             mustBeThereFiles()
         End If
         ' Saved only once the folder is laid out: FirstorNewRun ends the program when it cannot be
