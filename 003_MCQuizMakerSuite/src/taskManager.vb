@@ -371,7 +371,11 @@ EmailSkip:
         sSource = UserProjectsFolder
         sDestination = sSource & "\temp.html"
         SaveOption = 0
-        ShowPage(sDestination)
+        Try
+            ShowPage(sDestination)
+        Catch ex As Exception
+            MsgBox("The page could not be shown in your Internet browser." & vbCrLf & ex.Message, MsgBoxStyle.Exclamation, "Multiple Choice Quiz Maker")
+        End Try
     End Sub
 
     Private Sub SaveAsToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SaveAsToolStripMenuItem.Click
@@ -393,7 +397,7 @@ EmailSkip:
         ' When the target is the projects folder itself, only the page is copied. Running the
         ' steps below there would delete the projects folder's own Resources, which are the source
         ' of the later copies.
-        If fs.FileExists(FileName1) And fs.GetParentFolderName(filename) = UserProjectsFolder.Replace("\"c, System.IO.Path.DirectorySeparatorChar) Then
+        If fs.FileExists(FileName1) And fs.GetParentFolderName(filename).Replace("\"c, System.IO.Path.DirectorySeparatorChar) = UserProjectsFolder.Replace("\"c, System.IO.Path.DirectorySeparatorChar) Then
             fs.CopyFile(FileName1, filename, True)
             Exit Sub
         Else

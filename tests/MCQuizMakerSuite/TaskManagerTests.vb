@@ -84,7 +84,8 @@ Public Class TaskManagerTests
         Dim Manager As New taskManager
         Manager.Show()
         Try
-            WithDialogs(Path.Combine(Projects, "Tasks.html"), messages, Sub() Manager.SaveAsToolStripMenuItem.PerformClick())
+            ' The dialog opens in the projects folder: only the name is typed.
+            WithDialogs("Tasks.html", messages, Sub() Manager.SaveAsToolStripMenuItem.PerformClick())
         Finally
             Manager.Close()
             Manager.Dispose()
