@@ -39,8 +39,8 @@ Partial Public Class clsMCQuiz
     ''' Builds the page of the quiz type 1 (all questions on one page, menu "Single page") and returns a
     ''' plain-text copy for printing; SaveOption 50 is the print run. It is built exactly as
     ''' makeSinglePageHTML builds its page, with the same template markers, from the templates of this
-    ''' type: unregistered users always get the built-in MCTemplate (SMCTemplate with the floating menu),
-    ''' MCTemplatePHP/SMCTemplatePHP and MCTemplatePHP2/SMCTemplatePHP2 for the two PHP outputs;
+    ''' type: unregistered users always get the built-in page of the type (PageTemplate), plain or one of
+    ''' the two PHP forms;
     ''' registered users get their own Templates\MCETemplate*.html, written from the built-in one when it
     ''' is missing. "Edit1" to "Edit5" return the template a registered user edits for each quiz type
     ''' (Edit4: the task manager); for an unregistered user they show why not and return "55".
@@ -55,21 +55,19 @@ Partial Public Class clsMCQuiz
         End Try
     End Function
 
-    ''' <summary>The built-in template of the page being made, for the plain page (0) and the two PHP pages (1, 2).</summary>
+    ''' <summary>
+    ''' The built-in template of the page being made, for the plain page (0) and the two PHP pages (1, 2).
+    ''' The one-page types (MCTemplate*, SMCTemplate* with the floating menu) are the same pages with their
+    ''' ONEPAGE and FLOATING flags set, so their length, which the unregistered check measures, is the same.
+    ''' </summary>
     Private Function PageTemplate(ByVal datholder As Integer) As String
-        If Not m_OnePageQuiz Then
-            If datholder = 1 Then Return My.Resources.EMCTemplatePHP
-            If datholder = 2 Then Return My.Resources.EMCTemplatePHP2
-            Return My.Resources.EMCTemplate
-        End If
-        If m_FloatingMenu Then
-            If datholder = 1 Then Return My.Resources.SMCTemplatePHP
-            If datholder = 2 Then Return My.Resources.SMCTemplatePHP2
-            Return My.Resources.SMCTemplate
-        End If
-        If datholder = 1 Then Return My.Resources.MCTemplatePHP
-        If datholder = 2 Then Return My.Resources.MCTemplatePHP2
-        Return My.Resources.MCTemplate
+        Dim page As String = My.Resources.EMCTemplate
+        If datholder = 1 Then page = My.Resources.EMCTemplatePHP
+        If datholder = 2 Then page = My.Resources.EMCTemplatePHP2
+        If Not m_OnePageQuiz Then Return page
+        page = page.Replace("var ONEPAGE=0;", "var ONEPAGE=1;")
+        If m_FloatingMenu Then page = page.Replace("var FLOATING=0;", "var FLOATING=1;")
+        Return page
     End Function
 
     ''' <summary>The file name of a registered user's own template in the Templates folder.</summary>
