@@ -1,7 +1,7 @@
 ' Stand-in for AxSHDocVw.AxWebBrowser, the ActiveX wrapper of Internet Explorer's browser control (a renderer
 ' that neither Mono nor this machine has). A plain control with the members MCQuizMakerSuite calls: Navigate
-' shows the address and, for a local file, the document's source text; Stop marks the page as stopped. It
-' renders nothing. The Enter event and the size and location come from Control.
+' shows the address and, for a local file, the document's source text with long lines cut; Stop marks the
+' page as stopped. It renders nothing. The Enter event and the size and location come from Control.
 Imports System.IO
 
 Namespace Global.AxSHDocVw
@@ -34,7 +34,9 @@ Namespace Global.AxSHDocVw
             If Path.DirectorySeparatorChar = "/"c Then localPath = localPath.Replace("\"c, "/"c)
             Try
                 If File.Exists(localPath) Then
-                    m_Document.Text = File.ReadAllText(localPath)
+                    ' Mono's TextBox takes minutes over a line of tens of thousands of characters (the
+                    ' templates have such lines): each line shows its first 1000.
+                    m_Document.Lines = Array.ConvertAll(File.ReadAllLines(localPath), Function(Line) If(Line.Length > 1000, Line.Substring(0, 1000), Line))
                 Else
                     m_Document.Text = URL
                 End If

@@ -194,7 +194,7 @@ Partial Public Class MultipleChoiceQuizMaker
 
             Me.CurrentPicture = UserProjectsFolder & "\Resources\Images\" & x
             PicWidth = pbPreview.Width
-            If OriginalImageSize.Checked Then PicWidth = ImageMaxWidth
+            If OriginalImageSize.Checked And OriginalImageSize.Visible Then PicWidth = ImageMaxWidth
             Dim y As Image
 
             Try
@@ -215,7 +215,7 @@ Partial Public Class MultipleChoiceQuizMaker
             Try
                 PicHeight = pbPreview.Height
                 Align = MCQuizObj.ImageAlignment
-                If OriginalImageSize.Checked Then
+                If OriginalImageSize.Checked And OriginalImageSize.Visible Then
                     PicHeight = ImageMaxHeight
                 End If
             Catch
@@ -229,11 +229,11 @@ Partial Public Class MultipleChoiceQuizMaker
                 ' The setting ends in 1 for a border and 0 for none, and gets a leading 1 when the
                 ' original image size is used: "0" no border, "1" border, "10" no border at
                 ' original size, "11" border at original size.
-                If OriginalImageSize.Checked = True Then ImageBorderSetting = "10"
+                If OriginalImageSize.Checked = True And OriginalImageSize.Visible = True Then ImageBorderSetting = "10"
             Else
                 MCQuizObj.ImageBorder = True
                 ImageBorderSetting = "1"
-                If OriginalImageSize.Checked = True Then ImageBorderSetting = "11"
+                If OriginalImageSize.Checked = True And OriginalImageSize.Visible = True Then ImageBorderSetting = "11"
             End If
 
         End If

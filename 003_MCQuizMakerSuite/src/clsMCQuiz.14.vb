@@ -847,12 +847,8 @@ boy:
         heap = ""
         For O = 0 To V2
             CN = AnswerCount(O)
-            If CN < 2 Then
-                ' Slots beyond AnswerCount are blanked so stale text is not written out. Answers
-                ' itself is changed by this.
-                Answers(O, 1) = ""
-            End If
-            filez(O) = "answerB[" & Str(O + 1) & "]=""" & Answers(O, 1) & """;"
+            ' Slots beyond AnswerCount are written out empty; the quiz's own answers stay as they are.
+            filez(O) = "answerB[" & Str(O + 1) & "]=""" & If(CN < 2, "", Answers(O, 1)) & """;"
             heap = heap & filez(O)
 
         Next O
@@ -870,10 +866,7 @@ boy:
 
         For O = 0 To V2
             CN = AnswerCount(O)
-            If CN < 3 Then
-                Answers(O, 2) = ""
-            End If
-            filez(O) = "answerC[" & Str(O + 1) & "]=""" & Answers(O, 2) & """;"
+            filez(O) = "answerC[" & Str(O + 1) & "]=""" & If(CN < 3, "", Answers(O, 2)) & """;"
             heap = heap & filez(O)
 
         Next O
@@ -893,10 +886,7 @@ boy:
 
         For O = 0 To V2
             CN = AnswerCount(O)
-            If CN < 4 Then
-                Answers(O, 3) = ""
-            End If
-            filez(O) = "answerD[" & Str(O + 1) & "]=""" & Answers(O, 3) & """;"
+            filez(O) = "answerD[" & Str(O + 1) & "]=""" & If(CN < 4, "", Answers(O, 3)) & """;"
             heap = heap & filez(O)
 
         Next O

@@ -62,9 +62,10 @@ Partial Public Class clsMCQuiz
         End If
 
         Try
-            ' PHP export (options 4 and 5) is refused for program types 3 and 4. The user only
-            ' sees the resource message and nothing is written.
-            If SaveOption = 4 Or SaveOption = 5 Then
+            ' PHP export (options 4 and 5, and 72 and 73 of the upload) is refused for program types
+            ' 3 and 4. The user only sees the resource message, and nothing is written or uploaded.
+            If SaveOption = 4 Or SaveOption = 5 Or SaveOption = 72 Or SaveOption = 73 Then
+                If m_ProgramType = 3 Or m_ProgramType = 4 Then BackGroundWorkerSuccess = False
                 If m_ProgramType = 3 Then
                     Dim msg As New MessageFormOK
                     Dim text As String

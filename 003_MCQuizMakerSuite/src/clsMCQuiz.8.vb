@@ -150,7 +150,8 @@ Partial Public Class clsMCQuiz
         intTitlePosition = InStr(NewText, "//**Red")
         strPasswordRestrictStart = Mid(NewText, 1, intTitlePosition - 1)
         strPasswordRestrictEnd = Mid(NewText, intTitlePosition + 15, intTitleLength)
-        NewText = strPasswordRestrictStart & "Red=""" & PasswordUser & """" & strPasswordRestrictEnd
+        ' With the access restriction off the page gets no user password (and no tries limit below).
+        NewText = strPasswordRestrictStart & "Red=""" & If(m_RestrictAccess, PasswordUser, "") & """" & strPasswordRestrictEnd
         '
         'This inserts the stored passwords into the text for comparison at startup.
         '
@@ -178,7 +179,7 @@ Partial Public Class clsMCQuiz
         'ADDITION OF SECURITY FOR TRIES USING CD-ROM and CBT. 19 January 2012
         ' Firefox security does not allow cookies or JScripts timeing
         ' Write Amber global variable into document
-        NewText = strPasswordRestrictStart & "var Amber=" & Str(MCQuizObj.AllowedTries) & strPasswordRestrictEnd
+        NewText = strPasswordRestrictStart & "var Amber=" & Str(If(m_RestrictAccess, MCQuizObj.AllowedTries, 0)) & strPasswordRestrictEnd
         Text = Replace(Text, "<!--ANCHOR#100-->", NewText)
         Return Nothing
 

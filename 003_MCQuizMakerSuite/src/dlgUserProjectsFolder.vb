@@ -50,8 +50,13 @@ Public Class dlgUserProjectsFolder
             Dim OldFolder As String = UserProjectsFolder
             UserProjectsFolder = Folder
             UserTempFolder = Folder & "\Resources\Temp"
-            ' A new folder is laid out and filled as on the first run. One that exists already (for
-            ' example just made in the folder dialog) gets the missing subfolders and files.
+            ' A new folder is laid out and filled as on the first run. The folder dialog makes a new
+            ' folder at once, so an empty one is given to FirstorNewRun to make again; one that holds
+            ' files already gets the missing subfolders and files.
+            Try
+                If IO.Directory.Exists(Folder) AndAlso IO.Directory.GetFileSystemEntries(Folder).Length = 0 Then IO.Directory.Delete(Folder)
+            Catch
+            End Try
             FirstorNewRun()
             Try
                 Dim SubFolder As String

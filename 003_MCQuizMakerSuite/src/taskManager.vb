@@ -403,7 +403,7 @@ EmailSkip:
         Else
             ' Saving under "My Quizzes\Resources" only shows a warning, and the copy still goes
             ' ahead.
-            If InStr(fs.GetParentFolderName(filename), "My Quizzes\Resources") > 0 Then
+            If InStr(fs.GetParentFolderName(filename).Replace("\"c, System.IO.Path.DirectorySeparatorChar), "My Quizzes" & System.IO.Path.DirectorySeparatorChar & "Resources") > 0 Then
                 Dim frmNew As New MessageFormOK
                 frmNew.Label1.Text = ResourcesManager.GetString("TMMessageOtherFolder.Text")
 

@@ -24,11 +24,7 @@ Public Class MediaTests
 
     ''' <summary>The HTML export into root\out: the page's text.</summary>
     Private Function ExportedPage() As String
-        SaveOption = 1
-        Directory.CreateDirectory(Path.Combine(root, "out"))
-        Assert.True(MCQuizObj.SaveAsHTML(Path.Combine(root, "out", "Media.MCQuiz")))
-        Assert.True(BackGroundWorkerSuccess)
-        Return File.ReadAllText(Path.Combine(root, "out", "Media.html"))
+        Return QuizSetup.ExportedPage(Path.Combine(root, "out", "Media.MCQuiz"))
     End Function
 
     <Fact>

@@ -4,7 +4,8 @@ Imports MC_Quiz_Maker_Suite
 
 ''' <summary>
 ''' Files and output of the main window: saving into the projects folder and opening through the
-''' file dialogs, the print copy (makeHTML's print run) and the SCORM package's page.
+''' file dialogs, the page's password prompt as the access restrictions set it, the print copy
+''' (makeHTML's print run) and the SCORM package's page.
 ''' </summary>
 Public Class OutputTests
     Implements IDisposable
@@ -60,6 +61,37 @@ Public Class OutputTests
         Assert.Equal("*TM*Right*TME*", AnsTips(1, 1))
         Assert.Equal("*C*", AnsTips(0, 1))
         Assert.True(String.IsNullOrEmpty(AnsTips(0, 0)))
+    End Sub
+
+    ''' <summary>Security > Quiz access restrictions: Restrict ticked or not, user password, tries, OK.</summary>
+    Private Shared Sub Restrict(ByVal Restricted As Boolean, ByVal UserPassword As String, ByVal Tries As Integer)
+        Dim Dialog As New Password
+        Dialog.Show()
+        Dialog.CheckBox1.Checked = Restricted
+        Dialog.TextBox1.Text = UserPassword
+        Dialog.NumericUpDown1.Value = Tries
+        Dialog.btnOK.PerformClick()
+        Dialog.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub PageAsksForThePasswordOnlyWhileAccessIsRestricted()
+        Restrict(True, "pw", 3)
+        Dim page As String = ExportedPage(Path.Combine(root, "restricted.MCQuiz"))
+        Assert.Contains("Red=""pw""", page)
+        Assert.Contains("var Amber= 3", page)
+
+        ' Unticked with the password and tries still typed in, also once saved and opened again.
+        Restrict(False, "pw", 3)
+        Dim quizFile As String = Path.Combine(root, "My Quizzes", "restricted.MCQuiz")
+        WithDialogs(quizFile, messages, Sub() Assert.True(MCQuizObj.Save()))
+        MCQuizObj = New clsMCQuiz
+        CurrentQuizObject = MCQuizObj
+        WithDialogs(quizFile, messages, Sub() Assert.True(MCQuizObj.Open()))
+        Assert.Empty(messages)
+        page = ExportedPage(Path.Combine(root, "restricted.MCQuiz"))
+        Assert.DoesNotContain("Red=""pw""", page)
+        Assert.Contains("var Amber= 0", page)
     End Sub
 
     <Fact>

@@ -78,9 +78,7 @@ Public Class PublishTests
 
     ''' <summary>The quiz page as the HTML export writes it.</summary>
     Private Function ExportedPage() As String
-        SaveOption = 1
-        Assert.True(MCQuizObj.SaveAsHTML(Path.Combine(root, "Published.MCQuiz")))
-        Return File.ReadAllText(Path.Combine(root, "Published.html"))
+        Return QuizSetup.ExportedPage(Path.Combine(root, "Published.MCQuiz"))
     End Function
 
     <Fact>
@@ -184,6 +182,21 @@ Public Class PublishTests
         Assert.False(options.StoreChoice())
         Assert.Equal(0, SaveOption)
         options.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub PhpUploadOfARevisionQuizIsRefusedAndNothingIsStaged()
+        Dim messages As New List(Of String)
+        m_ProgramType = PROGRAM_TYPE.ProgramRevision
+        ' As File > Upload > PHP page hands it on after MYPHP.
+        SaveOption = 72
+        ResourcesManager = New LanguageResources(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "QuizResources", "language", "en", "Resource.xml"))
+        WithDialogs("", messages, Sub() Assert.False(MCQuizObj.Save()))
+        ' After the question about the revision page's pictures (this projects folder lacks them).
+        Assert.Equal("The Revision template cannot be saved as a PHP quiz. Please choose another template.", messages.Last())
+        ' The upload stops here: nothing was built.
+        Assert.False(BackGroundWorkerSuccess)
+        Assert.False(File.Exists(Path.Combine(UserTempFolder, "FTPUpload", "Published.php")))
     End Sub
 
     <Fact>

@@ -192,17 +192,19 @@ Public Class QuizEditingTests
         End Try
     End Sub
 
+    ''' <summary>A picture of the given size in the test folder; 300 x 200 is over the preview's size, 90 x 60 within it.</summary>
+    Private Function NewPicture(ByVal Name As String, ByVal Width As Integer, ByVal Height As Integer) As String
+        Dim File As String = Path.Combine(root, Name)
+        Using picture As New Bitmap(Width, Height)
+            picture.Save(File, Imaging.ImageFormat.Png)
+        End Using
+        Return File
+    End Function
+
     <Fact>
     Public Sub SmallPictureAfterALargeOneLeavesTheOriginalSizeBoxUnticked()
-        ' 300 x 200 is over the preview's size, 90 x 60 within it.
-        Dim large As String = Path.Combine(root, "large.png")
-        Dim small As String = Path.Combine(root, "small.png")
-        Using picture As New Bitmap(300, 200)
-            picture.Save(large, Imaging.ImageFormat.Png)
-        End Using
-        Using picture As New Bitmap(90, 60)
-            picture.Save(small, Imaging.ImageFormat.Png)
-        End Using
+        Dim large As String = NewPicture("large.png", 300, 200)
+        Dim small As String = NewPicture("small.png", 90, 60)
         Dim messages As New List(Of String)
         Dim Main As New MultipleChoiceQuizMaker
         Main.Show()
@@ -216,6 +218,33 @@ Public Class QuizEditingTests
             Assert.Equal(90, Main.pbPreview.Width)
             Assert.False(Main.OriginalImageSize.Visible)
             Assert.False(Main.OriginalImageSize.Checked)
+        Finally
+            Main.Hide()
+            Main.Dispose()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub EnlargedSmallPictureKeepsItsSizeBesideALargeOneAtOriginalSize()
+        Dim messages As New List(Of String)
+        Dim Main As New MultipleChoiceQuizMaker
+        Main.Show()
+        Try
+            Main.txtQuizTitle.Text = "Pictures"
+            WithDialogs(NewPicture("large.png", 300, 200), messages, Sub() ClickToolbar(Main, Main.tlbBInsertImage))
+            Main.OriginalImageSize.Checked = True
+            TypeQuestion(Main, "A?", 1, "a1", "a2")
+            WithDialogs(NewPicture("small.png", 90, 60), messages, Sub() ClickToolbar(Main, Main.tlbBInsertImage))
+            Main.btnIncreaseWidth.PerformClick()
+            Main.btnIncreaseWidth.PerformClick()
+            TypeQuestion(Main, "B?", 1, "b1", "b2")
+            ' Back and forth: question 1 ticks the box again, question 2 hides it.
+            ClickToolbar(Main, Main.tlbBGoFirstQuestion)
+            ClickToolbar(Main, Main.tlbBNextQuestion)
+            ClickToolbar(Main, Main.tlbBPreviousQuestion)
+            Assert.Empty(messages)
+            Assert.Equal(110, MCQuizObj.Image(1).Width)
+            Assert.Equal(300, MCQuizObj.Image(0).Width)
         Finally
             Main.Hide()
             Main.Dispose()

@@ -39,16 +39,16 @@ Friend Module QuizSetup
         ResourcesManager = New LanguageResources(Path.Combine(Root, "none.xml"))
         QResourcesManager = New LanguageResources(Path.Combine(Root, "none.xml"))
         RegisteredUser = False
-        m_ProgramType = PROGRAM_TYPE.ProgramQuiz
         ResetOptions()
     End Sub
 
-    ''' <summary>What the dialogs switch on is switched off: submit options, SCORM, save option, background, sounds.</summary>
+    ''' <summary>What the dialogs switch on is switched off: submit options, SCORM, save option, quiz type, background, sounds.</summary>
     Friend Sub ResetOptions()
         CGIMailerSet = False
         DataBaseSaveOption = False
         SCORM = False
         SaveOption = 0
+        m_ProgramType = PROGRAM_TYPE.ProgramQuiz
         Settings.LocalHostSet = False
         Settings.BackgroundImage = ""
         Settings.BackgroundColor = "silver"
@@ -84,6 +84,15 @@ Friend Module QuizSetup
         ReDim QuestionExplanation(last)
         ReDim MultiAnswers(last)
         Return MCQuizObj
+    End Function
+
+    ''' <summary>The page the HTML export (SaveOption 1) writes beside QuizFile (a .MCQuiz path): its text.</summary>
+    Friend Function ExportedPage(ByVal QuizFile As String) As String
+        SaveOption = 1
+        Directory.CreateDirectory(Path.GetDirectoryName(QuizFile))
+        Assert.True(MCQuizObj.SaveAsHTML(QuizFile))
+        Assert.True(BackGroundWorkerSuccess)
+        Return File.ReadAllText(Path.ChangeExtension(QuizFile, ".html"))
     End Function
 
     ''' <summary>A private field or a Friend control (a WithEvents property) of a form.</summary>

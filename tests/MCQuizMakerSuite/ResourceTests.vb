@@ -84,6 +84,23 @@ Public Class ResourceTests
     End Sub
 
     <Fact>
+    Public Sub PlaytimePageLeavesTheAnswersAsTheyWereForTheNextPage()
+        NewQuiz("Mixed", New String() {"First?", "1", "a1", "a2", "a3", "a4"}, New String() {"Second?", "2", "b1", "b2", "b3"},
+                New String() {"Third?", "3", "c1", "c2", "c3"})
+        m_ProgramType = 4
+        MCQuizObj.makePlaytimeHTML("hallo")
+        Assert.True(BackGroundWorkerSuccess)
+        Assert.Equal(3, MCQuizObj.AnswerCount(1))
+
+        m_ProgramType = 2
+        MCQuizObj.makeSinglePageHTML("hallo")
+        Assert.True(BackGroundWorkerSuccess)
+        m_ProgramType = 3
+        MCQuizObj.makeRevisionHTML("hallo")
+        Assert.Contains("Third?", Shown(File.ReadAllText(Path.Combine(UserProjectsFolder, "temp.html"))))
+    End Sub
+
+    <Fact>
     Public Sub OnePageQuizBuildsFromEachOfItsBuiltInTemplatesForAnUnregisteredUser()
         NewQuiz("Capitals", New String() {"What is the capital of France?", "2", "Rome", "Paris"})
         m_ProgramType = 1
@@ -110,6 +127,28 @@ Public Class ResourceTests
             Assert.DoesNotContain("<!--BROWSERCHECK#", page)
             Assert.Equal("failure", quiz.BrowserConfig(template.Replace("//<!--BROWSERCHECK#7-->", "")))
         Next
+    End Sub
+
+    <Fact>
+    Public Sub EmptyFolderMadeInTheBrowseDialogBecomesAFullProjectsFolder()
+        ' Tools > Options > Projects folder: Browse makes the new folder at once, then OK.
+        Dim chosen As String = Path.Combine(root, "chosen")
+        Directory.CreateDirectory(chosen)
+        Dim dialog As New dlgUserProjectsFolder
+        dialog.Show()
+        Try
+            dialog.TextBox1.Text = chosen
+            dialog.RadioButton2.Checked = True
+            dialog.btnOK.PerformClick()
+        Finally
+            dialog.Dispose()
+            ForgetInstall()
+        End Try
+
+        Assert.Equal(chosen, UserProjectsFolder)
+        Assert.True(File.Exists(Path.Combine(chosen, "Resources", "Images", "bkground2.gif")))
+        Assert.NotEmpty(Directory.GetFiles(Path.Combine(chosen, "Templates")))
+        Assert.Equal(5, Directory.GetFiles(chosen, "*.MCQUIZ").Length)
     End Sub
 
     <Fact>

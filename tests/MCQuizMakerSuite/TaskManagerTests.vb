@@ -76,7 +76,7 @@ Public Class TaskManagerTests
     End Sub
 
     <Fact>
-    Public Sub PageSavedIntoTheProjectsFolderLeavesItsPicturesAndSounds()
+    Public Sub SaveAsIntoTheProjectsFolderKeepsItsPicturesAndIntoItsResourcesWarns()
         ' The projects folder as the program names it (with a backslash).
         PrepareProjects(root)
         Dim Projects As String = Path.Combine(root, "My Quizzes")
@@ -86,11 +86,15 @@ Public Class TaskManagerTests
         Try
             ' The dialog opens in the projects folder: only the name is typed.
             WithDialogs("Tasks.html", messages, Sub() Manager.SaveAsToolStripMenuItem.PerformClick())
+            Assert.Empty(messages)
+            ' Into the projects folder's Resources: the program warns of that folder.
+            WithDialogs(Path.Combine(Projects, "Resources", "Tasks.html"), messages, Sub() Manager.SaveAsToolStripMenuItem.PerformClick())
+            ' The warning, then the message that the page is saved.
+            Assert.Equal(2, messages.Count)
         Finally
             Manager.Close()
             Manager.Dispose()
         End Try
-        Assert.Empty(messages)
         Assert.True(File.Exists(Path.Combine(Projects, "Tasks.html")))
         Assert.True(File.Exists(Path.Combine(Projects, "Resources", "Images", "correct.gif")))
         Assert.True(File.Exists(Path.Combine(Projects, "Resources", "Sounds", "tt.wav")))
