@@ -397,13 +397,14 @@ EmailSkip:
         ' When the target is the projects folder itself, only the page is copied. Running the
         ' steps below there would delete the projects folder's own Resources, which are the source
         ' of the later copies.
-        If fs.FileExists(FileName1) And fs.GetParentFolderName(filename).Replace("\"c, System.IO.Path.DirectorySeparatorChar) = UserProjectsFolder.Replace("\"c, System.IO.Path.DirectorySeparatorChar) Then
+        Dim ChosenFolder As String = fs.GetParentFolderName(filename).Replace("\"c, System.IO.Path.DirectorySeparatorChar)
+        If fs.FileExists(FileName1) And ChosenFolder = UserProjectsFolder.Replace("\"c, System.IO.Path.DirectorySeparatorChar) Then
             fs.CopyFile(FileName1, filename, True)
             Exit Sub
         Else
             ' Saving under "My Quizzes\Resources" only shows a warning, and the copy still goes
             ' ahead.
-            If InStr(fs.GetParentFolderName(filename).Replace("\"c, System.IO.Path.DirectorySeparatorChar), "My Quizzes" & System.IO.Path.DirectorySeparatorChar & "Resources") > 0 Then
+            If InStr(ChosenFolder, "My Quizzes" & System.IO.Path.DirectorySeparatorChar & "Resources") > 0 Then
                 Dim frmNew As New MessageFormOK
                 frmNew.Label1.Text = ResourcesManager.GetString("TMMessageOtherFolder.Text")
 

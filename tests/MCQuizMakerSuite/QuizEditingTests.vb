@@ -43,20 +43,27 @@ Public Class QuizEditingTests
     ''' hands the window to Check. No message may show.
     ''' </summary>
     Private Shared Sub OnThreeQuestions(ByVal Click As Action(Of MultipleChoiceQuizMaker), ByVal Answer As Action(Of Form), ByVal Check As Action(Of MultipleChoiceQuizMaker))
-        Dim Main As New MultipleChoiceQuizMaker
         Dim messages As New List(Of String)
+        InMainWindow(Sub(Main)
+                         Main.txtQuizTitle.Text = "Three"
+                         TypeQuestion(Main, "A?", 1, "a1", "a2")
+                         TypeQuestion(Main, "B?", 2, "b1", "b2")
+                         TypeQuestion(Main, "C?", 1, "c1", "c2", "c3")
+                         ClickToolbar(Main, Main.tlbBGoFirstQuestion)
+                         AnsTips(2, 2) = "*TM*tip of c3*TME*"
+                         QuestionExplanation(2) = "*PM*why C"
+                         WithDialogs("", messages, Sub() Click(Main), Answer)
+                         Assert.Empty(messages)
+                         Check(Main)
+                     End Sub)
+    End Sub
+
+    ''' <summary>Shows a new main window, hands it to Use, then closes it.</summary>
+    Private Shared Sub InMainWindow(ByVal Use As Action(Of MultipleChoiceQuizMaker))
+        Dim Main As New MultipleChoiceQuizMaker
         Main.Show()
         Try
-            Main.txtQuizTitle.Text = "Three"
-            TypeQuestion(Main, "A?", 1, "a1", "a2")
-            TypeQuestion(Main, "B?", 2, "b1", "b2")
-            TypeQuestion(Main, "C?", 1, "c1", "c2", "c3")
-            ClickToolbar(Main, Main.tlbBGoFirstQuestion)
-            AnsTips(2, 2) = "*TM*tip of c3*TME*"
-            QuestionExplanation(2) = "*PM*why C"
-            WithDialogs("", messages, Sub() Click(Main), Answer)
-            Assert.Empty(messages)
-            Check(Main)
+            Use(Main)
         Finally
             Main.Hide()
             Main.Dispose()
@@ -142,27 +149,17 @@ Public Class QuizEditingTests
 
     <Fact>
     Public Sub PassMarkChosenInTheMainWindowGoesIntoTheQuizPage()
-        Dim Main As New MultipleChoiceQuizMaker
-        Main.Show()
-        Try
-            Assert.True(Main.ComboBox1.Visible)
-            ' Choosing a pass mark asks for the passed / not passed messages.
-            Main.ComboBox1.SelectedItem = "70%"
-            Assert.Equal(New String() {"FeedbackMessage"}, dialogs.Seen)
-            dialogs.Seen.Clear()
-            Main.txtQuizTitle.Text = "Pass mark"
-            TypeQuestion(Main, "Two plus two?", 2, "three", "four")
-        Finally
-            Main.Hide()
-            Main.Dispose()
-        End Try
-        Dim dest As String = Path.Combine(root, "out")
-        Directory.CreateDirectory(dest)
-        SaveOption = 1
+        InMainWindow(Sub(Main)
+                         Assert.True(Main.ComboBox1.Visible)
+                         ' Choosing a pass mark asks for the passed / not passed messages.
+                         Main.ComboBox1.SelectedItem = "70%"
+                         Assert.Equal(New String() {"FeedbackMessage"}, dialogs.Seen)
+                         dialogs.Seen.Clear()
+                         Main.txtQuizTitle.Text = "Pass mark"
+                         TypeQuestion(Main, "Two plus two?", 2, "three", "four")
+                     End Sub)
 
-        Assert.True(MCQuizObj.SaveAsHTML(Path.Combine(dest, "Pass.MCQuiz")))
-
-        Assert.Contains("var PassCent = 70;", File.ReadAllText(Path.Combine(dest, "Pass.html")))
+        Assert.Contains("var PassCent = 70;", ExportedPage(Path.Combine(root, "out", "Pass.MCQuiz")))
     End Sub
 
     <Fact>
@@ -206,49 +203,39 @@ Public Class QuizEditingTests
         Dim large As String = NewPicture("large.png", 300, 200)
         Dim small As String = NewPicture("small.png", 90, 60)
         Dim messages As New List(Of String)
-        Dim Main As New MultipleChoiceQuizMaker
-        Main.Show()
-        Try
-            WithDialogs(large, messages, Sub() ClickToolbar(Main, Main.tlbBInsertImage))
-            Assert.True(Main.OriginalImageSize.Visible)
-            Main.OriginalImageSize.Checked = True
+        InMainWindow(Sub(Main)
+                         WithDialogs(large, messages, Sub() ClickToolbar(Main, Main.tlbBInsertImage))
+                         Assert.True(Main.OriginalImageSize.Visible)
+                         Main.OriginalImageSize.Checked = True
 
-            WithDialogs(small, messages, Sub() ClickToolbar(Main, Main.tlbBInsertImage))
-            Assert.Empty(messages)
-            Assert.Equal(90, Main.pbPreview.Width)
-            Assert.False(Main.OriginalImageSize.Visible)
-            Assert.False(Main.OriginalImageSize.Checked)
-        Finally
-            Main.Hide()
-            Main.Dispose()
-        End Try
+                         WithDialogs(small, messages, Sub() ClickToolbar(Main, Main.tlbBInsertImage))
+                         Assert.Empty(messages)
+                         Assert.Equal(90, Main.pbPreview.Width)
+                         Assert.False(Main.OriginalImageSize.Visible)
+                         Assert.False(Main.OriginalImageSize.Checked)
+                     End Sub)
     End Sub
 
     <Fact>
     Public Sub EnlargedSmallPictureKeepsItsSizeBesideALargeOneAtOriginalSize()
         Dim messages As New List(Of String)
-        Dim Main As New MultipleChoiceQuizMaker
-        Main.Show()
-        Try
-            Main.txtQuizTitle.Text = "Pictures"
-            WithDialogs(NewPicture("large.png", 300, 200), messages, Sub() ClickToolbar(Main, Main.tlbBInsertImage))
-            Main.OriginalImageSize.Checked = True
-            TypeQuestion(Main, "A?", 1, "a1", "a2")
-            WithDialogs(NewPicture("small.png", 90, 60), messages, Sub() ClickToolbar(Main, Main.tlbBInsertImage))
-            Main.btnIncreaseWidth.PerformClick()
-            Main.btnIncreaseWidth.PerformClick()
-            TypeQuestion(Main, "B?", 1, "b1", "b2")
-            ' Back and forth: question 1 ticks the box again, question 2 hides it.
-            ClickToolbar(Main, Main.tlbBGoFirstQuestion)
-            ClickToolbar(Main, Main.tlbBNextQuestion)
-            ClickToolbar(Main, Main.tlbBPreviousQuestion)
-            Assert.Empty(messages)
-            Assert.Equal(110, MCQuizObj.Image(1).Width)
-            Assert.Equal(300, MCQuizObj.Image(0).Width)
-        Finally
-            Main.Hide()
-            Main.Dispose()
-        End Try
+        InMainWindow(Sub(Main)
+                         Main.txtQuizTitle.Text = "Pictures"
+                         WithDialogs(NewPicture("large.png", 300, 200), messages, Sub() ClickToolbar(Main, Main.tlbBInsertImage))
+                         Main.OriginalImageSize.Checked = True
+                         TypeQuestion(Main, "A?", 1, "a1", "a2")
+                         WithDialogs(NewPicture("small.png", 90, 60), messages, Sub() ClickToolbar(Main, Main.tlbBInsertImage))
+                         Main.btnIncreaseWidth.PerformClick()
+                         Main.btnIncreaseWidth.PerformClick()
+                         TypeQuestion(Main, "B?", 1, "b1", "b2")
+                         ' Back and forth: question 1 ticks the box again, question 2 hides it.
+                         ClickToolbar(Main, Main.tlbBGoFirstQuestion)
+                         ClickToolbar(Main, Main.tlbBNextQuestion)
+                         ClickToolbar(Main, Main.tlbBPreviousQuestion)
+                     End Sub)
+        Assert.Empty(messages)
+        Assert.Equal(110, MCQuizObj.Image(1).Width)
+        Assert.Equal(300, MCQuizObj.Image(0).Width)
     End Sub
 
     <Fact>

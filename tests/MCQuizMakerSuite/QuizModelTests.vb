@@ -55,13 +55,8 @@ Public Class QuizModelTests
         NewQuiz("Export", New String() {"Two plus two?", "3", "three", "five", "four"},
                           New String() {"Largest planet?", "1", "Jupiter", "Mars"})
         Dim dest As String = Path.Combine(root, "out")
-        Directory.CreateDirectory(dest)
-        SaveOption = 1
 
-        Assert.True(MCQuizObj.SaveAsHTML(Path.Combine(dest, "Export.MCQuiz")))
-
-        Assert.True(BackGroundWorkerSuccess)
-        Dim page As String = File.ReadAllText(Path.Combine(dest, "Export.html"))
+        Dim page As String = ExportedPage(Path.Combine(dest, "Export.MCQuiz"))
         Assert.Contains("Two plus two?", page)
         Assert.Contains("Jupiter", page)
         Assert.Contains("SIZE= 2;", page)
