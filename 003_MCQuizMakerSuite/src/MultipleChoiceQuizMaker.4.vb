@@ -120,18 +120,18 @@ Partial Public Class MultipleChoiceQuizMaker
             If MCQuizObj.ImageBorder = True Then pbPreview.BorderStyle = BorderStyle.FixedSingle
             ' Str puts a leading space before positive numbers, which is why it is trimmed.
             ' Str(640) gives " 640".
-            OriginalImageSize.Text = "Retain original image size in quiz? (" & Trim(Str(ImageMaxWidth)) & " x" & Trim(Str(ImageMaxHeight)) & ")"
+            OriginalImageSize.Text = "Retain original image size in quiz? (" & Trim(Conversion.Str(ImageMaxWidth)) & " x" & Trim(Conversion.Str(ImageMaxHeight)) & ")"
             If LangChoiceInterface = "de" Then
-                OriginalImageSize.Text = "Originalbildgrösse in dem Quiz ...? (" & Trim(Str(ImageMaxWidth)) & " x" & Trim(Str(ImageMaxHeight)) & ")"
+                OriginalImageSize.Text = "Originalbildgrösse in dem Quiz ...? (" & Trim(Conversion.Str(ImageMaxWidth)) & " x" & Trim(Conversion.Str(ImageMaxHeight)) & ")"
             End If
             ' A stored Border of 10 or 11 ticks and shows the original-size option. Any other
             ' value leaves it hidden and unticked from the reset above.
             If MCQuizObj.Image(m_CurrentQuestion - 1).Border = 11 Or MCQuizObj.Image(m_CurrentQuestion - 1).Border = 10 Then
                 OriginalImageSize.Checked = True
                 OriginalImageSize.Visible = True
-                OriginalImageSize.Text = "Retain original image size in quiz? (" & Trim(Str(ImageMaxWidth)) & " x" & Trim(Str(ImageMaxHeight)) & ")"
+                OriginalImageSize.Text = "Retain original image size in quiz? (" & Trim(Conversion.Str(ImageMaxWidth)) & " x" & Trim(Conversion.Str(ImageMaxHeight)) & ")"
                 If LangChoiceInterface = "de" Then
-                    OriginalImageSize.Text = "Originalbildgrösse in dem Quiz ...? (" & Trim(Str(ImageMaxWidth)) & " x" & Trim(Str(ImageMaxHeight)) & ")"
+                    OriginalImageSize.Text = "Originalbildgrösse in dem Quiz ...? (" & Trim(Conversion.Str(ImageMaxWidth)) & " x" & Trim(Conversion.Str(ImageMaxHeight)) & ")"
                 End If
             End If
         End If

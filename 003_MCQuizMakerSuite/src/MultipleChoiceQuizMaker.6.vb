@@ -493,6 +493,8 @@ bypass:
 
             CurrentPicture = Nothing
             pbPreview.Image = Nothing
+            OriginalImageSize.Checked = False
+            OriginalImageSize.Visible = False
 
             pbPreview.BorderStyle = BorderStyle.None
         End If

@@ -161,8 +161,8 @@ Partial Public Class clsMCQuiz
         strPasswordRestrictEnd = Mid(NewText, intTitlePosition + 21, intTitleLength)
         NewText = strPasswordRestrictStart & "Yellow=""" & PasswordAdmin & """" & strPasswordRestrictEnd
 
+        Dim tries As Integer
         If SaveOption = 3 Then
-            Dim tries As Integer
             tries = MCQuizObj.AllowedTries
             If tries = -1 Then tries = 0
             MCQuizObj.AllowedTries = 0
@@ -180,6 +180,8 @@ Partial Public Class clsMCQuiz
         ' Firefox security does not allow cookies or JScripts timeing
         ' Write Amber global variable into document
         NewText = strPasswordRestrictStart & "var Amber=" & Str(If(m_RestrictAccess, MCQuizObj.AllowedTries, 0)) & strPasswordRestrictEnd
+        ' The web archive's page has no tries limit; the quiz keeps its own.
+        If SaveOption = 3 Then MCQuizObj.AllowedTries = tries
         Text = Replace(Text, "<!--ANCHOR#100-->", NewText)
         Return Nothing
 

@@ -95,6 +95,20 @@ Public Class OutputTests
     End Sub
 
     <Fact>
+    Public Sub WebArchiveHasNoTriesLimitAndLeavesTheQuizItsTries()
+        Restrict(True, "pw", 4)
+        Dim archive As String = Path.Combine(root, "My Quizzes", "restricted.mht")
+        SaveOption = 3
+        WithDialogs(archive, messages, Sub() MCQuizObj.Save())
+        Assert.Empty(messages)
+        Assert.True(File.Exists(archive))
+        Assert.Contains("var Amber= 0", File.ReadAllText(Path.Combine(root, "My Quizzes", "Resources", "Temp", "temp.html")))
+
+        Assert.Equal(4, MCQuizObj.AllowedTries)
+        Assert.Contains("var Amber= 4", ExportedPage(Path.Combine(root, "restricted.MCQuiz")))
+    End Sub
+
+    <Fact>
     Public Sub PrintCopyHoldsTheQuestionsAndAnswersAndLeavesTheQuizAsItWas()
         Dim keptUnicode As Boolean = UnicodeEnabled
         UnicodeEnabled = True

@@ -6,7 +6,8 @@ Imports MC_Quiz_Maker_Suite
 ''' Editing a quiz in the main window as the user does it (typing, the toolbar, the pass mark box,
 ''' the question order, new quiz and finder dialogs) and the answer properties dialog: going back
 ''' to an edited question and deleting a question, the pass mark that goes into the quiz page, the
-''' tip of a correct answer, pictures of two sizes, and the placeholder for a picture that is gone.
+''' tip of a correct answer, pictures of two sizes, a quiz with a picture opened again, and the
+''' placeholder for a picture that is gone.
 ''' </summary>
 Public Class QuizEditingTests
     Implements IDisposable
@@ -224,6 +225,8 @@ Public Class QuizEditingTests
                          WithDialogs(NewPicture("large.png", 300, 200), messages, Sub() ClickToolbar(Main, Main.tlbBInsertImage))
                          Main.OriginalImageSize.Checked = True
                          TypeQuestion(Main, "A?", 1, "a1", "a2")
+                         ' The new question starts without the box, as an opened quiz does.
+                         Assert.False(Main.OriginalImageSize.Visible Or Main.OriginalImageSize.Checked)
                          WithDialogs(NewPicture("small.png", 90, 60), messages, Sub() ClickToolbar(Main, Main.tlbBInsertImage))
                          Main.btnIncreaseWidth.PerformClick()
                          Main.btnIncreaseWidth.PerformClick()
@@ -235,6 +238,31 @@ Public Class QuizEditingTests
                      End Sub)
         Assert.Empty(messages)
         Assert.Equal(110, MCQuizObj.Image(1).Width)
+        Assert.Equal(300, MCQuizObj.Image(0).Width)
+    End Sub
+
+    <Fact>
+    Public Sub QuizWithALargePictureOnQuestionOneOpensWhole()
+        Dim quizFile As String = Path.Combine(root, "My Quizzes", "flags.MCQuiz")
+        Dim messages As New List(Of String)
+        InMainWindow(Sub(Main)
+                         Main.txtQuizTitle.Text = "Flags"
+                         Main.mnuISinglePage.PerformClick()
+                         WithDialogs(NewPicture("large.png", 300, 200), messages, Sub() ClickToolbar(Main, Main.tlbBInsertImage))
+                         Main.OriginalImageSize.Checked = True
+                         TypeQuestion(Main, "A?", 1, "a1", "a2")
+                         WithDialogs(quizFile, messages, Sub() Assert.True(MCQuizObj.Save()))
+                     End Sub)
+        InMainWindow(Sub(Main)
+                         WithDialogs(quizFile, messages, Sub() ClickToolbar(Main, Main.tlbBOpenQuiz))
+                         Assert.True(Main.OriginalImageSize.Visible)
+                         Assert.True(Main.OriginalImageSize.Checked)
+                         Assert.EndsWith("(300 x200)", Main.OriginalImageSize.Text)
+                         ' The rest of the open: the caption names the quiz type.
+                         Assert.StartsWith("Multiple Choice Quiz Maker: ", Main.Text)
+                         ClickToolbar(Main, Main.tlbBNextQuestion)
+                     End Sub)
+        Assert.Empty(messages)
         Assert.Equal(300, MCQuizObj.Image(0).Width)
     End Sub
 
