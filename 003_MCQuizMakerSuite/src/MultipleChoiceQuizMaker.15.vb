@@ -258,6 +258,10 @@ Partial Public Class MultipleChoiceQuizMaker
             i1 = 1 'Multiple size factor
             Dim ScreenHeight = Screen.PrimaryScreen.Bounds.Height
 
+            ' Media starts without the original-size box, as a new picture within the preview does.
+            OriginalImageSize.Checked = False
+            OriginalImageSize.Visible = False
+
             ' Screens 600 pixels high or less get the smaller main box. The preview is 100x75 in
             ' both cases.
             If ScreenHeight < 601 Then

@@ -6,8 +6,8 @@ Imports MC_Quiz_Maker_Suite
 ''' Editing a quiz in the main window as the user does it (typing, the toolbar, the pass mark box,
 ''' the question order, new quiz and finder dialogs) and the answer properties dialog: going back
 ''' to an edited question and deleting a question, the pass mark that goes into the quiz page, the
-''' tip of a correct answer, pictures of two sizes, a quiz with a picture opened again, and the
-''' placeholder for a picture that is gone.
+''' tip of a correct answer, pictures of two sizes, media put over a large picture, a quiz with a
+''' picture opened again, and the placeholder for a picture that is gone.
 ''' </summary>
 Public Class QuizEditingTests
     Implements IDisposable
@@ -239,6 +239,26 @@ Public Class QuizEditingTests
         Assert.Empty(messages)
         Assert.Equal(110, MCQuizObj.Image(1).Width)
         Assert.Equal(300, MCQuizObj.Image(0).Width)
+    End Sub
+
+    <Fact>
+    Public Sub MediaInsertedOverALargePictureAtOriginalSizeKeepsItsOwnSize()
+        Dim clip As String = Path.Combine(root, "clip.mp3")
+        File.WriteAllBytes(clip, New Byte() {73, 68, 51})
+        Dim messages As New List(Of String)
+        InMainWindow(Sub(Main)
+                         Main.txtQuizTitle.Text = "Media"
+                         WithDialogs(NewPicture("large.png", 300, 200), messages, Sub() ClickToolbar(Main, Main.tlbBInsertImage))
+                         Main.OriginalImageSize.Checked = True
+                         ' The media warning is continued and the viewer inserts the file.
+                         WithDialogs(clip, messages, Sub() Main.AddMediatoQuestionButton.PerformClick(),
+                                     Sub(f) If TypeOf f Is MessageFormMedia Then CType(f, MessageFormMedia).btnYes.PerformClick() Else CType(f, MediaForm).btnInsert.PerformClick())
+                         Assert.False(Main.OriginalImageSize.Visible Or Main.OriginalImageSize.Checked)
+                         TypeQuestion(Main, "A?", 1, "a1", "a2")
+                     End Sub)
+        Assert.Empty(messages)
+        Assert.Equal(New Integer() {100, 75, 0}, New Integer() {MCQuizObj.Image(0).Width, MCQuizObj.Image(0).Height, MCQuizObj.Image(0).Border})
+        Assert.Contains("clip.mp3',200,200)>Media #1 show - hide", ExportedPage(Path.Combine(root, "out", "Media.MCQuiz")))
     End Sub
 
     <Fact>
