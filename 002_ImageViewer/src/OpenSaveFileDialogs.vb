@@ -255,6 +255,7 @@ Imports System.Drawing.Design
             If Not (components Is Nothing) Then
                 components.Dispose()
             End If
+            m_filedialog.Dispose()
         End If
         MyBase.Dispose(disposing)
     End Sub
@@ -559,6 +560,7 @@ End Class
             If Not (components Is Nothing) Then
                 components.Dispose()
             End If
+            m_filedialog.Dispose()
         End If
         MyBase.Dispose(disposing)
     End Sub
