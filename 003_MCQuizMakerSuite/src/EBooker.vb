@@ -508,8 +508,8 @@ Partial Friend Class EBooker
             End If
         End If
 
-        ' From here any runtime error is skipped and the next statement runs. The form is
-        ' therefore still reset and hidden when the index cannot be written.
+        ' From here any runtime error is skipped and the next statement runs. When the index cannot
+        ' be written, the error is shown, then the form is reset and hidden.
         On Error Resume Next
         ' Create New Index Page
 
@@ -551,6 +551,7 @@ ML200:
         ii = New System.IO.StreamWriter(Nut, False, New System.Text.UnicodeEncoding())
         ii.WriteLine(Indexx)
         ii.Close()
+        If Err.Number <> 0 Then MsgBox(Err.Description)
 
         ' Reset Form
         Check1.CheckState = System.Windows.Forms.CheckState.Unchecked
