@@ -254,11 +254,11 @@ Partial Public Class FormHTML1
 
     Private Sub Button6_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button6.Click
         ofd1.Filter = "GIF Files(*.gif)|*.gif|JPG Files(*.jpg)|*.jpg|All files(*.*)|*.*|BMP Files(*.bmp)|*.bmp"""
-        ofd1.ShowDialog()
+        If ofd1.ShowDialog() <> System.Windows.Forms.DialogResult.OK Then ofd1.FileName = ""
         ' This comes after ShowDialog, so it only suppresses errors in the check and the insert
         ' that follow.
         On Error Resume Next
-        ' The dialog result is not read here; only an empty FileName stops the insert.
+        ' A cancelled dialog clears FileName, and an empty FileName stops the insert.
         If ofd1.FileName = "" Then
             MsgBox("No Image was selected")
             Exit Sub
@@ -346,7 +346,7 @@ Partial Public Class FormHTML1
     Private Sub Button11_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button11.Click
 
         txthtml.SelectionColor = Color.Magenta
-        txthtml.SelectedText = txthtml.SelectedText + "<table summary="" width="" border="" frame="" rules="" cellspacing="" cellpadding="" align="" bgcolor="" background=""></table>"""
+        txthtml.SelectedText = txthtml.SelectedText + "<table summary="""" width="""" border="""" frame="""" rules="""" cellspacing="""" cellpadding="""" align="""" bgcolor="""" background=""""></table>"
         txthtml.Focus()
         txthtml.SelectionColor = Color.Black
     End Sub
@@ -587,7 +587,7 @@ Partial Public Class FormHTML1
 
     Private Sub MenuItem24_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
         txthtml.SelectionColor = Color.DarkTurquoise
-        txthtml.SelectedText = txthtml.SelectedText + "<table summary="" width="" border="" frame="" rules="" cellspacing="" cellpadding="" align="" bgcolor="" background=""></table>"""
+        txthtml.SelectedText = txthtml.SelectedText + "<table summary="""" width="""" border="""" frame="""" rules="""" cellspacing="""" cellpadding="""" align="""" bgcolor="""" background=""""></table>"
         txthtml.Focus()
     End Sub
 
@@ -600,7 +600,7 @@ Partial Public Class FormHTML1
 
     Private Sub MenuItem25_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
         txthtml.SelectionColor = Color.DarkTurquoise
-        txthtml.SelectedText = txthtml.SelectedText + "<table summary="" width="" border="" frame="" rules="" cellspacing="" cellpadding="" align="" bgcolor="" background=""></table>"""
+        txthtml.SelectedText = txthtml.SelectedText + "<table summary="""" width="""" border="""" frame="""" rules="""" cellspacing="""" cellpadding="""" align="""" bgcolor="""" background=""""></table>"
         txthtml.Focus()
     End Sub
 
@@ -676,7 +676,7 @@ Partial Public Class FormHTML1
     Private Sub Button28_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button28.Click
 
         ofd1.Filter = "GIF Files(*.gif)|*.gif|JPG Files(*.jpg)|*.jpg|All files(*.*)|*.*|BMP Files(*.bmp)|*.bmp"""
-        ofd1.ShowDialog()
+        If ofd1.ShowDialog() <> System.Windows.Forms.DialogResult.OK Then ofd1.FileName = ""
         On Error Resume Next
         If ofd1.FileName = "" Then
             MsgBox("No Image was selected")
@@ -721,7 +721,7 @@ Partial Public Class FormHTML1
     Private Sub Button31_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button31.Click
 
         txthtml.SelectionColor = Color.Green
-        txthtml.SelectedText = txthtml.SelectedText + "<base href="" target="">"
+        txthtml.SelectedText = txthtml.SelectedText + "<base href="""" target="""">"
         txthtml.Focus()
         txthtml.SelectionColor = Color.Black
 

@@ -47,8 +47,8 @@ Partial Public Class FormHTML1
         ' There are four filter pairs. GIF is listed first, so it is the initial choice while
         ' FilterIndex stays at its default of 1.
         ofd1.Filter = "GIF Files(*.gif)|*.gif|JPG Files(*.jpg)|*.jpg|All files(*.*)|*.*|BMP Files(*.bmp)|*.bmp"
-        ' The dialog result is not examined; only FileName decides which branch runs below.
-        ofd1.ShowDialog()
+        ' A cancelled dialog clears FileName, and FileName then decides which branch runs below.
+        If ofd1.ShowDialog() <> System.Windows.Forms.DialogResult.OK Then ofd1.FileName = ""
 
         ' From here on, a failing statement is skipped and execution continues with the next one.
         ' ShowDialog above is not covered by this.
@@ -93,7 +93,7 @@ Partial Public Class FormHTML1
     ''' </summary>
     Private Sub MenuItem37_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem37.Click
         ofd1.Filter = "GIF Files(*.gif)|*.gif|JPG Files(*.jpg)|*.jpg|All files(*.*)|*.*|BMP Files(*.bmp)|*.bmp"
-        ofd1.ShowDialog()
+        If ofd1.ShowDialog() <> System.Windows.Forms.DialogResult.OK Then ofd1.FileName = ""
 
         On Error Resume Next
         If ofd1.FileName = "" Then
@@ -188,7 +188,7 @@ Partial Public Class FormHTML1
 
     Private Sub MenuItem48_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem48.Click
         txthtml.SelectionColor = Color.DarkBlue
-        txthtml.SelectedText = txthtml.SelectedText & "<table summary="" width="" border="" frame="" rules="" cellspacing="" cellpadding="" align="" bgcolor="" background=""></table>"""
+        txthtml.SelectedText = txthtml.SelectedText & "<table summary="""" width="""" border="""" frame="""" rules="""" cellspacing="""" cellpadding="""" align="""" bgcolor="""" background=""""></table>"
         txthtml.Focus()
         txthtml.SelectionColor = Color.Black
     End Sub
@@ -237,7 +237,7 @@ Partial Public Class FormHTML1
 
     Private Sub MenuItem55_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem55.Click
         txthtml.SelectionColor = Color.DarkBlue
-        txthtml.SelectedText = txthtml.SelectedText & "<base href="" target="">"
+        txthtml.SelectedText = txthtml.SelectedText & "<base href="""" target="""">"
         txthtml.Focus()
         txthtml.SelectionColor = Color.Black
     End Sub
@@ -449,7 +449,7 @@ Partial Public Class FormHTML1
     ''' </summary>
     Private Sub MenuItem79_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem79.Click
         ofd1.Filter = "GIF Files(*.gif)|*.gif|JPG Files(*.jpg)|*.jpg|All files(*.*)|*.*|BMP Files(*.bmp)|*.bmp"
-        ofd1.ShowDialog()
+        If ofd1.ShowDialog() <> System.Windows.Forms.DialogResult.OK Then ofd1.FileName = ""
 
         On Error Resume Next
         If ofd1.FileName = "" Then
@@ -493,7 +493,7 @@ Partial Public Class FormHTML1
     ''' </summary>
     Private Sub MenuItem83_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem83.Click
         ofd1.Filter = "GIF Files(*.gif)|*.gif|JPG Files(*.jpg)|*.jpg|All files(*.*)|*.*|BMP Files(*.bmp)|*.bmp"
-        ofd1.ShowDialog()
+        If ofd1.ShowDialog() <> System.Windows.Forms.DialogResult.OK Then ofd1.FileName = ""
 
         On Error Resume Next
         If ofd1.FileName = "" Then
@@ -590,7 +590,7 @@ Partial Public Class FormHTML1
     Private Sub MenuItem97_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem97.Click
         txthtml.SelectionColor = Color.DarkBlue
         ' Same string as MenuItem48.
-        txthtml.SelectedText = txthtml.SelectedText & "<table summary="" width="" border="" frame="" rules="" cellspacing="" cellpadding="" align="" bgcolor="" background=""></table>"""
+        txthtml.SelectedText = txthtml.SelectedText & "<table summary="""" width="""" border="""" frame="""" rules="""" cellspacing="""" cellpadding="""" align="""" bgcolor="""" background=""""></table>"
         txthtml.Focus()
         txthtml.SelectionColor = Color.Black
     End Sub
@@ -647,7 +647,7 @@ Partial Public Class FormHTML1
 
     Private Sub MenuItem105_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem105.Click
         txthtml.SelectionColor = Color.DarkBlue
-        txthtml.SelectedText = txthtml.SelectedText & "<base href="" target="">"
+        txthtml.SelectedText = txthtml.SelectedText & "<base href="""" target="""">"
         txthtml.Focus()
         txthtml.SelectionColor = Color.Black
     End Sub

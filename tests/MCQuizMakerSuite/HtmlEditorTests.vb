@@ -50,14 +50,16 @@ Public Class HtmlEditorTests
         Assert.Equal(Source, CType(Member(Editor, "StatusBarPanel4"), StatusBarPanel).Text)
 
         ' A tag goes in at the caret: the toolbar's line break, Insert > Basic tags > Horizontal line,
-        ' and the right-click menu's centred table (MenuItem32, which shares MenuItem30's handler).
+        ' the right-click menu's centred table (MenuItem32, which shares MenuItem30's handler) and
+        ' Insert > Frames > Base (MenuItem55), its attributes empty.
         Text.Select(Text.TextLength, 0)
         ClickOn(CType(Member(Editor, "Button8"), Button))
         CType(Member(Editor, "MenuItem38"), MenuItem).PerformClick()
         CType(Member(Editor, "MenuItem32"), MenuItem).PerformClick()
+        CType(Member(Editor, "MenuItem55"), MenuItem).PerformClick()
 
         ModuleHTML1.SaveFile(Target)
-        Dim Expected As String = "<p>Grüße</p><br><HR><center><table border = ><tr><td></td></tr></table></center>"
+        Dim Expected As String = "<p>Grüße</p><br><HR><center><table border = ><tr><td></td></tr></table></center><base href="""" target="""">"
         Assert.Equal(Expected, File.ReadAllText(Target, Encoding.UTF8))
         Assert.Equal(Encoding.UTF8.GetBytes(Expected), File.ReadAllBytes(Target))
         Assert.Equal(Target, CType(Member(Editor, "StatusBarPanel4"), StatusBarPanel).Text)
