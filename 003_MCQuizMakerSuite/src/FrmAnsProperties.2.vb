@@ -113,6 +113,7 @@ Partial Public Class FrmAnsProperties
             TreeTip = GetPictureName()
             SelectedPictureName = TreeTip
             If TreeTip <> "f.gif" Then
+                Me.Panel1.Visible = False
                 Call PlacePicture()
             End If
             ' The tip picture follows the same rule. A name of "f.gif" skips placement and keeps
