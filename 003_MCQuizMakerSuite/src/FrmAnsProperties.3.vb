@@ -77,13 +77,13 @@ Dont_Flash:
         TreeView1.HideSelection = True
         Me.BackColor = My.Settings.AuthoringColor
 
-        Me.Text = "Properties for answers to your question " & Str(PresQuestNumber + 1)
+        Me.Text = "Properties for answers to your question " & Str(PresQuestNumber)
 
         ' German node labels are set here, before the tree is trimmed below, while all seven nodes
         ' still exist.
         If LangChoiceInterface = "de" Then
             TextLang = "Änderungen speichern ...?"
-            Me.Text = "Antworteigenschaften für Frage " & Str(PresQuestNumber + 1)
+            Me.Text = "Antworteigenschaften für Frage " & Str(PresQuestNumber)
             TreeView1.Nodes(0).Text = "Antwort 1"
             TreeView1.Nodes(1).Text = "Antwort 2"
             TreeView1.Nodes(2).Text = "Antwort 3"
@@ -176,7 +176,7 @@ Dont_Flash:
                     Label3.Text = "(600 x 400)"
                 End If
 
-                If IM.Height > 400 And IM.Width < 600 Then
+                If IM.Height > 400 And IM.Width < 601 Then
                     ' Trim removes the leading space that Str puts before non-negative numbers.
                     Label3.Text = "(" & Trim(Str(IM.Width)) & " x 400)"
                 End If
@@ -197,6 +197,7 @@ Dont_Flash:
                     PictureBox2.Width = 268
                 End If
 
+                IM.Dispose()
                 PictureBox2.Image = GetImageFromFile(UserProjectsFolder & "/Resources/Images/" & SelectedPictureName)
 
                 RadioButton4.Checked = True
@@ -222,7 +223,7 @@ Dont_Flash:
                     Label3.Text = "(600 x 400)"
                 End If
 
-                If IM.Height > 400 And IM.Width < 600 Then
+                If IM.Height > 400 And IM.Width < 601 Then
                     Label3.Text = "(" & Trim(Str(IM.Width)) & " x 400)"
                 End If
 
@@ -234,6 +235,7 @@ Dont_Flash:
                     Label3.Text = "(" & Trim(Str(IM.Width)) & " x " & Trim(Str(IM.Height)) & ")"
                 End If
 
+                IM.Dispose()
                 PictureBox2.Image = GetImageFromFile(UserProjectsFolder & "/Resources/Images/" & SelectedPictureName)
                 Panel1.Visible = False
 
@@ -258,7 +260,7 @@ Cont:
         ' The form is marked unchanged after setup, so closing without edits does not prompt.
         SaveChecker = True
 
-        If InStr(AnsTips(0, 1), "*C*") Then
+        If InStr(AnsTips(0, PresQuestNumber), "*C*") Then
             PBCorrect.Visible = True
             CorrectCheckBox.Checked = True
 
@@ -431,6 +433,7 @@ Cont:
 
         PictureHeight = IM.Height
         PictureWidth = IM.Width
+        IM.Dispose()
         Label3.Visible = True
 
         If PictureHeight > 174 Then PictureHeight = 174
@@ -463,7 +466,7 @@ Cont:
                     Label3.Text = "(600 x 400)"
                 End If
 
-                If IM.Height > 400 And IM.Width < 600 Then
+                If IM.Height > 400 And IM.Width < 601 Then
                     Label3.Text = "(" & Trim(Str(IM.Width)) & " x 400)"
                 End If
 
@@ -496,6 +499,7 @@ Cont:
                 End If
                 '----------------
 
+                IM.Dispose()
                 PictureBox2.Image = GetImageFromFile(UserProjectsFolder & "/Resources/Images/" & SelectedPictureName)
                 RadioButton4.Checked = True
             Else
@@ -509,7 +513,7 @@ Cont:
                         Label3.Text = "(600 x 400)"
                     End If
 
-                    If IM.Height > 400 And IM.Width < 600 Then
+                    If IM.Height > 400 And IM.Width < 601 Then
                         Label3.Text = "(" & Trim(Str(IM.Width)) & " x 400)"
                     End If
 
@@ -522,6 +526,7 @@ Cont:
 
                     End If
 
+                    IM.Dispose()
                     PictureBox2.Image = GetImageFromFile(UserProjectsFolder & "/Resources/Images/" & SelectedPictureName)
 
                 End If

@@ -289,7 +289,7 @@ StartLabel1:
                 If LogoImage.Height > 400 And LogoImage.Width > 600 Then
                     Label5.Text = "(600 x 400)"
                 End If
-                If LogoImage.Height > 400 And LogoImage.Width < 600 Then
+                If LogoImage.Height > 400 And LogoImage.Width < 601 Then
                     Label5.Text = "(" & Trim(Str(LogoImage.Width)) & " x 400)"
                 End If
                 If LogoImage.Height < 401 And LogoImage.Width > 600 Then
@@ -316,6 +316,7 @@ StartLabel1:
                     SelectedTipPictureName = "missing.gif"
                     SelectedTipImageName = "missing.gif"
                 End If
+                LogoImage.Dispose()
                 PictureBox3.Image = mdlFileAccess.GetImageFromFile(UserProjectsFolder & "/Resources/Images/" & SelectedTipPictureName)
                 RadioButton8.Checked = True
             Else
@@ -330,7 +331,7 @@ StartLabel1:
                         Label5.Text = "(600 x 400)"
 
                     End If
-                    If LogoImage.Height > 400 And LogoImage.Width < 600 Then
+                    If LogoImage.Height > 400 And LogoImage.Width < 601 Then
                         Label5.Text = "(" & Trim(Str(LogoImage.Width)) & " x 400)"
                     End If
                     If LogoImage.Height < 401 And LogoImage.Width > 600 Then
@@ -340,6 +341,7 @@ StartLabel1:
                         Label5.Text = "(" & Trim(Str(LogoImage.Width)) & " x " & Trim(Str(LogoImage.Height)) & ")"
                     End If
 
+                    LogoImage.Dispose()
                     PictureBox3.Image = mdlFileAccess.GetImageFromFile(UserProjectsFolder & "/Resources/Images/" & SelectedTipPictureName)
                 End If
             End If
