@@ -142,12 +142,12 @@ No_Spaces:
 	End Sub
 	
     ''' <summary>
-    ''' This runs for every close path, including Exit and the title bar. The window position and
-    ''' address are stored even when nothing was confirmed.
+    ''' This runs for every close path, including Exit and the title bar. The window position is
+    ''' stored, and the address held by the quiz, so text that was not confirmed is not kept.
     ''' </summary>
     Private Sub FrmMailSubmit_FormClosing(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         My.Settings.frmSubmitMailLocation = Me.Location
-        My.Settings.SubmitResultsEMailAddress = Me.Text1.Text
+        My.Settings.SubmitResultsEMailAddress = MCQuizObj.SubmitResultsEMailAddress
         If Option1.Checked = True Then
             My.Settings.TMMail = "0"
         End If
