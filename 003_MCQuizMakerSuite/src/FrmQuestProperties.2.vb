@@ -36,8 +36,8 @@ Partial Public Class FrmQuestProperties
                 Else
                     MCQuizObj.Question(PresQuestNumber) = BackupQuestion
                     QuestionExplanation(PresQuestNumber) = BackupQuestExplanation
-                    MCQuizObj.m_Hints(PresQuestNumber) = BackupHint
-                    MCQuizObj.m_Critical(PresQuestNumber) = BackupCritical
+                    If Not MCQuizObj.m_Hints Is Nothing AndAlso PresQuestNumber < MCQuizObj.m_Hints.Length Then MCQuizObj.m_Hints(PresQuestNumber) = BackupHint
+                    If Not MCQuizObj.m_Critical Is Nothing AndAlso PresQuestNumber < MCQuizObj.m_Critical.Length Then MCQuizObj.m_Critical(PresQuestNumber) = BackupCritical
                 End If
             End If
         End If
@@ -111,12 +111,18 @@ Partial Public Class FrmQuestProperties
         Try
             BackupQuestion = MCQuizObj.Question(PresQuestNumber)
             BackupQuestExplanation = QuestionExplanation(PresQuestNumber)
-            BackupHint = MCQuizObj.m_Hints(PresQuestNumber)
-            BackupCritical = MCQuizObj.m_Critical(PresQuestNumber)
         Catch
             BackupQuestion = "Question missing"
             BackupQuestExplanation = ""
+        End Try
+        Try
+            BackupHint = MCQuizObj.m_Hints(PresQuestNumber)
+        Catch
             BackupHint = ""
+        End Try
+        Try
+            BackupCritical = MCQuizObj.m_Critical(PresQuestNumber)
+        Catch
             BackupCritical = 0
         End Try
         BackupString2 = QuestionTextBox1.Text
@@ -161,6 +167,7 @@ Partial Public Class FrmQuestProperties
                 If Myviewpicture.Width > 268 Then
                     PictureBox2.Width = 268
                 End If
+                Myviewpicture.Dispose()
                 PictureBox2.Image = GetImageFromFile(UserProjectsFolder + "/Resources/Images/" + SelectedPictureName)
                 RadioButton4.Checked = True
                 Label3.Visible = True
@@ -182,6 +189,7 @@ Partial Public Class FrmQuestProperties
                 If Myviewpicture.Height < 401 And Myviewpicture.Width < 601 Then
                     Label3.Text = "(" + Trim(Str(Myviewpicture.Width)) + " x " + Trim(Str(Myviewpicture.Height)) + ")"
                 End If
+                Myviewpicture.Dispose()
                 PictureBox2.Image = GetImageFromFile(UserProjectsFolder + "/Resources/Images/" + SelectedPictureName)
                 Panel1.Visible = False
                 LabelHide.Visible = False
@@ -381,6 +389,7 @@ Partial Public Class FrmQuestProperties
         MyViewPicture = GetImageFromFile(UserProjectsFolder + "/Resources/Images/" + SelectedPictureName)
         PictureHeight = MyViewPicture.Height
         PictureWidth = MyViewPicture.Width
+        MyViewPicture.Dispose()
         Label3.Visible = True
 
         ' The same 268 x 174 per-side limit as at load applies to the "keep this size" preview.
@@ -432,6 +441,7 @@ Partial Public Class FrmQuestProperties
                     PictureBox2.Width = 268
                 End If
                 Panel1.Visible = False
+                MyViewPicture.Dispose()
                 PictureBox2.Image = GetImageFromFile(UserProjectsFolder + "/Resources/Images/" + SelectedPictureName)
                 RadioButton4.Checked = True
                 Exit Function
@@ -452,6 +462,7 @@ Partial Public Class FrmQuestProperties
                     Label3.Text = "(" + Trim(Str(MyViewPicture.Width)) + " x " + Trim(Str(MyViewPicture.Height)) + ")"
                 End If
 
+                MyViewPicture.Dispose()
                 PictureBox2.Image = GetImageFromFile(UserProjectsFolder + "/Resources/Images/" + SelectedPictureName)
             End If
         Catch
@@ -467,6 +478,7 @@ Partial Public Class FrmQuestProperties
     Private Sub btnRemoveImage_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnRemoveImage.Click
 
         SaveChecker = False
+        NewPictureIncluded = True
         PictureBoxSaved.Visible = False
         Dim B, C As Integer
         Dim ParseString As String
