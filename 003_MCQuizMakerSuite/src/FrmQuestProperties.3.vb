@@ -72,7 +72,7 @@ Partial Public Class FrmQuestProperties
             QuestionFeedback = QuestionExplanation(PresQuestNumber)
 
             ' Existing picture markers are searched in the order *TP*, *TM*, *EP*, *EM*, and the
-            ' first match wins. The tail from that marker to the end is kept after "*PE*". For
+            ' first match wins. The tail from that marker, cut before any "*PM*", is kept after "*PE*". For
             ' *TP* the copy starts one character before the marker. Mid's length is Len of the
             ' whole string, which only means "to the end".
             StartMarker = InStr(QuestionFeedback, "*TP*")
@@ -96,6 +96,7 @@ Partial Public Class FrmQuestProperties
             End If
 
 
+            If InStr(ExistingPicture, "*PM*") <> 0 Then ExistingPicture = Mid(ExistingPicture, 1, InStr(ExistingPicture, "*PM*") - 1)
             ' Str puts a leading space before positive numbers, so Trim gives "3" rather than "
             ' 3". For example, medium size, image "a.jpg" and no old markers give "3*P*a.jpg*PE*".
             TempExplanationString = Trim(Str(PictureDimensionIndicator)) & "*P*" & SelectedImageName
@@ -139,7 +140,7 @@ Partial Public Class FrmQuestProperties
                 MCQuizObj.m_Critical = New Integer(0) {}
             Else
                 If PresQuestNumber >= MCQuizObj.m_Critical.Length Then
-                    ReDim Preserve MCQuizObj.m_Critical(UBound(MCQuizObj.m_Critical, 1) + 1)
+                    ReDim Preserve MCQuizObj.m_Critical(PresQuestNumber)
                 End If
             End If
             ' The stored critical flag is 1 for checked and 0 for unchecked.
@@ -272,8 +273,8 @@ Partial Public Class FrmQuestProperties
             If SaveRsp = MsgBoxResult.No Then
                 MCQuizObj.Question(PresQuestNumber) = BackupQuestion
                 QuestionExplanation(PresQuestNumber) = BackupQuestExplanation
-                MCQuizObj.m_Hints(PresQuestNumber) = BackupHint
-                MCQuizObj.m_Critical(PresQuestNumber) = BackupCritical
+                If Not MCQuizObj.m_Hints Is Nothing AndAlso PresQuestNumber < MCQuizObj.m_Hints.Length Then MCQuizObj.m_Hints(PresQuestNumber) = BackupHint
+                If Not MCQuizObj.m_Critical Is Nothing AndAlso PresQuestNumber < MCQuizObj.m_Critical.Length Then MCQuizObj.m_Critical(PresQuestNumber) = BackupCritical
             End If
         End If
         ' PresQuestNumber is advanced before anything is reloaded. The title shows it 1-based.
@@ -340,7 +341,7 @@ Partial Public Class FrmQuestProperties
                 If file.Height > 400 And file.Width > 600 Then
                     Label3.Text = "(600 x 400)"
                 End If
-                If file.Height > 400 And file.Width < 600 Then
+                If file.Height > 400 And file.Width < 601 Then
                     Label3.Text = "(" & Trim(Str(file.Width)) & " x 400)"
                 End If
                 If file.Height < 401 And file.Width > 600 Then
@@ -352,7 +353,8 @@ Partial Public Class FrmQuestProperties
                 'Need to test if the picture is bigger than the picturebox, scale back if necessary
                 If file.Height > 174 Then PictureBox2.Height = 174
                 If file.Width > 268 Then PictureBox2.Width = 268
-                PictureBox2.Image = GetImageFromFile(UserProjectsFolder & "/Resources/Images/" & SelectedPictureName)
+                If PictureBox2.Image IsNot Nothing Then PictureBox2.Image.Dispose()
+                PictureBox2.Image = file
                 ' "Keep this size" is pre-selected only in this branch. In the other branch the
                 ' radio buttons are left as they were.
                 RadioButton4.Checked = True 'want to indicate that the current size is kept...
@@ -372,7 +374,7 @@ Partial Public Class FrmQuestProperties
                     If file.Height > 400 And file.Width > 600 Then
                         Label3.Text = "(600 x 400)"
                     End If
-                    If file.Height > 400 And file.Width < 600 Then
+                    If file.Height > 400 And file.Width < 601 Then
                         Label3.Text = "(" & Trim(Str(file.Width)) & " x 400)"
                     End If
                     If file.Height < 401 And file.Width > 600 Then
@@ -382,7 +384,8 @@ Partial Public Class FrmQuestProperties
                         Label3.Text = "(" & Trim(Str(file.Width)) & " x " & Trim(Str(file.Height)) & ")"
                     End If
 
-                    PictureBox2.Image = GetImageFromFile(UserProjectsFolder & "/Resources/Images/" & SelectedPictureName)
+                    If PictureBox2.Image IsNot Nothing Then PictureBox2.Image.Dispose()
+                    PictureBox2.Image = file
 
                     Panel1.Visible = False
                     LabelHide.Visible = False 'set the hidden label to invisible
@@ -426,18 +429,23 @@ Partial Public Class FrmQuestProperties
             CheckBox1.Checked = False
             BackupInteger = 0
         End Try
-        ' One failing read, such as m_Critical being Nothing or too short, sends all four backups
-        ' to the Catch defaults, including BackupQuestion = "Question missing". Declining to save
-        ' in btnNext then writes these defaults back.
+        ' A failing read, such as m_Critical being Nothing or too short, sends only its own
+        ' backups to the Catch defaults. Declining to save in btnNext then writes these back.
         Try
             BackupQuestion = MCQuizObj.Question(PresQuestNumber)
             BackupQuestExplanation = QuestionExplanation(PresQuestNumber)
-            BackupHint = MCQuizObj.m_Hints(PresQuestNumber)
-            BackupCritical = MCQuizObj.m_Critical(PresQuestNumber)
         Catch
             BackupQuestion = "Question missing"
             BackupQuestExplanation = ""
+        End Try
+        Try
+            BackupHint = MCQuizObj.m_Hints(PresQuestNumber)
+        Catch
             BackupHint = ""
+        End Try
+        Try
+            BackupCritical = MCQuizObj.m_Critical(PresQuestNumber)
+        Catch
             BackupCritical = 0
         End Try
         ' This is set last, after every text box has been filled, so change handlers fired by the
