@@ -27,8 +27,8 @@ Partial Public Class FrmQuestProperties
                     ' index.
                     MCQuizObj.Question(PresQuestNumber) = BackupQuestion
                     QuestionExplanation(PresQuestNumber) = BackupQuestExplanation
-                    MCQuizObj.m_Hints(PresQuestNumber) = BackupHint
-                    MCQuizObj.m_Critical(PresQuestNumber) = BackupCritical
+                    If Not MCQuizObj.m_Hints Is Nothing AndAlso PresQuestNumber < MCQuizObj.m_Hints.Length Then MCQuizObj.m_Hints(PresQuestNumber) = BackupHint
+                    If Not MCQuizObj.m_Critical Is Nothing AndAlso PresQuestNumber < MCQuizObj.m_Critical.Length Then MCQuizObj.m_Critical(PresQuestNumber) = BackupCritical
             End Select
         End If
 
@@ -96,7 +96,7 @@ Partial Public Class FrmQuestProperties
                 If (image.Height > 400) And (image.Width > 600) = True Then
                     Label3.Text = "(600 x 400)"
                 End If
-                If (image.Height > 400) And (image.Width < 600) = True Then
+                If (image.Height > 400) And (image.Width < 601) = True Then
                     Label3.Text = "(" + Trim(Str(image.Width)) + " x 400)"
                 End If
                 If (image.Height < 401) And (image.Width > 600) = True Then
@@ -111,8 +111,9 @@ Partial Public Class FrmQuestProperties
                 If image.Width > 268 Then
                     PictureBox2.Width = 268
                 End If
-                ' The picture is loaded from the file again rather than reusing image.
-                PictureBox2.Image = GetImageFromFile(UserProjectsFolder + "/Resources" + "/" + "Images" + "/" + SelectedPictureName)
+                ' The picture box shows the image loaded above.
+                If PictureBox2.Image IsNot Nothing Then PictureBox2.Image.Dispose()
+                PictureBox2.Image = image
                 RadioButton4.Checked = True
                 Label3.Visible = True
                 Panel1.Visible = False
@@ -128,7 +129,7 @@ Partial Public Class FrmQuestProperties
                     If (image.Height > 400) And (image.Width > 600) = True Then
                         Label3.Text = "(600 x 400)"
                     End If
-                    If (image.Height > 400) And (image.Width < 600) = True Then
+                    If (image.Height > 400) And (image.Width < 601) = True Then
                         Label3.Text = "(" + Trim(Str(image.Width)) + " x 400)"
                     End If
                     If (image.Height < 401) And (image.Width > 600) = True Then
@@ -137,7 +138,8 @@ Partial Public Class FrmQuestProperties
                     If ((image.Height < 401) And (image.Width < 601) = True) = True Then
                         Label3.Text = "(" + Trim(Str(image.Width)) + " x " + Trim(Str(image.Height)) + ")"
                     End If
-                    PictureBox2.Image = GetImageFromFile(UserProjectsFolder + "/Resources" + "/" + "Images" + "/" + SelectedPictureName)
+                    If PictureBox2.Image IsNot Nothing Then PictureBox2.Image.Dispose()
+                    PictureBox2.Image = image
                     Panel1.Visible = False
                     LabelHide.Visible = False
                 End If
@@ -183,16 +185,22 @@ Partial Public Class FrmQuestProperties
 
         ' These backups are what the Previous button restores when changes are discarded. They
         ' hold the stored values, not the converted text box contents. If the index is out of
-        ' range, neutral defaults are used instead.
+        ' range, neutral defaults are used instead, each read on its own.
         Try
             BackupQuestion = MCQuizObj.Question(PresQuestNumber)
             BackupQuestExplanation = QuestionExplanation(PresQuestNumber)
-            BackupHint = MCQuizObj.m_Hints(PresQuestNumber)
-            BackupCritical = MCQuizObj.m_Critical(PresQuestNumber)
         Catch
             BackupQuestion = "Question missing"
             BackupQuestExplanation = ""
+        End Try
+        Try
+            BackupHint = MCQuizObj.m_Hints(PresQuestNumber)
+        Catch
             BackupHint = ""
+        End Try
+        Try
+            BackupCritical = MCQuizObj.m_Critical(PresQuestNumber)
+        Catch
             BackupCritical = 0
         End Try
 
@@ -220,8 +228,6 @@ Partial Public Class FrmQuestProperties
     End Sub
 
     Private Sub BtnRemoveAll_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnRemoveAll.Click
-        SaveChecker = False
-        PictureBoxSaved.Visible = False
         Dim msgmitteilung As String
         Dim Titel As String
         If LangChoiceInterface = "de" Then
@@ -232,7 +238,7 @@ Partial Public Class FrmQuestProperties
             Titel = "Confirmation"
         End If
         Dim User_Anweisung As MsgBoxResult
-        User_Anweisung = MsgBox(msgmitteilung, vbQuestion & vbYesNo, Titel)
+        User_Anweisung = MsgBox(msgmitteilung, vbQuestion Or vbYesNo, Titel)
         ' 6 is the Yes result of MsgBox.
         If User_Anweisung = 6 Then
             ' Only the explanation, hint, critical flag and image are cleared. The question text
@@ -277,16 +283,18 @@ Partial Public Class FrmQuestProperties
     ''' The result is written to UserTempFolder under ImageName.
     ''' </summary>
     Private Function ImageResizer(ByVal ImageName As String, ByVal ImW As Integer, ByVal ImH As Integer, ByVal FileType As Integer) As Boolean
-        Dim g As Graphics
+        Dim g As Graphics = Nothing
+        Dim bmp1 As Bitmap = Nothing
+        Dim bm As Bitmap = Nothing
         Dim ImWidth As Integer
         Dim ImHeight As Integer
         Try
-            Dim bmp1 As New Bitmap(Me.PictureBox2.Image)
+            bmp1 = New Bitmap(Me.PictureBox2.Image)
             ImWidth = ImW
             ImHeight = ImH
             ImWidth = Val(ImWidth)
             ImHeight = Val(ImHeight)
-            Dim bm As New Bitmap(ImWidth, ImHeight)
+            bm = New Bitmap(ImWidth, ImHeight)
 
             g = Graphics.FromImage(bm)
             g.InterpolationMode = Drawing2D.InterpolationMode.HighQualityBicubic
@@ -312,6 +320,10 @@ Partial Public Class FrmQuestProperties
             bm.Dispose()
         Catch
             Return False
+        Finally
+            If g IsNot Nothing Then g.Dispose()
+            If bmp1 IsNot Nothing Then bmp1.Dispose()
+            If bm IsNot Nothing Then bm.Dispose()
         End Try
         Return True
     End Function
@@ -322,9 +334,10 @@ Partial Public Class FrmQuestProperties
     Private Sub ConvertMyBMPImage(ByVal Filename As String, ByVal DesiredFormat As System.Drawing.Imaging.ImageFormat, ByVal NewFilename As String)
         Try
             ' Create the image object
-            Dim BMPImage As Image = Image.FromFile(Filename)
-            ' Save in the desired format
-            BMPImage.Save(NewFilename, DesiredFormat)
+            Using BMPImage As Image = Image.FromFile(Filename)
+                ' Save in the desired format
+                BMPImage.Save(NewFilename, DesiredFormat)
+            End Using
 
         Catch ex As Exception
             Throw ex
