@@ -100,6 +100,7 @@ InvalidURL:
         msgFrm.Label1.Text = msg1
         FeedBack = FeedBack
         Dim msgresult As DialogResult = msgFrm.ShowDialog()
+        msgFrm.Dispose()
         ' Only a True FeedBack after the message form closes goes on to reset; the dialog stays
         ' open otherwise.
         If FeedBack = False Then
@@ -158,9 +159,10 @@ InvalidURL:
         Dim w As System.Net.WebClient = New System.Net.WebClient()
         Dim s As System.IO.Stream
         Dim result As Boolean
-        If InStr(LCase(theURL), "http://") Then 'verify the existence of the web site
+        If InStr(LCase(theURL), "http://") > 0 OrElse InStr(LCase(theURL), "https://") > 0 Then 'verify the existence of the web site
             Try
                 s = w.OpenRead(theURL)
+                s.Close()
                 MsgBox("The selected HTTP path exists.", MsgBoxStyle.Information, "Information")
                 result = True
             Catch ex As Exception
@@ -169,8 +171,10 @@ InvalidURL:
             End Try
         Else
             MsgBox("Not a valid URL, cannot verify the HTTP path.", MsgBoxStyle.Information, "Information")
+            w.Dispose()
             Return False
         End If
+        w.Dispose()
         Return result
     End Function
     Private Sub VerifyButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles VerifyButton.Click
