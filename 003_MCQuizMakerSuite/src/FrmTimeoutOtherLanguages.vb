@@ -139,6 +139,7 @@ ErrHandler:
         FeedBack = FeedBack
         Dim msgres As System.Windows.Forms.DialogResult
         msgres = myForm.ShowDialog
+        myForm.Dispose()
 
 		' Everything is reset, and about:blank is saved, only when FeedBack is True after the
 		' dialog.
@@ -229,7 +230,7 @@ ErrHandler:
     End Sub
     Public Function verifyURL(ByRef theURL As String) As Boolean
         Dim theWC As New WebClient
-        If InStr(LCase(theURL), "http://") <> 0 Then
+        If InStr(LCase(theURL), "http://") <> 0 Or InStr(LCase(theURL), "https://") <> 0 Then
             Try
                 ' Any failure on opening the address counts as not found. The stream is closed
                 ' straight away because only reachability matters.
@@ -243,8 +244,10 @@ ErrHandler:
             End Try
         Else
             MsgBox("URL nicht gefunden! Bitte überprüfen Sie Ihren Eintrag.", MsgBoxStyle.Information, "Information")
+            theWC.Dispose()
             Return False
         End If
+        theWC.Dispose()
     End Function
 
 End Class
