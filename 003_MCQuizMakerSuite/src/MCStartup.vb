@@ -86,7 +86,8 @@ Friend Class MCStartup
             ControlForm.FunctionOne()
             'Start the control form
             Me.Hide()
-        Catch
+        Catch ex As Exception
+            MsgBox(ex.Message)
         End Try
 
     End Sub
@@ -97,7 +98,8 @@ Friend Class MCStartup
             ControlForm.FunctionOne()
             'Start the control form
             Me.Hide()
-        Catch
+        Catch ex As Exception
+            MsgBox(ex.Message)
         End Try
     End Sub
 
