@@ -188,7 +188,7 @@ Inherits BaseForm
                         CurrentPicture = Nothing
                     End If
                     LblQuestionNumber.Text = CStr(m_CurrentQuestion)
-                    If MCQuizObj.m_Hints(m_CurrentQuestion - 1) = "" Then
+                    If MCQuizObj.m_Hints(m_CurrentQuestion - 1) = "" And QuestionExplanation(m_CurrentQuestion - 1) = "" And MCQuizObj.Critical(m_CurrentQuestion - 1) <> 1 Then
                         PictureBox1.Visible = False
                     Else
                         PictureBox1.Visible = True
