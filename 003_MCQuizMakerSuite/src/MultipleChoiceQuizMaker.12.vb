@@ -172,6 +172,7 @@ Partial Public Class MultipleChoiceQuizMaker
 
         'Recall values from saved settings - image characteristics
         valuechecked = My.Settings.imageBorder
+        MCQuizObj.ImageBorder = valuechecked
         ' The menu item means "remove border", so it is checked only when the saved border setting
         ' is False.
         If valuechecked Then
@@ -404,6 +405,7 @@ Partial Public Class MultipleChoiceQuizMaker
         'Purpose: Create form caption - Quiz maker/quiz taking status window form
         Dim frm As New QuizStatus()
         frm.ShowDialog()
+        frm.Dispose()
         frm = Nothing
     End Sub
 
