@@ -363,10 +363,10 @@ Partial Public Class MultipleChoiceQuizMaker
 
         If diaFont.Font.Italic = True Then
             MCQuizObj.FontStyle = True
-            My.Settings.PartialMatching = True
+            My.Settings.FontStyle = True
         Else
             MCQuizObj.FontStyle = False
-            My.Settings.PartialMatching = False
+            My.Settings.FontStyle = False
         End If
 
         My.Settings.quizFontColor = diaFont.Color
