@@ -238,6 +238,8 @@ L2:     ErrNum = 55
         On Error Resume Next
 
 L3:     On Error Resume Next
+        If writer IsNot Nothing Then writer.Close()
+        If objReader IsNot Nothing Then objReader.Close()
         For ik = 1 To 10
             ListKey(ik) = ""
         Next ik
@@ -421,7 +423,6 @@ L4: Return True
         End If
 
 
-        Dim aImage As Image = GetImageFromFile(CurrentPicture)
         Dim aThumb As Image
         Dim currCtrl As Button = CType(sender, Button)
         Select Case currCtrl.Name
@@ -463,6 +464,7 @@ L4: Return True
                 t4 = 1
 
         End Select
+        Dim aImage As Image = GetImageFromFile(CurrentPicture)
         ' t4 is 1 on every branch that gets here, so the thumbnail keeps the image's full pixel
         ' size and only the box size changes.
         t1 = aImage.Width / t4
@@ -471,7 +473,10 @@ L4: Return True
         Dim g As Graphics
         g = pbPreview.CreateGraphics
         aThumb = aImage.GetThumbnailImage(t1, t2, Nothing, Nothing)
+        Dim oldThumb As Image = pbPreview.Image
         pbPreview.Image = aThumb
+        If oldThumb IsNot Nothing Then oldThumb.Dispose()
+        aImage.Dispose()
         g.Dispose()
 
 
