@@ -84,9 +84,9 @@ Partial Public Class MultipleChoiceQuizMaker
                     My.Settings.Save()
                     ' The extension is looked up in the filter text, ignoring case, so a file
                     ' picked under "All files" is accepted only if its extension appears in the
-                    ' supported list. A name with no extension gives an empty search string, which
-                    ' InStr reports as found.
-                    If InStr(UCase(Me.OpenMediaDialog.Filter), UCase(My.Computer.FileSystem.GetFileInfo(Me.OpenMediaDialog.FileName).Extension), CompareMethod.Text) > 0 Then
+                    ' supported list. A name with no extension is refused.
+                    Dim PickedExt As String = UCase(My.Computer.FileSystem.GetFileInfo(Me.OpenMediaDialog.FileName).Extension)
+                    If PickedExt <> "" AndAlso (InStr(UCase(Me.OpenMediaDialog.Filter), "*" & PickedExt & ";") > 0 OrElse InStr(UCase(Me.OpenMediaDialog.Filter), "*" & PickedExt & "|") > 0) Then
                         Exit Do
                     Else
                         If LangChoiceInterface = "de" Then
@@ -105,7 +105,7 @@ Partial Public Class MultipleChoiceQuizMaker
         i = 0
         Dim j As String = ""
         Dim TxtFileName2 As String = MyFileObject.GetFileName(MEDFileName)
-        Dim myChar As Char = TxtFileName2.Chars(2)
+        Dim myChar As Char
 
         For i = 0 To Len(TxtFileName2) - 1
             myChar = TxtFileName2.Chars(i)
@@ -123,10 +123,8 @@ Partial Public Class MultipleChoiceQuizMaker
             End If
         Next i
 
-        ' InStr searches the whole path and compares case-sensitively, so ".MOV" or ".SWF" in
-        ' upper case falls through to the last branch. The branch order decides which viewer
-        ' opens.
-        If InStr(MEDFileName, ".mov") Then
+        ' The file's extension, compared without regard to case, decides which viewer opens.
+        If LCase(Path.GetExtension(MEDFileName)) = ".mov" Then
 
             Try
                 Dim sBuffer As String
@@ -157,7 +155,7 @@ Partial Public Class MultipleChoiceQuizMaker
                 Exit Sub
             End Try
 
-        ElseIf InStr(MEDFileName, ".swf") Then
+        ElseIf LCase(Path.GetExtension(MEDFileName)) = ".swf" Then
 
             Try
                 Dim NewForm3 As frmMainSWF = New frmMainSWF
@@ -175,7 +173,7 @@ Partial Public Class MultipleChoiceQuizMaker
                 Exit Sub
             End Try
 
-        ElseIf InStr(MEDFileName, ".wmv") Or InStr(MEDFileName, ".wma") Then
+        ElseIf LCase(Path.GetExtension(MEDFileName)) = ".wmv" Or LCase(Path.GetExtension(MEDFileName)) = ".wma" Then
             Try
                 Dim OS = Environment.OSVersion
                 Dim NewMediaObj As Object
