@@ -124,7 +124,7 @@ Partial Public Class MultipleChoiceQuizMaker
                 '
                 If QuestionExplanation(m_CurrentQuestion - 1) <> "" Then
                     PictureBox1.Visible = True
-                Else
+                ElseIf MCQuizObj.Critical(m_CurrentQuestion - 1) <> 1 Then
                     PictureBox1.Visible = False
                 End If
                 '
@@ -148,7 +148,9 @@ Partial Public Class MultipleChoiceQuizMaker
                 If CurrentImage.Path <> Nothing And LCase(MCQuizObj.Image(m_CurrentQuestion - 1).Path) <> "none" Then
                     CurrentPicture = MCQuizObj.Image(m_CurrentQuestion - 1).Path
 
+                    temp = pbPreview.Image
                     pbPreview.Image = Nothing
+                    If temp IsNot Nothing Then temp.Dispose()
                     pbPreview.Visible = False
 
                     ' Lets queued window messages run so the cleared, hidden preview is handled
@@ -164,6 +166,7 @@ Partial Public Class MultipleChoiceQuizMaker
                         temp = GetImageFromFile(MCQuizObj.Image(m_CurrentQuestion - 1).Path)
                         ImageMaxHeight = temp.Height
                         ImageMaxWidth = temp.Width
+                        temp.Dispose()
                         temp = Nothing
                     End If
                     CounterBorder = MCQuizObj.Image(m_CurrentQuestion - 1).Border
@@ -208,7 +211,9 @@ Partial Public Class MultipleChoiceQuizMaker
                         pbPreview.BorderStyle = BorderStyle.FixedSingle
                     End If
                 Else
+                    temp = pbPreview.Image
                     pbPreview.Image = Nothing
+                    If temp IsNot Nothing Then temp.Dispose()
                     CurrentPicture = Nothing
                     PanelHide.Visible = True
                     pbPreview.BorderStyle = BorderStyle.None
@@ -226,6 +231,7 @@ Partial Public Class MultipleChoiceQuizMaker
                 ' is not less than 3.
                 If MCQuizObj.m_Hints.Length <= m_CurrentQuestion - 1 Then
                     PictureBox1.Visible = False
+                    pbPreview.Visible = True
                     If MultiAnswers(m_CurrentQuestion - 1) Then
                         PictureBox3.Visible = True
                     End If
@@ -434,7 +440,7 @@ Partial Public Class MultipleChoiceQuizMaker
             '
             If QuestionExplanation(m_CurrentQuestion - 1) <> "" Then
                 PictureBox1.Visible = True
-            Else
+            ElseIf MCQuizObj.Critical(m_CurrentQuestion - 1) <> 1 Then
                 PictureBox1.Visible = False
             End If
             '
@@ -604,7 +610,8 @@ Partial Public Class MultipleChoiceQuizMaker
             Msg.ShowDialog()
 
 
-        Catch
+        Catch ex As Exception
+            MessageBox.Show(ex.Message)
         End Try
 
     End Sub
@@ -638,6 +645,7 @@ Partial Public Class MultipleChoiceQuizMaker
                 pbPreview.Width = 215
                 pbPreview.Height = 122
             End If
+            MyGraph.Dispose()
         Else
             pbMain.Width = 268
             pbMain.Height = 174
