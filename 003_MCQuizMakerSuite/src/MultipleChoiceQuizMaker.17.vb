@@ -79,7 +79,7 @@ Partial Public Class MultipleChoiceQuizMaker
 
         If ScreenWidth = 800 And Width < 760 Then
             ' Temp records that a per-resolution minimum width was applied. When none applied, the
-            ' saved size and location are applied again further down.
+            ' saved size, and the saved location when on screen, are applied again further down.
             Temp = True
             Width = 760
         End If
@@ -150,7 +150,9 @@ Partial Public Class MultipleChoiceQuizMaker
 
         If Temp = False Then
             Size = My.Settings.MultipleChoiceQuizMakerSize
-            Location = My.Settings.MultipleChoiceQuizMakerLocation
+            If Not (My.Settings.MultipleChoiceQuizMakerLocation.X > Screen.PrimaryScreen.Bounds.Width Or My.Settings.MultipleChoiceQuizMakerLocation.Y > Screen.PrimaryScreen.Bounds.Height Or My.Settings.MultipleChoiceQuizMakerLocation.X < 0 Or My.Settings.MultipleChoiceQuizMakerLocation.Y < 0) Then
+                Location = My.Settings.MultipleChoiceQuizMakerLocation
+            End If
             If height > ScreenHeight Then
                 height = ScreenHeight - 10
             End If
@@ -237,6 +239,7 @@ Partial Public Class MultipleChoiceQuizMaker
             If width > NewST Then width = NewST
         Catch
         End Try
+        graphics.Dispose()
     End Sub
     ''' <summary>
     ''' Width 850 and height 550 are the defaults, with 870 wide at any DPI other than 96. The size
@@ -424,12 +427,13 @@ Err1:
     ''' example a zero or negative size, returns False.
     ''' </summary>
     Private Function ImageResizer(ByVal ImageName As String, ByVal ImW As Integer, ByVal ImH As Integer, ByVal FileType As Integer) As Boolean
+        Dim bitmap1 As Bitmap = Nothing
+        Dim graphics1 As Graphics = Nothing
+        Dim bitmap2 As Bitmap = Nothing
         Try
-            Dim bitmap1 As New Bitmap(pbPreview.Image)
-            Dim graphics1 As Graphics
+            bitmap1 = New Bitmap(pbPreview.Image)
             Dim Width1 As Integer
             Dim Height1 As Integer
-            Dim bitmap2 As Bitmap
             Dim W As Integer = ImW
             Dim H As Integer = ImH
             Width1 = Val(W)
@@ -467,6 +471,10 @@ Err1:
         Catch
             Return False
 
+        Finally
+            If graphics1 IsNot Nothing Then graphics1.Dispose()
+            If bitmap1 IsNot Nothing Then bitmap1.Dispose()
+            If bitmap2 IsNot Nothing Then bitmap2.Dispose()
         End Try
         Return True
 
@@ -474,8 +482,9 @@ Err1:
     Private Sub ConvertMyBMPImage(ByVal Filename As String, ByVal DesiredFormat As System.Drawing.Imaging.ImageFormat, ByVal NewFilename As String)
 
         Try
-            Dim anImage As Image = Image.FromFile(Filename)
-            anImage.Save(NewFilename, DesiredFormat)
+            Using anImage As Image = Image.FromFile(Filename)
+                anImage.Save(NewFilename, DesiredFormat)
+            End Using
         Catch ex As Exception
             ' Errors reach the caller.
             Throw ex
