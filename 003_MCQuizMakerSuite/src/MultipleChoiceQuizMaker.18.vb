@@ -308,13 +308,13 @@ Partial Public Class MultipleChoiceQuizMaker
 
             SCORMFileStream = My.Resources.imsmanifest
             ' ReDim gives bytes one more element than the stream length, so the write below stores
-            ' Length - 1 bytes. A 1,000-byte resource lands as 999 bytes, without its last byte.
+            ' Length bytes and leaves out the spare last element.
             ReDim bytes(SCORMFileStream.Length)
             SCORMFileStream.Read(bytes, 0, Int(CInt(SCORMFileStream.Length)))
             'Create a stream to accept the file
             Dim filestream As New FileStream(UserTempFolder & "\FTPUpload\" & "imsmanifest.xml", FileMode.Create)
             With filestream
-                .Write(bytes, 0, bytes.Length - 2)
+                .Write(bytes, 0, bytes.Length - 1)
                 .Close() : .Dispose()
             End With
         Catch
