@@ -27,13 +27,14 @@ Partial Public Class MultipleChoiceQuizMaker
                 Dim updateAvailableDisplay As MessageUpdateForm
 
                 Try
-                    Dim webClient As New System.Net.WebClient()
+                    Dim lineOne As String
                     ' Any failure in the download, reading or parsing lands in the Catch below,
                     ' which ends the check without a message.
-                    Dim reader As New StreamReader(webClient.OpenRead(updateInformationFile))
-                    Dim lineOne As String = reader.ReadToEnd
+                    Using webClient As New System.Net.WebClient(), reader As New StreamReader(webClient.OpenRead(updateInformationFile))
+                        lineOne = reader.ReadToEnd
 
-                    reader.Close()
+                        reader.Close()
+                    End Using
 
                     If lineOne <> "" Then
                         ' The update file holds fields split by "|": field 0 is compared with the
@@ -42,12 +43,12 @@ Partial Public Class MultipleChoiceQuizMaker
                         ' out of range and ends in the silent Catch.
                         Dim memorHolder() As String = Split(lineOne, "|")
 
-                        If memorHolder(0) <= Application.ProductVersion Then
+                        If New Version(memorHolder(0)) <= New Version(Application.ProductVersion) Then
 
                             UpdateAvailable1 = "No updates are at present available."
                             Exit Sub
 
-                        ElseIf memorHolder(0) > Application.ProductVersion Then
+                        ElseIf New Version(memorHolder(0)) > New Version(Application.ProductVersion) Then
                             UpdateAvailable1 = InterfaceChange("UpdateAvailable1.Text", UpdateAvailable1)
                             UpdateAvailable2 = InterfaceChange("UpdateAvailable2.Text", UpdateAvailable2)
 
