@@ -253,6 +253,8 @@ Partial Public Class MultipleChoiceQuizMaker
 
             End If
 
+            myGraphics.Dispose()
+
             ' Each answer adds label height + 17 to the scroll height, which drives the scrollbar
             ' checks below.
             m_AnswerPanelHeight += lblAnswer.Height + 16 + 1
