@@ -96,6 +96,8 @@ Partial Public Class MultipleChoiceQuizMaker
             End If
             LblQuestionNumber.Text = m_CurrentQuestion
             If MCQuizObj.Hints(m_CurrentQuestion - 1) <> "" Then PictureBox1.Visible = True
+        Else
+            Exit Sub
         End If
         CurrentPicture = MCQuizObj.Image(m_CurrentQuestion - 1).Path
         ' "And" evaluates both sides. LCase of Nothing gives "", so a missing path does not throw
@@ -115,6 +117,7 @@ Partial Public Class MultipleChoiceQuizMaker
                 Dim Temp As Image = GetImageFromFile(CurrentPicture)
                 ImageMaxHeight = Temp.Height
                 ImageMaxWidth = Temp.Width
+                Temp.Dispose()
                 Temp = Nothing
             End If
             If MCQuizObj.ImageBorder = True Then pbPreview.BorderStyle = BorderStyle.FixedSingle
@@ -365,7 +368,7 @@ Partial Public Class MultipleChoiceQuizMaker
             My.Settings.Save()
         End If
 
-        If (InStr(MCQuizObj.SubmitResultsEMailAddress, ".cgi") <> 0 Or InStr(MCQuizObj.SubmitResultsEMailAddress, ".pl") <> 0) And MCQuizObj.SubmitResults = True Then
+        If (InStr(MCQuizObj.SubmitResultsEMailAddress, ".cgi") <> 0 Or InStr(MCQuizObj.SubmitResultsEMailAddress, ".pl") <> 0) And InStr(MCQuizObj.SubmitResultsEMailAddress, "@") = 0 And MCQuizObj.SubmitResults = True Then
 
             MCQuizObj.SubmitResults = True
             Me.mnuIIncludeSubmitOption.Checked = True
@@ -397,6 +400,7 @@ Partial Public Class MultipleChoiceQuizMaker
         If Len(MCQuizObj.SubmitResultsEMailAddress) > 2 And _
         InStr(MCQuizObj.SubmitResultsEMailAddress, "@") = 0 And _
         InStr(MCQuizObj.SubmitResultsEMailAddress, "http://") = 0 And _
+        InStr(MCQuizObj.SubmitResultsEMailAddress, "https://") = 0 And _
         MCQuizObj.SubmitResults = True Then
             Me.mnuIIncludeSubmitOption.Checked = True
             Me.mnuIRemoveSubmitOption.Checked = False
