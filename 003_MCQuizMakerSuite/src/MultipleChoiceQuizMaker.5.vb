@@ -136,7 +136,7 @@ Partial Public Class MultipleChoiceQuizMaker
 
             ProcessTextbox = m_Textfields(Starter)
             ProcessTextbox.Text = MCQuizObj.Answers(m_CurrentQuestion - 1, Starter).Trim
-            If AnsTips(Starter, m_CurrentQuestion - 1) <> "" Then PictureBox3.Visible = True Else PictureBox3.Visible = False
+            If AnsTips(Starter, m_CurrentQuestion - 1) <> "" Then PictureBox3.Visible = True
         Next
 
         ' CorrectAnswer is 1-based, while m_CheckBoxes is 0-based: a stored 3 checks
@@ -268,6 +268,7 @@ Partial Public Class MultipleChoiceQuizMaker
             FeedBackLabel = ResourcesManager.GetString("MessageBoxSaved.Text")
             MsgForm.Label1.Text = FeedBackLabel
             MsgForm.ShowDialog()
+            MsgForm.Dispose()
         End If
 
         MCQuizObj.Filename = StoreFile
@@ -387,7 +388,7 @@ Partial Public Class MultipleChoiceQuizMaker
             End If
             If QuestionExplanation(m_CurrentQuestion - 1) <> "" Then
                 PictureBox1.Visible = True
-            Else
+            ElseIf MCQuizObj.Critical(m_CurrentQuestion - 1) <> 1 Then
                 PictureBox1.Visible = False
             End If
             If MCQuizObj.WrittenAnswer(m_CurrentQuestion - 1) = False Then
@@ -411,6 +412,7 @@ Partial Public Class MultipleChoiceQuizMaker
                 TempImage = GetImageFromFile(MCQuizObj.Image(m_CurrentQuestion - 1).Path)
                 ImageMaxHeight = TempImage.Height
                 ImageMaxWidth = TempImage.Width
+                TempImage.Dispose()
                 TempImage = Nothing
             End If
 
@@ -468,8 +470,11 @@ Partial Public Class MultipleChoiceQuizMaker
         GetQuizStatus()
         ' m_Hints can be shorter than the question count, so it is checked before
         ' m_Hints(m_CurrentQuestion - 1) is read.
-        If MCQuizObj.m_Hints.Length <= m_CurrentQuestion - 1 Then PictureBox1.Visible = False : Exit Sub
-        If MCQuizObj.m_Hints(m_CurrentQuestion - 1) <> "" Then PictureBox1.Visible = True
+        If MCQuizObj.m_Hints.Length <= m_CurrentQuestion - 1 Then
+            PictureBox1.Visible = False
+        ElseIf MCQuizObj.m_Hints(m_CurrentQuestion - 1) <> "" Then
+            PictureBox1.Visible = True
+        End If
         pbPreview.Visible = True
         If MultiAnswers(m_CurrentQuestion - 1) = True Then
             PictureBox3.Visible = True
