@@ -117,11 +117,10 @@ bypass:
             Else
                 CheckBox1.Checked = False
             End If
-            ' PictureBox1 ends up following the explanation alone, because this block sets its
-            ' visibility either way, after the Critical check above.
+            ' PictureBox1 shows for an explanation or for the critical flag set above.
             If QuestionExplanation(m_CurrentQuestion - 1) <> "" Then
                 PictureBox1.Visible = True
-            Else
+            ElseIf MCQuizObj.Critical(m_CurrentQuestion - 1) <> 1 Then
                 PictureBox1.Visible = False
             End If
             If MCQuizObj.WrittenAnswer(m_CurrentQuestion - 1) = False Then
@@ -143,6 +142,9 @@ bypass:
         End If
         'the following section creates a reference to the image in the file system rather than from a line of data in the database
         If MCQuizObj.Image(m_CurrentQuestion - 1).Path <> vbNullString And LCase(MCQuizObj.Image(m_CurrentQuestion - 1).Path) <> "none" Then
+            Dim oldImage As Image = pbPreview.Image
+            pbPreview.Image = Nothing
+            If oldImage IsNot Nothing Then oldImage.Dispose()
             pbPreview.Visible = False
             ' The preview is hidden and pending paint messages are processed before the image file
             ' is read.
@@ -158,6 +160,7 @@ bypass:
                 Dim ai As Image = GetImageFromFile(MCQuizObj.Image(m_CurrentQuestion - 1).Path)
                 ImageMaxHeight = ai.Height
                 ImageMaxWidth = ai.Width
+                ai.Dispose()
                 ai = Nothing
             End If
             Dim bb As Integer = MCQuizObj.Image(m_CurrentQuestion - 1).Border
@@ -321,7 +324,9 @@ bypass:
 
             If MCQuizObj.Image(m_CurrentQuestion - 1).Path <> vbNullString And LCase(MCQuizObj.Image(m_CurrentQuestion - 1).Path) <> "none" Then
                 ' The old image is released from the preview before it is hidden.
+                Dim oldImage As Image = pbPreview.Image
                 pbPreview.Image = Nothing
+                If oldImage IsNot Nothing Then oldImage.Dispose()
                 pbPreview.Visible = False
                 Application.DoEvents()
                 ImageMaxHeight = MCQuizObj.Image(m_CurrentQuestion - 1).Height
@@ -334,6 +339,7 @@ bypass:
                     Dim ai As Image = GetImageFromFile(MCQuizObj.Image(m_CurrentQuestion - 1).Path)
                     ImageMaxHeight = ai.Height
                     ImageMaxWidth = ai.Width
+                    ai.Dispose()
                     ai = Nothing
                 End If
                 Dim bb As Integer = MCQuizObj.Image(m_CurrentQuestion - 1).Border
@@ -422,7 +428,7 @@ bypass:
             End If
             If QuestionExplanation(m_CurrentQuestion - 1) <> "" Then
                 PictureBox1.Visible = True
-            Else
+            ElseIf MCQuizObj.Critical(m_CurrentQuestion - 1) <> 1 Then
                 PictureBox1.Visible = False
             End If
             ' The selected radio button is highlighted and the other is made transparent.
@@ -507,6 +513,7 @@ bypass:
         ' and m_Hints is not indexed. With Length 4 and question 5, index 4 does not exist.
         If MCQuizObj.m_Hints.Length <= m_CurrentQuestion - 1 Then
             PictureBox1.Visible = False
+            pbPreview.Visible = True
 
 
             If MultiAnswers(m_CurrentQuestion - 1) = True Then
