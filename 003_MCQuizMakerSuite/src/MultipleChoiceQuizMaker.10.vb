@@ -27,7 +27,7 @@ Inherits BaseForm
 
         ' These checks only apply when m_CurrentQuestion is beyond MCQuizObj.Count. CatchAll is
         ' skipped when the title or question is empty there, or when the second answer is empty
-        ' with rbNo checked. A CatchAll result of 55 cancels the whole action.
+        ' with rbNo checked. A False result from CatchAll (declined or no correct answer) cancels it all.
         If txtQuizTitle.Text = "" And m_CurrentQuestion > MCQuizObj.Count Then
             QuestionIncomplete = 1
         ElseIf txtQuestion.Text = "" And m_CurrentQuestion > MCQuizObj.Count Then
@@ -40,7 +40,7 @@ Inherits BaseForm
                 QuestionIncomplete = 1
             Else
                 RetVal = CatchAll()
-                If RetVal = 55 Then Exit Sub
+                If RetVal = 0 Then Exit Sub
             End If
         End If
 
@@ -244,7 +244,7 @@ Inherits BaseForm
                 QuestionIncomplete = 1
             Else
                 RetVal = CatchAll()
-                If RetVal = 55 Then Exit Sub
+                If RetVal = 0 Then Exit Sub
             End If
         End If
 

@@ -39,7 +39,7 @@ Partial Public Class MultipleChoiceQuizMaker
 
         intJ = 0
         intJ = CInt(CatchAll())
-        If intJ = 55 Then Exit Sub
+        If intJ = 0 Then Exit Sub
         GetQuizStatus()
         ' m_CurrentQuestion is 1-based, so arrays use m_CurrentQuestion - 1. With Count = 5, the
         ' last question is index 4.
@@ -103,10 +103,10 @@ Partial Public Class MultipleChoiceQuizMaker
             CheckBox1.Checked = False
         End If
 
-        ' The explanation alone decides the icon here. A hint found later can show it again.
+        ' The explanation or the critical flag shows the icon here. A hint found later can show it too.
         If QuestionExplanation(m_CurrentQuestion - 1) <> "" Then
             PictureBox1.Visible = True
-        Else
+        ElseIf MCQuizObj.Critical(m_CurrentQuestion - 1) <> 1 Then
             PictureBox1.Visible = False
         End If
 
@@ -143,6 +143,7 @@ Partial Public Class MultipleChoiceQuizMaker
                 TempImageX = GetImageFromFile(MCQuizObj.Image(m_CurrentQuestion - 1).Path)
                 ImageMaxHeight = TempImageX.Height
                 ImageMaxWidth = TempImageX.Width
+                TempImageX.Dispose()
                 TempImageX = Nothing
 
             End If
@@ -204,6 +205,7 @@ Partial Public Class MultipleChoiceQuizMaker
         'Now we check if the current Q has a hint
         If MCQuizObj.m_Hints.Length <= m_CurrentQuestion - 1 Then
             PictureBox1.Visible = False
+            pbPreview.Visible = True
             ResetAnswersMulti()
             Exit Sub
         End If
@@ -256,6 +258,7 @@ Partial Public Class MultipleChoiceQuizMaker
             Frm = New MCStart
             FeedBack = False
             Frm.ShowDialog()
+            Frm.Dispose()
             If Not FeedBack Then
                 ReleaseMe = False
                 Exit Sub
@@ -383,7 +386,6 @@ Partial Public Class MultipleChoiceQuizMaker
         Dim TextMess As String
         Dim i As Integer
         Dim IORW As Boolean = False
-        Frm = New MessageFormOK
         Dim intJ As Integer = 0, ii As Integer
         IORW = True
         ' Only a question numbered past the stored count, meaning a new one, gets the completeness
@@ -427,6 +429,7 @@ Partial Public Class MultipleChoiceQuizMaker
             Frm1 = New MessageForm
             Frm1.Label1.Text = TextMess
             Frm1.ShowDialog()
+            Frm1.Dispose()
             If FeedBack Then
                 FeedBack = False
                 GoTo w2
@@ -451,8 +454,10 @@ w1:     For i = 0 To CInt((m_CheckBoxes.Length) - 1)
             TextMess = "Please select the correct answer!"
         End If
 
+        Frm = New MessageFormOK
         Frm.Label1.Text = TextMess
         Frm.ShowDialog()
+        Frm.Dispose()
         CatchAll = False
         Exit Function
 
