@@ -298,6 +298,11 @@ Partial Public Class MultipleChoiceQuizMaker
                 '/// marked for true value to indicate this
                 '/// question is a written answer
 
+                If AnswerCorrect > m_Textfields.Length Then
+                    m_CheckBoxes(0).Checked = True
+                    AnswerCorrect = 1
+                End If
+
                 If AnswerCorrect > 1 Then       '/// Correct answer is not one, so
                     '/// make it one by switching answer
                     m_CheckBoxes(0).Checked = True   '/// checkboxes.
@@ -356,6 +361,7 @@ Partial Public Class MultipleChoiceQuizMaker
                 '/// Reveal picture if detected.
                 If Not MCQuizObj.Image(m_CurrentQuestion - 1).Path = vbNullString Then
                     If Not LCase(MCQuizObj.Image(m_CurrentQuestion - 1).Path) = "none" Then
+                        If pbPreview.Image IsNot Nothing Then pbPreview.Image.Dispose()
                         pbPreview.Image = GetImageFromFile(MCQuizObj.Image(m_CurrentQuestion - 1).Path)
                         PanelHide.Visible = False
                     Else
@@ -407,6 +413,7 @@ Partial Public Class MultipleChoiceQuizMaker
             txtQuestion.SelectionLength = 0
 
             If Not MCQuizObj.Image(m_CurrentQuestion - 1).Path = vbNullString And Not LCase(MCQuizObj.Image(m_CurrentQuestion - 1).Path) = "none" Then
+                If pbPreview.Image IsNot Nothing Then pbPreview.Image.Dispose()
                 pbPreview.Image = GetImageFromFile(MCQuizObj.Image(m_CurrentQuestion - 1).Path)
                 PanelHide.Visible = False
             Else
@@ -704,9 +711,9 @@ the_end:
         m_Textfields(UBound(m_Textfields)).Text = ""            '///Erase current box
         GetQuizStatus()                                         '///CK mark on last textbox
 
-        ' A stored correct answer equal to m_ControlCount - 1 is reset to 1, and the first box is
-        ' checked to match.
-        If MCQuizObj.CorrectAnswer(m_CurrentQuestion - 1) = (m_ControlCount - 1) Then
+        ' When the box of the removed answer is the checked one, the correct answer is reset to 1,
+        ' and the first box is checked to match.
+        If m_CheckBoxes(UBound(m_CheckBoxes)).Checked Then
             MCQuizObj.CorrectAnswer(m_CurrentQuestion - 1) = 1
             CK = m_CheckBoxes(MCQuizObj.CorrectAnswer(m_CurrentQuestion - 1) - 1)
             CK.Checked = True

@@ -287,6 +287,28 @@ Public Class QuizEditingTests
     End Sub
 
     <Fact>
+    Public Sub RemovingTheSixthAnswerMovesTheMarkToTheFirstOnlyWhenTheSixthWasMarked()
+        Dim messages As New List(Of String)
+        InMainWindow(Sub(Main)
+                         Main.txtQuizTitle.Text = "Six"
+                         Main.txtQuestion.Text = "Which?"
+                         For Each box As RichTextBox In CType(Member(Main, "m_Textfields"), RichTextBox())
+                             box.Text = "a"
+                         Next
+                         For Each Marked As Integer In New Integer() {5, 6}
+                             ClickToolbar(Main, Main.tlbBAddAnswer)
+                             CType(Member(Main, "m_Textfields"), RichTextBox())(5).Text = "f"
+                             Dim mark As CheckBox = CType(Member(Main, "m_CheckBoxes"), CheckBox())(Marked - 1)
+                             mark.Checked = Not mark.Checked
+                             WithDialogs("", messages, Sub() Main.RemoveAnswerButton.PerformClick())
+                             Assert.Empty(messages)
+                             Assert.Equal(If(Marked = 6, 1, 5), MCQuizObj.CorrectAnswer(0))
+                             Assert.Equal(5, MCQuizObj.AnswerCount(0))
+                         Next
+                     End Sub)
+    End Sub
+
+    <Fact>
     Public Sub PictureThatIsGoneShowsTheMissingPicture()
         Dim picture As Image = GetImageFromFile(UserProjectsFolder & "\Resources\Images\gone.gif")
         Assert.Equal(New Size(3, 2), picture.Size)
