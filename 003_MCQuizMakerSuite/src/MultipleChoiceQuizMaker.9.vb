@@ -465,9 +465,9 @@ Partial Public Class MultipleChoiceQuizMaker
             Me.Text = "Multiple Choice Quiz Maker - Template: " & InterfaceItem
 
         End If
-        ' A fresh ToolTip is built on each call, and every tooltip set below belongs to this
-        ' instance.
-        Dim TipAnswer As New ToolTip
+        ' One ToolTip is built on the first call and cleared on each later call, and every
+        ' tooltip set below belongs to this instance.
+        Static TipAnswer As New ToolTip
         TipAnswer.RemoveAll()
 
         Dim intCounter As Integer
