@@ -141,5 +141,5 @@ Partial Public Class MultipleChoiceQuizMaker
     ''' Same Ansi and "A" pairing as InternetSetCookie. The cookie data comes back through the ByRef
     ''' string.
     ''' </summary>
-    Private Declare Ansi Function InternetGetCookie Lib "wininet.dll" Alias "InternetGetCookieA" (ByRef lpszUrlName As String, ByRef lpszCookieName As String, ByRef lpszCookieData As String, ByVal lpdwSize As Long) As Boolean
+    Private Declare Ansi Function InternetGetCookie Lib "wininet.dll" Alias "InternetGetCookieA" (ByVal lpszUrlName As String, ByVal lpszCookieName As String, ByRef lpszCookieData As String, ByRef lpdwSize As Integer) As Boolean
 End Class
