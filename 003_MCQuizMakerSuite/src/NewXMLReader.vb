@@ -14,7 +14,7 @@ Public Class NewXMLReader
     ''' </summary>
     Private PrintC As PrinterClass
 
-    Private ds As DataSet
+    Private ds As New DataSet("Customers")
 
     Private Sub NewXMLReader_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
@@ -62,14 +62,17 @@ Public Class NewXMLReader
 
         Try
             'Leggo il file XML
-            ds = New DataSet("Customers")
-            ds.ReadXml(xmlFileName)
+            Dim newDs As New DataSet("Customers")
+            newDs.ReadXml(xmlFileName)
 
             ' Only the first table is bound. A file that yields no tables throws here and ends in
             ' the catch below, leaving the grid unbound.
-            dataGrid.DataSource = ds.Tables(0).DefaultView
+            dataGrid.DataSource = newDs.Tables(0).DefaultView
+            ds = newDs
+            mdlGlobals.xmlFileName = xmlFileName
 
             Dim dt As DataTable
+            dataGrid.TableStyles.Clear()
             ' MappingName must equal the table name for the grid to apply the style to that table.
             For Each dt In ds.Tables
                 Dim ts As New DataGridTableStyle
@@ -207,9 +210,9 @@ Public Class NewXMLReader
         ' Runs for each schema error or warning during Read, and appends so that several messages
         ' build up in the label.
         Label1.Text = Label1.Text & " ***Validation error"
-        Label1.Text = Label1.Text & "Severity:{0} " & args.Severity
+        Label1.Text = Label1.Text & String.Format("Severity:{0} ", args.Severity)
         Label1.Text = Label1.Text & Chr(13) & Chr(10)
-        Label1.Text = Label1.Text & "Message:{0} " & args.Message
+        Label1.Text = Label1.Text & String.Format("Message:{0} ", args.Message)
     End Sub
 
 #Region "File Menu"
@@ -227,10 +230,10 @@ Public Class NewXMLReader
 
         strDirectory = Application.StartupPath & "\language"
 
-        xmlFileName = OpenXMLCommonDialog(".xml", sFileTypes, iFilterIndex, sfileChoice, strDirectory)
+        sfileChoice = OpenXMLCommonDialog(".xml", sFileTypes, iFilterIndex, sfileChoice, strDirectory)
 
         If sfileChoice = "Cancel" Then Exit Sub
-        FillDataGrid(xmlFileName)
+        FillDataGrid(sfileChoice)
 
     End Sub
 

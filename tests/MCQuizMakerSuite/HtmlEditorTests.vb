@@ -7,9 +7,9 @@ Imports MC_Quiz_Maker_Suite
 
 ''' <summary>
 ''' The HTML editor FormHTML1 (opening, inserting tags from its toolbar and both menus, saving,
-''' the preview through the web-browser stand-in) and PrinterClass's paging of a grid, which
-''' NewXMLReader prints with. The editor is created but not shown: the test makes it fmainform as
-''' its activation would.
+''' the preview through the web-browser stand-in), PrinterClass's paging of a grid, which
+''' NewXMLReader prints with, and NewXMLReader (the language file editor) opening a second file.
+''' The HTML editor is created but not shown: the test makes it fmainform as its activation would.
 ''' </summary>
 Public Class HtmlEditorTests
     Implements IDisposable
@@ -115,6 +115,27 @@ Public Class HtmlEditorTests
             Return Pages
         End Using
     End Function
+
+    <Fact>
+    Public Sub LanguageFileEditorOpensASecondFileAndSavesIt()
+        Dim First As String = Path.Combine(Folder, "first.xml")
+        Dim Second As String = Path.Combine(Folder, "second.xml")
+        File.WriteAllText(First, "<root><data name=""a""><value>one</value></data></root>")
+        File.WriteAllText(Second, "<root><data name=""b""><value>two</value></data></root>")
+        ResourcesManager = New LanguageResources(Path.Combine(Folder, "none.xml"))
+        xmlFileName = First
+        Dim Editor As New NewXMLReader
+        Editor.Show()
+        Try
+            ' As File > Open hands on the file chosen in its dialog.
+            GetType(NewXMLReader).GetMethod("FillDataGrid", Flags).Invoke(Editor, New Object() {Second})
+            CType(Member(Editor, "MnuSave"), MenuItem).PerformClick()
+        Finally
+            Editor.Dispose()
+        End Try
+        Assert.Contains("two", File.ReadAllText(Second))
+        Assert.Contains("one", File.ReadAllText(First))
+    End Sub
 
     <Fact>
     Public Sub PrinterClassSpreadsTheRowsOverPagesAndStartsAgainWithEachPrintRun()
