@@ -87,7 +87,7 @@ Public Class RTFtoHTML
         Dim i As Integer = 0
         Dim style As FontStyle
         Dim ia As FontStyle
-        ImportWizard2.ProgressBar1.Maximum = Me._rtfSource.Text.Length - 1
+        ImportWizard2.ProgressBar1.Maximum = Math.Max(0, Me._rtfSource.Text.Length - 1)
         ImportWizard2.ProgressBar1.Minimum = 0
         Dim myStyle As FontStyle
         For i = 0 To Me._rtfSource.Text.Length - 1
