@@ -1005,6 +1005,7 @@ Wonky1:
             End If
 
             ' Choices are numbered from 1. Str adds a leading space, so Str(1) gives " 1".
+            mybaked = ""
             If marX = 8 Then
                 If Answers(m, 7) <> "" Then
                     mybaked = Question3(m) & myBox3 & "  <br><br>&nbsp;&nbsp;" & Str(1) & ". " & AnswerContainer(0) & "<br> &nbsp;&nbsp;" & Str(2) & ". " & AnswerContainer(1) & "<br> &nbsp;&nbsp;" & Str(3) & ". " & AnswerContainer(2) & "<br> &nbsp;&nbsp;" & Str(4) & ". " & AnswerContainer(3) & "<br>&nbsp;&nbsp;" & Str(5) & ". " & AnswerContainer(4) & "<br>&nbsp;&nbsp;" & Str(6) & ". " & AnswerContainer(5) & "<br>&nbsp;&nbsp;" & Str(7) & ". " & AnswerContainer(6) & "<br>&nbsp;&nbsp;" & Str(8) & ". " & AnswerContainer(7)
@@ -1174,7 +1175,7 @@ Rumpus6EBK:
         ' Only the word "title" between ">" and "<" is replaced. For example, with SaveOption 3 or
         ' 7 and the title "My Quiz", the result is ">My Quiz - Revision<".
         a51 = InStr(mypicker, ">title<")
-        If a51 >= 0 Then
+        If a51 > 0 Then
             Ben = Mid(mypicker, 1, a51)
             Mac = Mid(mypicker, a51 + 6, myNum)
             If SaveOption = 3 Or SaveOption = 7 Then
@@ -1191,7 +1192,7 @@ Rumpus6EBK:
         ' scratch space and is overwritten by the answers below. Str adds a space, so 12 questions
         ' give "var COUNT =  12;".
         a51 = InStr(mypicker, "***SIZE")
-        If a51 >= 0 Then
+        If a51 > 0 Then
             Ben = Mid(mypicker, 1, a51 - 7)
             Mac = Mid(mypicker, a51 + 13, myNum)
             m = 1
@@ -1214,6 +1215,7 @@ Rumpus6EBK:
         For m = 0 To QuestionCount
 
             ' A correct-answer value of 0 or 1 both give "1".
+            MuchoStuff(m + 1) = ""
             If m_CorrectAnswer(m) = 0 Then MuchoStuff(m + 1) = "1"
             If m_CorrectAnswer(m) = 1 Then MuchoStuff(m + 1) = "1"
             If m_CorrectAnswer(m) = 2 Then MuchoStuff(m + 1) = "2"
@@ -1222,6 +1224,7 @@ Rumpus6EBK:
             If m_CorrectAnswer(m) = 5 Then MuchoStuff(m + 1) = "5"
             If m_CorrectAnswer(m) = 6 Then MuchoStuff(m + 1) = "6"
             If m_CorrectAnswer(m) = 7 Then MuchoStuff(m + 1) = "7"
+            If m_CorrectAnswer(m) = 8 Then MuchoStuff(m + 1) = "8"
             MuchoStuff(m + 1) = " " & MuchoStuff(m + 1)
 OmegaWonkyNW:
             mhtml = Len(MuchoStuff(m + 1))
@@ -1243,6 +1246,7 @@ CounterWonkyNW:
             If mx = 5 Then NumberWord = "five"
             If mx = 6 Then NumberWord = "six"
             If mx = 7 Then NumberWord = "seven"
+            If mx = 8 Then NumberWord = "eight"
 
             BC1 = 0
             Do
@@ -1409,9 +1413,9 @@ AgainBackground:
         a51 = InStr(mypicker, "<!--BLOCK BEGIN")
         If a51 < 1 Then GoTo ExitBackground
         CounterBackgroundCheck = InStr(mypicker, "<!--BLOCK END")
-        ' When "<!--BLOCK BEGIN" is present but "<!--BLOCK END" is not, control goes back and
-        ' reruns the background steps.
-        If CounterBackgroundCheck < 1 Then GoTo AgainBackground
+        ' When "<!--BLOCK BEGIN" is present but "<!--BLOCK END" is not, the block removal is
+        ' skipped.
+        If CounterBackgroundCheck < 1 Then GoTo ExitBackground
 
         ' The text is kept through 19 characters from the start of BEGIN and resumes 19 characters
         ' past the start of END. The block between them is dropped.
