@@ -1397,6 +1397,7 @@ Partial Public Class clsMCQuiz
 
             tatstring = Left(ContentMC, ctrl - 1)
             JAscript = Mid(ContentMC, ctrl + 12, counter)
+            submitstring = submitstring.Replace("""", "")
             ContentMC = tatstring & "var address=" & Chr(34&) & submitstring & Chr(34&) & ";" & JAscript
             counter = Len(ContentMC)
             ctrl = InStr(ContentMC, "//***QUIZTIT")
@@ -1413,7 +1414,7 @@ Partial Public Class clsMCQuiz
                 JAscript1 = Mid(submitstring, ctrl + 1, counter)
                 submitstring = hitter & JAscript1
             Loop
-            ContentMC = tatstring & "var quiztitle =" & Chr(34&) & letstring & Chr(34&) & ";" & JAscript
+            ContentMC = tatstring & "var quiztitle =" & Chr(34&) & letstring.Replace("""", "'") & Chr(34&) & ";" & JAscript
 
             GoTo 22
         End If
@@ -1426,7 +1427,7 @@ Partial Public Class clsMCQuiz
 
         tatstring = Left(ContentMC, ctrl - 1)
         JAscript = Mid(ContentMC, ctrl + 12, counter)
-        ContentMC = tatstring & "var quiztitle =" & Chr(34&) & letstring & Chr(34&) & ";" & JAscript
+        ContentMC = tatstring & "var quiztitle =" & Chr(34&) & letstring.Replace("""", "'") & Chr(34&) & ";" & JAscript
         counter = Len(ContentMC)
 
         ctrl = InStr(ContentMC, "<!--***SUBMIT1-->")

@@ -539,6 +539,7 @@ etchings:
             End If
             w2 = Microsoft.VisualBasic.Left(BACK, U3 - 1)
             zap = Mid(BACK, U3 + 12, petal)
+            ReP = ReP.Replace("""", "")
             BACK = w2 & "var address=""" & ReP & """;" & zap
             petal = Len(BACK)
             U3 = InStr(BACK, "//***QUIZTIT")
@@ -557,7 +558,7 @@ etchings:
 
                 ReP = RS1 & M
             Loop
-            BACK = w2 & "var quiztitle =""" & qwerty2 & """;" & zap
+            BACK = w2 & "var quiztitle =""" & qwerty2.Replace("""", "'") & """;" & zap
             GoTo x11
         End If
         ' With results submission off, the quiz title is still inserted. Everything from SUBMIT1
@@ -566,7 +567,7 @@ etchings:
         If U3 = 0 Then GoTo tachyalt
         w2 = Microsoft.VisualBasic.Left(BACK, U3 - 1)
         zap = Mid(BACK, U3 + 12, petal)
-        BACK = w2 & "var quiztitle =""" & qwerty2 & """;" & zap
+        BACK = w2 & "var quiztitle =""" & qwerty2.Replace("""", "'") & """;" & zap
         petal = Len(BACK)
         U3 = InStr(BACK, "<!--***SUBMIT1-->")
         If U3 = 0 Then
@@ -726,7 +727,7 @@ easy:
         Next O
 
         For O = 0 To V2
-            Answers(O, 0) = Answers(O, 0).Replace(vbLf, " ")
+            Answers(O, 0) = Answers(O, 0).Replace(vbCr, "").Replace(vbLf, " ")
             Do
                 petal = Len(Answers(O, 0))
                 U3 = InStr(Answers(O, 0), """")
@@ -739,7 +740,7 @@ easy:
         For O = 0 To V2
             CN = AnswerCount(O)
             If CN < 2 Then GoTo mylo
-            Answers(O, 1) = Answers(O, 1).Replace(vbLf, " ")
+            Answers(O, 1) = Answers(O, 1).Replace(vbCr, "").Replace(vbLf, " ")
             Do
                 petal = Len(Answers(O, 1))
                 U3 = InStr(Answers(O, 1), """")
@@ -753,7 +754,7 @@ mylo:
         For O = 0 To V2
             CN = AnswerCount(O)
             If CN < 3 Then GoTo goon
-            Answers(O, 2) = Answers(O, 2).Replace(vbLf, " ")
+            Answers(O, 2) = Answers(O, 2).Replace(vbCr, "").Replace(vbLf, " ")
             Do
                 petal = Len(Answers(O, 2))
                 U3 = InStr(Answers(O, 2), """")
@@ -767,7 +768,7 @@ goon:
         For O = 0 To V2
             CN = AnswerCount(O)
             If CN < 4 Then GoTo sett
-            Answers(O, 3) = Answers(O, 3).Replace(vbLf, " ")
+            Answers(O, 3) = Answers(O, 3).Replace(vbCr, "").Replace(vbLf, " ")
             Do
                 petal = Len(Answers(O, 3))
                 U3 = InStr(Answers(O, 3), """")
