@@ -342,7 +342,7 @@ Partial Public Class clsMCQuiz
             End If
             Return True
         Catch ex As Exception
-            If InStr(LCase(ex.Message), "permissiondenied") Then
+            If InStr(LCase(ex.Message), "permissiondenied") <> 0 Or InStr(LCase(ex.Message), "permission denied") <> 0 Then
                 MsgBox("The folder you have chosen or one of its sub-folders is either write protected or you do not have the necessary user priveleges to use it as a quiz export location." & vbCrLf & "Please check or select an alternatice destination for your quiz.", MsgBoxStyle.Information, "Multiple Choice Quiz Maker")
             Else
                 MsgBox(ex.Message)
@@ -454,7 +454,7 @@ Partial Public Class clsMCQuiz
             End If
             Success = True
         Catch ex As Exception
-            If InStr(LCase(ex.Message), "permissiondenied") Then
+            If InStr(LCase(ex.Message), "permissiondenied") <> 0 Or InStr(LCase(ex.Message), "permission denied") <> 0 Then
                 MsgBox("The folder you have chosen or one of its sub-folders is either write protected or you do not have the necessary user priveleges to use it as a quiz export location." & vbCrLf & "Please check or select an alternatice destination for your quiz.", MsgBoxStyle.Information, "Multiple Choice Quiz Maker")
             Else
                 MsgBox(ex.Message)
