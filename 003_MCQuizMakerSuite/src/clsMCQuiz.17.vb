@@ -23,9 +23,9 @@ Partial Public Class clsMCQuiz
                 pathpic = ""
             Else
                 poslast = InStr(answerpic, "*PE*")
-                ' Type 1 takes the path from just after "*P*", but its length is counted as the
-                ' "*PE*" position minus 5, not from where the path starts.
-                pathpic = Mid(answerpic, pos + 3, poslast - 5)
+                ' Type 1 takes the path from just after "*P*", with its length counted from where
+                ' the path starts up to "*PE*".
+                pathpic = Mid(answerpic, pos + 3, poslast - pos - 3)
             End If
 
             If pathpic = "" Then
@@ -95,6 +95,7 @@ Partial Public Class clsMCQuiz
             mybitmap = New Bitmap((UserProjectsFolder & "\Resources\Images\" & pathpic).Replace("\", "/"))
             w = mybitmap.Width
             h = mybitmap.Height
+            mybitmap.Dispose()
 
             If w > 600 Then
                 w = 600
@@ -197,7 +198,7 @@ hintonly:
 
             If Template = 3 Then
                 If pathpic = "" And explain <> "" Then
-                    pathpic = "<a onMouseOver= ""showWMTT('" & infoid & "')"" onMouseOut= hideWMTT() > <IMG SRC= Resources/Images/info.gif alt=''>  </a><span class= tooltip id= " & infoid & " >" & explain & "  </span></a>&nbsp;&nbsp;"
+                    pathpic = "<a onMouseOver= ""showWMTT('" & infoid & "')"" onMouseOut= hideWMTT() > <IMG SRC= Resources/Images/info.gif alt=''>  </a><span class= tooltip id= " & infoid & " >" & explain & "  </span>&nbsp;&nbsp;"
                 End If
             End If
 
@@ -238,9 +239,8 @@ hintonly:
         Dim sfd As New SaveFileDialog
         Dim oFSO As New Scripting.FileSystemObject()
         Dim i, j As Integer
-        m_QuizModifed = False
         Dim thefile, picname As String
-        Dim xmlsave As XmlTextWriter
+        Dim xmlsave As XmlTextWriter = Nothing
         Dim answers() As structAnswer
         'Update the properties - preserve the last loaded options if the 
         'modules aren't initialised
@@ -453,8 +453,15 @@ hintonly:
             xmlsave.Close()
 
             EmergencySave = True
+            m_QuizModifed = False
         Catch ex As Exception
             ' Any failure is passed to CatchIt and reported as False.
+            If xmlsave IsNot Nothing Then
+                Try
+                    xmlsave.Close()
+                Catch
+                End Try
+            End If
             CatchIt(ex)
             EmergencySave = False
         End Try
