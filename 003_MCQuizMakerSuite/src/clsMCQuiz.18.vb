@@ -154,52 +154,52 @@ Partial Public Class clsMCQuiz
         If m_Timeout = True Then
 
             If InStr(line, element1) <> 0 Then
-                Replace(line, element1, "")
+                line = Replace(line, element1, "")
             End If
 
             If InStr(line, element2) <> 0 Then
-                Replace(line, element2, "")
+                line = Replace(line, element2, "")
             End If
 
             If InStr(line, element3) <> 0 Then
-                Replace(line, element3, "")
+                line = Replace(line, element3, "")
             End If
 
             If InStr(line, element4) <> 0 Then
-                Replace(line, element4, "")
+                line = Replace(line, element4, "")
             End If
 
             If InStr(line, element5) <> 0 Then
-                Replace(line, element5, "")
+                line = Replace(line, element5, "")
             End If
 
             If InStr(line, element6) <> 0 Then
-                Replace(line, element6, "")
+                line = Replace(line, element6, "")
             End If
 
             If InStr(line, element7) <> 0 Then
-                Replace(line, element7, "")
+                line = Replace(line, element7, "")
             End If
 
             If InStr(line, element8) <> 0 Then
-                Replace(line, element8, "")
+                line = Replace(line, element8, "")
             End If
 
             If InStr(line, element9) <> 0 Then
-                Replace(line, element9, "")
+                line = Replace(line, element9, "")
             End If
 
             If InStr(line, element10) <> 0 Then
-                Replace(line, element10, "")
+                line = Replace(line, element10, "")
             End If
 
             If InStr(line, element11) <> 0 Then
-                Replace(line, element11, "")
+                line = Replace(line, element11, "")
 
             End If
 
             If InStr(line, element12) <> 0 Then
-                Replace(line, element12, "")
+                line = Replace(line, element12, "")
             End If
 
             Return line
@@ -307,7 +307,7 @@ Partial Public Class clsMCQuiz
         ' An empty user name leaves the 'myusername' placeholder in the script. Otherwise the name
         ' is trimmed, lower-cased and written between single quotes.
         If LocalHostUserName <> "" Then
-            CommandText = "window.document.forms.host.QA.value='" & Trim(LCase(LocalHostUserName)) & "';"
+            CommandText = "window.document.forms.host.QA.value='" & Replace(Trim(LCase(LocalHostUserName)), "'", "\'") & "';"
             NewText = Replace(NewText, "window.document.forms.host.QA.value='myusername';", CommandText)
         End If
 
@@ -315,7 +315,7 @@ Partial Public Class clsMCQuiz
 
             ' The title is trimmed but keeps its case. If the template lacks the quiztitle line,
             ' nothing changes.
-            CommandText = "window.document.forms.host.QN.value='" & Trim(m_QuizTitle) & "';"
+            CommandText = "window.document.forms.host.QN.value='" & Replace(Trim(m_QuizTitle), "'", "\'") & "';"
             NewText = Replace(NewText, "window.document.forms.host.QN.value=quiztitle;", CommandText)
         Catch
         End Try
@@ -365,12 +365,12 @@ Partial Public Class clsMCQuiz
         ' This works like IncludeLocalHost but uses DataBaseUserName and keeps the template's
         ' submission address.
         If DataBaseUserName <> "" Then
-            CommandText = "window.document.forms.host.QA.value='" & Trim(LCase(DataBaseUserName)) & "';"
+            CommandText = "window.document.forms.host.QA.value='" & Replace(Trim(LCase(DataBaseUserName)), "'", "\'") & "';"
             NewText = Replace(NewText, "window.document.forms.host.QA.value='myusername';", CommandText)
         End If
 
         Try
-            CommandText = "window.document.forms.host.QN.value='" & Trim(m_QuizTitle) & "';"
+            CommandText = "window.document.forms.host.QN.value='" & Replace(Trim(m_QuizTitle), "'", "\'") & "';"
             NewText = Replace(NewText, "window.document.forms.host.QN.value=quiztitle;", CommandText)
         Catch
         End Try
