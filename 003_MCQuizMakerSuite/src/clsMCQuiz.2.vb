@@ -812,7 +812,6 @@ skippy:
                             End If
 
                             AnswerForFile = "bong"
-                        Else
                             SearchForCorrect = SearchForCorrect + 1
                         End If
 
@@ -1215,18 +1214,16 @@ skippy:
                 ' removed, and four two-character pairs are parsed into BackColor1..4. For example
                 ' "#00ff80" becomes "FF00FF80", giving 255, 0, 255, 128. A name that only contains
                 ' "ff", such as "coffee", fails to parse, and the empty Catch swallows the error
-                ' after BackName has already been saved.
+                ' before BackName is changed.
                 If InStr(m_BackgroundColour, "#") <> 0 Or InStr(LCase(m_BackgroundColour), "ff") <> 0 Then
 
-                    My.Settings.BackName = "FF" & UCase(m_BackgroundColour)
-                    My.Settings.BackName = Replace(My.Settings.BackName, "#", "")
-                    My.Settings.Save()
                     ' HEX STRING
-                    Dim HexStr As Object = My.Settings.BackName
+                    Dim HexStr As Object = Replace("FF" & UCase(m_BackgroundColour), "#", "")
                     Dim R As Byte = Convert.ToByte(HexStr.Substring(0, 2), 16)
                     Dim G As Byte = Convert.ToByte(HexStr.Substring(2, 2), 16)
                     Dim B As Byte = Convert.ToByte(HexStr.Substring(4, 2), 16)
                     Dim A As Byte = Convert.ToByte(HexStr.Substring(6, 2), 16)
+                    My.Settings.BackName = CStr(HexStr)
                     My.Settings.BackColor1 = R
                     My.Settings.BackColor2 = G
                     My.Settings.BackColor3 = B
