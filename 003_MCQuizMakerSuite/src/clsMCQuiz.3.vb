@@ -64,9 +64,9 @@ Partial Public Class clsMCQuiz
                 ' its new position can be found again afterwards.
                 CorrectAnswer = Me.Answers(Q_Value, Me.CorrectAnswer(Q_Value) - 1)
                 For i = 0 To (No_of_Ans - 1)
-                    ' Each slot is swapped with a random slot anywhere in this question's answers,
-                    ' from 0 to No_of_Ans - 1.
-                    RandAns = GetRandomNumber(0, No_of_Ans - 1)
+                    ' Each slot is swapped with a random slot at or after it in this question's answers,
+                    ' from i to No_of_Ans - 1.
+                    RandAns = GetRandomNumber(i, No_of_Ans - 1)
                     TempValue = Me.Answers(Q_Value, i)
                     Me.Answers(Q_Value, i) = Me.Answers(Q_Value, RandAns)
                     Me.Answers(Q_Value, RandAns) = TempValue 'Complete the swap
