@@ -37,13 +37,12 @@ Partial Public Class clsMCQuiz
         Dim pathandFileName As String
         Dim TotalFileIncludes As Integer
         Dim IPWebBase As String
+        Dim xmlTXT As XmlTextWriter = Nothing
 
         tempFilename = m_QuizTitle
         fs = New Scripting.FileSystemObject
 
-        ' The modified flag is cleared before any check, so it stays False on every exit below,
-        ' including a cancel, a refused PHP export and a caught exception.
-        m_QuizModifed = False
+        ' The modified flag is cleared only when the save completes, just before Return True.
 
 
         Dim SchoolServADD As String = "0"
@@ -389,7 +388,7 @@ Lookinintemp:
                 End If
                 ' Encoding.Unicode writes UTF-16 with a byte order mark. Any earlier temp.MCQuiz
                 ' is overwritten.
-                Dim xmlTXT As XmlTextWriter = New XmlTextWriter(TempXMLQuizFileName, Encoding.Unicode)
+                xmlTXT = New XmlTextWriter(TempXMLQuizFileName, Encoding.Unicode)
                 xmlTXT.Formatting = Formatting.Indented
                 'Write the root element
                 xmlTXT.WriteStartDocument()
@@ -552,6 +551,7 @@ Lookinintemp:
             End If
 
         Catch ex As Exception
+            If xmlTXT IsNot Nothing Then xmlTXT.Close()
             CatchIt(ex)
             Return False
         End Try
@@ -722,6 +722,7 @@ Lookinintemp:
         End If
 
         ' True is reached only with a real path and no exporter or HTML build reporting failure.
+        m_QuizModifed = False
         Return True
 
     End Function

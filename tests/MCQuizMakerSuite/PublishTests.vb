@@ -191,7 +191,10 @@ Public Class PublishTests
         ' As File > Upload > PHP page hands it on after MYPHP.
         SaveOption = 72
         ResourcesManager = New LanguageResources(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "QuizResources", "language", "en", "Resource.xml"))
+        MCQuizObj.QuizModified = True
         WithDialogs("", messages, Sub() Assert.False(MCQuizObj.Save()))
+        ' Nothing was saved, so the quiz still asks to be saved.
+        Assert.True(MCQuizObj.QuizModified)
         ' After the question about the revision page's pictures (this projects folder lacks them).
         Assert.Equal("The Revision template cannot be saved as a PHP quiz. Please choose another template.", messages.Last())
         ' The upload stops here: nothing was built.
