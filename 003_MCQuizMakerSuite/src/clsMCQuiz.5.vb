@@ -256,6 +256,7 @@ Partial Public Class clsMCQuiz
         End If
 
         Feedback = False
+        Return True
 
 
     End Function
@@ -321,6 +322,7 @@ Partial Public Class clsMCQuiz
 
         ' Nothing is copied when ReleaseMe is False after the worker.
         If ReleaseMe = False Then
+            splash.Close()
             Exit Function
         End If
 
@@ -550,7 +552,7 @@ Partial Public Class clsMCQuiz
             PropertiesImages(0) = ""
         End If
 
-        splash.Hide()
+        splash.Close()
 
 
         SaveAsEBookCollection = True
