@@ -880,8 +880,8 @@ nextone:        TempExt = ""
                         If isee.FileExists(ImageFileName) Then
                             isee.CopyFile(ImageFileName, ImageFileSource, True)
                         Else
-                            ' There is no image, so set to "none".
-                            IMG(TempCount) = "none"
+                            ' There is no image, so clear the background image.
+                            m_BackgroundImage = ""
                         End If
                     End If
                 End If
