@@ -210,11 +210,19 @@ Partial Public Class clsMCQuiz
             If StrComp(Mid(StIn, i, 2), "&#") = 0 Then
                 'if unicoded, find end semi col
                 lResult2 = InStr(i + 2, StIn, ";", CompareMethod.Binary)
-                'Truncate unicode to text
-                i = i + 2
-                sTemp = Mid(StIn, i, lResult2 - i)
-                sResult = sResult & ChrW(CLng(sTemp))
-                i = i + Len(sTemp)
+                If lResult2 = 0 Then
+                    sResult = sResult & Mid(StIn, i, 1)
+                Else
+                    'Truncate unicode to text
+                    i = i + 2
+                    sTemp = Mid(StIn, i, lResult2 - i)
+                    If LCase(Mid(sTemp, 1, 1)) = "x" Then
+                        sResult = sResult & ChrW(Convert.ToInt32(Mid(sTemp, 2), 16))
+                    Else
+                        sResult = sResult & ChrW(CLng(sTemp))
+                    End If
+                    i = i + Len(sTemp)
+                End If
             Else
                 sResult = sResult & Mid(StIn, i, 1)
             End If
