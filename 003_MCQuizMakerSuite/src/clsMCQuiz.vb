@@ -270,6 +270,7 @@ ErrFailed:
             Catch e As Exception
 
             End Try
+            If objArr Is Nothing Then Return 0
             AnswerCount = objArr.Length
         End Get
     End Property
