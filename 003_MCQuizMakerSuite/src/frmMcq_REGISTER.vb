@@ -102,6 +102,7 @@ Public Class frmMcq_REGISTER
                 txtAnswer4.Text = .Answer4
                 txtage.Text = .Age
                 txtReserve3.Text = .Reserve3
+                photoFilepath = .Reserve4
                 cboReserve2.Text = .Reserve2
                 txtAnswer7.Text = .Answer7
                 txtIdNo.Text = .IdNo
@@ -188,8 +189,9 @@ Public Class frmMcq_REGISTER
             .Answer7 = EscapeChar(txtAnswer7.Text)
             .Reserve3 = txtReserve3.Text
             .QuizTitle = EscapeChar(txtQuizTitle.Text)
-            ' This is empty unless the dialog was shown elsewhere.
-            .Reserve4 = OpenFileDialog1.FileName
+            .Age = CInt(Val(txtage.Text))
+            ' The dialog name is empty unless the dialog was shown elsewhere; then the loaded path is kept.
+            .Reserve4 = If(OpenFileDialog1.FileName.Length > 0, OpenFileDialog1.FileName, photoFilepath)
 
 
             '----------depends on what operationMode was set----------editMODE
@@ -198,8 +200,8 @@ Public Class frmMcq_REGISTER
 
             Dim resultMSG As String = ""    'result message
             Dim transactionOK As Boolean = False
-            ' editMODE is not changed after an insert. Clicking Save again in ADDNEW mode
-            ' generates another ID and inserts a second record.
+            ' editMODE switches to EDIT after a successful insert, so saving again updates
+            ' the same record.
             If Me.editMODE = UPDATEMODE.ADDNEW Then
                 '----generate new id number for Insert new record-------------
                 .IdNo = bussLastIdNo.GenerateNewIdNumber()
@@ -217,6 +219,7 @@ Public Class frmMcq_REGISTER
                 dlg.Label1.Text = resultMSG
                 dlg.ShowDialog()
                 McqIDnumber = .IdNo
+                Me.editMODE = UPDATEMODE.EDIT
                 showMcqDetails()
             Else
                 Dim dlg As New MessageFormOK
@@ -312,7 +315,8 @@ Public Class frmMcq_REGISTER
             .Answer7 = EscapeChar(txtAnswer7.Text)
             .Reserve3 = txtReserve3.Text
             .QuizTitle = EscapeChar(txtQuizTitle.Text)
-            .Reserve4 = OpenFileDialog1.FileName
+            .Age = CInt(Val(txtage.Text))
+            .Reserve4 = If(OpenFileDialog1.FileName.Length > 0, OpenFileDialog1.FileName, photoFilepath)
 
 
             '----------depends on what operationMode was set----------editMODE
