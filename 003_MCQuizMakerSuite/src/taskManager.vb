@@ -118,9 +118,8 @@ Public Class taskManager
             ' The default template is written only when the Templates folder exists and the file
             ' is missing. Any error here is ignored.
             If My.Computer.FileSystem.DirectoryExists(UserProjectsFolder & "\Templates") And Not My.Computer.FileSystem.FileExists(MyFile) Then
-                Me.Text = My.Resources.TaskManager
                 Dim oWrite As New System.IO.StreamWriter(MyFile)
-                oWrite.WriteLine(Me.Text)
+                oWrite.WriteLine(My.Resources.TaskManager)
                 oWrite.Close()
             End If
 
@@ -201,6 +200,7 @@ Public Class taskManager
         filStream = New StreamReader(UserProjectsFolder & "\Templates\TaskManager.html")
         MyTemplate = filStream.ReadToEnd
         filStream.Close()
+        If Err.Number <> 0 Or Len(MyTemplate) = 0 Then Return 0
 
         iFindPoint = 0
         Dim iCount = 1
@@ -271,9 +271,8 @@ Public Class taskManager
             iFindPoint = InStr(MyTemplate, "<!--IN-->")
             sMyPageOut = Mid(MyTemplate, 1, iFindPoint - 1)
             iFindPoint = InStr(MyTemplate, "<!--OUT-->")
-            sMyPageBack = Mid(MyTemplate, iFindPoint - 1, iLenMyTemplate)
+            sMyPageBack = Mid(MyTemplate, iFindPoint, iLenMyTemplate)
             MyTemplate = sMyPageOut & sMyPageBack
-            If CheckBox1.Checked Then GoTo SendEmail
         End If
         iLenMyTemplate = Len(MyTemplate)
         iFindPoint = InStr(MyTemplate, "<!--***INCLUD-->")
@@ -286,6 +285,7 @@ Public Class taskManager
         iFindPoint = InStr(MyTemplate, "<!--***REMOVE-->")
         sMyPageBack = Mid(MyTemplate, iFindPoint + 16, iLenMyTemplate)
         MyTemplate = sMyPageOut & sMyPageBack
+        If CheckBox1.Checked Then GoTo SendEmail
         ' The placeholder replaces the typed address here. The View handler restores the address
         ' from My.Settings afterwards.
         RichTextBox1.Text = "Please type your e-mail here"
@@ -363,7 +363,7 @@ EmailSkip:
         Dim result As Integer
         result = TMmakeHTML("John", CheckNumber)
         RichTextBox1.Text = My.Settings.TmMailAdress
-        If CheckNumber = 2 Then
+        If CheckNumber = 2 Or result = 0 Then
             CheckNumber = 1
             Exit Sub
         End If
@@ -382,7 +382,7 @@ EmailSkip:
         FeedBack = False
         Dim SaveFileDialog1 As New SaveFileDialog
         Dim fs As New Scripting.FileSystemObject
-        TMmakeHTML("John", 1)
+        If TMmakeHTML("John", 1) = 0 Then Exit Sub
         RichTextBox1.Text = My.Settings.TmMailAdress
         Dim defaultName = "TaskManager.html"
         Dim filename As String

@@ -39,7 +39,9 @@ Public Class TaskManagerTests
             Manager.SaveToolStripMenuItem.PerformClick()
             Dim Page As String = File.ReadAllText(Path.Combine(root, "temp.html"))
             Assert.Contains("<a href='capitals.html?TM'>capitals</a>", Page)
-            Assert.Contains("teacher@school.example", Page)
+            ' The ticked box puts the address field into the page instead of the note for the author.
+            Assert.Contains("NAME=""ToUs"" SIZE=30 VALUE=""teacher@school.example""", Page)
+            Assert.DoesNotContain("Note for the author", Page)
             ' The address is still there for View, Save as and the next session.
             Assert.Equal("teacher@school.example", Manager.RichTextBox1.Text)
         Finally
