@@ -36,7 +36,7 @@ Partial Friend Class EBooker
 
         If Check1.CheckState = System.Windows.Forms.CheckState.Checked Then
 
-            Command1.Enabled = CBool(True)
+            Command1.Enabled = True
         Else
             If Check2.CheckState = System.Windows.Forms.CheckState.Checked Then
                 Exit Sub
@@ -65,7 +65,7 @@ Partial Friend Class EBooker
             If Check10.CheckState = System.Windows.Forms.CheckState.Checked Then
                 Exit Sub
             End If
-            Command1.Enabled = CBool(False)
+            Command1.Enabled = False
         End If
 
     End Sub
@@ -73,7 +73,7 @@ Partial Friend Class EBooker
 
         If Check10.CheckState = System.Windows.Forms.CheckState.Checked Then
 
-            Command1.Enabled = CBool(True)
+            Command1.Enabled = True
         Else
             If Check1.CheckState = System.Windows.Forms.CheckState.Checked Then
                 Exit Sub
@@ -102,7 +102,7 @@ Partial Friend Class EBooker
             If Check9.CheckState = System.Windows.Forms.CheckState.Checked Then
                 Exit Sub
             End If
-            Command1.Enabled = CBool(False)
+            Command1.Enabled = False
         End If
 
     End Sub
@@ -110,7 +110,7 @@ Partial Friend Class EBooker
 
         If Check2.CheckState = System.Windows.Forms.CheckState.Checked Then
 
-            Command1.Enabled = CBool(True)
+            Command1.Enabled = True
         Else
             If Check1.CheckState = System.Windows.Forms.CheckState.Checked Then
                 Exit Sub
@@ -139,7 +139,7 @@ Partial Friend Class EBooker
             If Check10.CheckState = System.Windows.Forms.CheckState.Checked Then
                 Exit Sub
             End If
-            Command1.Enabled = CBool(False)
+            Command1.Enabled = False
         End If
 
     End Sub
@@ -147,7 +147,7 @@ Partial Friend Class EBooker
 
         If Check3.CheckState = System.Windows.Forms.CheckState.Checked Then
 
-            Command1.Enabled = CBool(True)
+            Command1.Enabled = True
         Else
             If Check1.CheckState = System.Windows.Forms.CheckState.Checked Then
                 Exit Sub
@@ -176,7 +176,7 @@ Partial Friend Class EBooker
             If Check10.CheckState = System.Windows.Forms.CheckState.Checked Then
                 Exit Sub
             End If
-            Command1.Enabled = CBool(False)
+            Command1.Enabled = False
         End If
 
     End Sub
@@ -184,7 +184,7 @@ Partial Friend Class EBooker
 
         If Check4.CheckState = System.Windows.Forms.CheckState.Checked Then
 
-            Command1.Enabled = CBool(True)
+            Command1.Enabled = True
         Else
             If Check1.CheckState = System.Windows.Forms.CheckState.Checked Then
                 Exit Sub
@@ -213,7 +213,7 @@ Partial Friend Class EBooker
             If Check10.CheckState = System.Windows.Forms.CheckState.Checked Then
                 Exit Sub
             End If
-            Command1.Enabled = CBool(False)
+            Command1.Enabled = False
         End If
 
     End Sub
@@ -221,7 +221,7 @@ Partial Friend Class EBooker
 
         If Check5.CheckState = System.Windows.Forms.CheckState.Checked Then
 
-            Command1.Enabled = CBool(True)
+            Command1.Enabled = True
         Else
             If Check1.CheckState = System.Windows.Forms.CheckState.Checked Then
                 Exit Sub
@@ -250,7 +250,7 @@ Partial Friend Class EBooker
             If Check10.CheckState = System.Windows.Forms.CheckState.Checked Then
                 Exit Sub
             End If
-            Command1.Enabled = CBool(False)
+            Command1.Enabled = False
         End If
 
     End Sub
@@ -258,7 +258,7 @@ Partial Friend Class EBooker
 
         If Check6.CheckState = System.Windows.Forms.CheckState.Checked Then
 
-            Command1.Enabled = CBool(True)
+            Command1.Enabled = True
         Else
             If Check1.CheckState = System.Windows.Forms.CheckState.Checked Then
                 Exit Sub
@@ -287,7 +287,7 @@ Partial Friend Class EBooker
             If Check10.CheckState = System.Windows.Forms.CheckState.Checked Then
                 Exit Sub
             End If
-            Command1.Enabled = CBool(False)
+            Command1.Enabled = False
         End If
 
     End Sub
@@ -295,7 +295,7 @@ Partial Friend Class EBooker
 
         If Check7.CheckState = System.Windows.Forms.CheckState.Checked Then
 
-            Command1.Enabled = CBool(True)
+            Command1.Enabled = True
         Else
             If Check1.CheckState = System.Windows.Forms.CheckState.Checked Then
                 Exit Sub
@@ -324,7 +324,7 @@ Partial Friend Class EBooker
             If Check10.CheckState = System.Windows.Forms.CheckState.Checked Then
                 Exit Sub
             End If
-            Command1.Enabled = CBool(False)
+            Command1.Enabled = False
         End If
 
     End Sub
@@ -332,7 +332,7 @@ Partial Friend Class EBooker
 
         If Check8.CheckState = System.Windows.Forms.CheckState.Checked Then
 
-            Command1.Enabled = CBool(True)
+            Command1.Enabled = True
         Else
             If Check1.CheckState = System.Windows.Forms.CheckState.Checked Then
                 Exit Sub
@@ -361,7 +361,7 @@ Partial Friend Class EBooker
             If Check10.CheckState = System.Windows.Forms.CheckState.Checked Then
                 Exit Sub
             End If
-            Command1.Enabled = CBool(False)
+            Command1.Enabled = False
         End If
 
     End Sub
@@ -369,7 +369,7 @@ Partial Friend Class EBooker
 
         If Check9.CheckState = System.Windows.Forms.CheckState.Checked Then
 
-            Command1.Enabled = CBool(True)
+            Command1.Enabled = True
         Else
             If Check1.CheckState = System.Windows.Forms.CheckState.Checked Then
                 Exit Sub
@@ -398,7 +398,7 @@ Partial Friend Class EBooker
             If Check10.CheckState = System.Windows.Forms.CheckState.Checked Then
                 Exit Sub
             End If
-            Command1.Enabled = CBool(False)
+            Command1.Enabled = False
         End If
 
     End Sub
@@ -482,7 +482,6 @@ Partial Friend Class EBooker
                 My.Computer.FileSystem.DeleteFile(MyWhere & "\Resources\MyEBook\EBook" & X & ".html")
             End If
         Next X
-        TC = TC
 
         ' OK is enabled only while some box is ticked, and a ticked slot becomes the sentinel. So
         ' at least one slot drops out, TC is at most 10, and Checked(TC) stays in range. The loop

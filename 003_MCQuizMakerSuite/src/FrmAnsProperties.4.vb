@@ -501,7 +501,6 @@ StartLabel1:
             ' Example: "3*TP*a*TPE*…" gives Position1 = 2 and Position2 = 7, so Mid(s, 2, 10) =
             ' "*TP*a*TPE*". The size digit stays in the string.
             If Position2 <> 0 Then
-                Position1 = Position1
                 Position2 = Position2 + 3
                 DisplayText1 = Mid(AnsTips(SelectedAnswer, PresQuestNumber), Position1, Position2)
                 AnsTips(SelectedAnswer, PresQuestNumber) = Replace(AnsTips(SelectedAnswer, PresQuestNumber), DisplayText1, "")
@@ -647,7 +646,6 @@ StartLabel1:
 
 
             End If
-            PresQuestNumber = PresQuestNumber
             I = MCQuizObj.AnswerCount(PresQuestNumber)
             ' Clears tip rows 0 through AnswerCount inclusive for this question.
             For IH = 0 To (I)

@@ -98,7 +98,6 @@ InvalidURL:
         Dim msg1 As String
         msg1 = ResourcesManager.GetString("msgTimeoutCancel.Text")
         msgFrm.Label1.Text = msg1
-        FeedBack = FeedBack
         Dim msgresult As DialogResult = msgFrm.ShowDialog()
         msgFrm.Dispose()
         ' Only a True FeedBack after the message form closes goes on to reset; the dialog stays

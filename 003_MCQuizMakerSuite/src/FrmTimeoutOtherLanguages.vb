@@ -136,7 +136,6 @@ ErrHandler:
 		Temp = ResourcesManager.GetString("msgTimeoutCancel.Text")
         myForm.Label1.Text = Temp
 
-        FeedBack = FeedBack
         Dim msgres As System.Windows.Forms.DialogResult
         msgres = myForm.ShowDialog
         myForm.Dispose()

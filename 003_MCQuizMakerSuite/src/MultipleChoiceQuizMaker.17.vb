@@ -574,7 +574,6 @@ Err1:
         '** set QuestionStart to the number of questions in the newly imported list
 
 
-        FeedBack = FeedBack
 
         ' QuestionStart is the question count after the import, so the last question is shown
         ' first.

@@ -263,7 +263,6 @@ Partial Public Class MultipleChoiceQuizMaker
         Dim ofs As Scripting.FileSystemObject
         ofs = New Scripting.FileSystemObject
 
-        m_ProgramType = m_ProgramType
         ' The Playtime and Revision templates (m_ProgramType 3 or 4) are refused before any files
         ' are written.
         If m_ProgramType = 3 Or m_ProgramType = 4 Then
@@ -310,7 +309,7 @@ Partial Public Class MultipleChoiceQuizMaker
             ' ReDim gives bytes one more element than the stream length, so the write below stores
             ' Length bytes and leaves out the spare last element.
             ReDim bytes(SCORMFileStream.Length)
-            SCORMFileStream.Read(bytes, 0, Int(CInt(SCORMFileStream.Length)))
+            SCORMFileStream.Read(bytes, 0, CInt(SCORMFileStream.Length))
             'Create a stream to accept the file
             Dim filestream As New FileStream(UserTempFolder & "\FTPUpload\" & "imsmanifest.xml", FileMode.Create)
             With filestream
@@ -591,7 +590,6 @@ Partial Public Class MultipleChoiceQuizMaker
             MHTViewOnline = True
             SaveQuizButton()
 
-            FeedBack = FeedBack
             SaveOption = 0
             MHTViewOnline = False
             ' FeedBack is checked again after SaveQuizButton has run, so the counter only advances
@@ -628,7 +626,6 @@ Partial Public Class MultipleChoiceQuizMaker
                     ' Backslashes are turned into forward slashes because the path is sent as a
                     ' query value in the URL.
                     MHTSavePath = Replace(MHTSavePath, "\", "/")
-                    SaveOption = SaveOption
                     FeedBack = False
                     ' The first upload opens the startupfalse page with the .mht extension kept.
                     ' Later uploads open startuptrue with ".mht" removed from the whole URL.

@@ -462,7 +462,6 @@ Partial Public Class MultipleChoiceQuizMaker
             End If
         Next
 
-        m_ControlCount = m_ControlCount
         AddAnswer()
     End Sub
 

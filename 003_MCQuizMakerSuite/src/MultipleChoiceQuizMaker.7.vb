@@ -309,7 +309,7 @@ Partial Public Class MultipleChoiceQuizMaker
                 ' question.
                 For j = 0 To CInt((CInt(MCQuizObj.m_Question.Length)) - 1)
                     pcount = MCQuizObj.AnswerCount(j)
-                    For i = 0 To CInt((pcount)) - 1
+                    For i = 0 To pcount - 1
                         If Not InStr(MCQuizObj.Answers(j, i), "<dfn") = 0 Or Not InStr(MCQuizObj.Answers(j, i), "div class") = 0 Then
                             FeedBackMessage = InterfaceChange("MATHPlaytimeMessage.Text", FeedBackMessage)
 

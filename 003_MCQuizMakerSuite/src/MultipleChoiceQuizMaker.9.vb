@@ -647,9 +647,8 @@ Partial Public Class MultipleChoiceQuizMaker
 
             MCQuizObj.m_Question = Nothing
             LblQuestionNumber.Text = "1"
-            ' CInt("1") yields 1, which keeps the current question index equal to the "1" shown in
-            ' LblQuestionNumber.
-            m_CurrentQuestion = CInt("1")
+            ' The current question index matches the "1" shown in LblQuestionNumber.
+            m_CurrentQuestion = 1
 
             ' Clearing the modified flag and setting the title to "Untitled" both make the next
             ' New skip the save prompt, as checked at the top of this method.

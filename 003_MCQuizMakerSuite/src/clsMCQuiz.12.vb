@@ -661,8 +661,6 @@ Partial Public Class clsMCQuiz
         End If
 
         ContentMC = imps
-        SaveOption = SaveOption
-        ContentMC = imps
         imps = MakeHTMLSingleQuestionText(ContentMC)
         ContentMC = imps
         ' BrowserConfig signals failure with the string 'failure', in which case the page is
@@ -1143,7 +1141,6 @@ Partial Public Class clsMCQuiz
 
         TempContent = ContentMC
         MyImageLine = ""
-        m_ImageBorder = m_ImageBorder
         If Not m_ImageBorder Then borderSize = 0
         If m_ImageBorder = True Then borderSize = 1
 
@@ -1897,7 +1894,6 @@ Partial Public Class clsMCQuiz
                 End If
             End If
 
-            newimage = newimage
             ImageType = GetMediaType(newimage)
             ' Images are written as an img tag. Any other media type becomes a show/hide
             ' button: its path drops the last eight characters of the file path and adds the
