@@ -378,33 +378,33 @@ Partial Public Class clsMCQuiz
 
                 Dim frmMessage As New MessageFormOK
 
-                ' Maps the builder's ErrorNumber to this program's codes: 7→2, 9→3, 3→4, 5→5, 2→6,
-                ' -1→7, 4→8, 0→9, 8→10, 6→11, 10→12, 1→13, and any other number→14.
+                ' Each of the builder's error codes maps to this program's code of the same name, and
+                ' any other number to 14.
                 Select Case objEBooker.EBookError.ErrorNumber
-                    Case 7
-                        EBookReturnValue = 2
-                    Case 9
-                        EBookReturnValue = 3
-                    Case 3
-                        EBookReturnValue = 4
-                    Case 5
-                        EBookReturnValue = 5
-                    Case 2
-                        EBookReturnValue = 6
-                    Case -1
-                        EBookReturnValue = 7
-                    Case 4
-                        EBookReturnValue = 8
-                    Case 0
-                        EBookReturnValue = 9
-                    Case 8
-                        EBookReturnValue = 10
-                    Case 6
-                        EBookReturnValue = 11
-                    Case 10
-                        EBookReturnValue = 12
-                    Case 1
-                        EBookReturnValue = 13
+                    Case TorneNor.EBookCreator.TACEBook.EBookErrorCodes.DestinationPathDoesNotExist
+                        EBookReturnValue = EBookCreatorResults.DestinationPathDoesNotExist
+                    Case TorneNor.EBookCreator.TACEBook.EBookErrorCodes.EBookDllFilesNotFound
+                        EBookReturnValue = EBookCreatorResults.EBookDllFilesNotFound
+                    Case TorneNor.EBookCreator.TACEBook.EBookErrorCodes.FileDoesNotExist
+                        EBookReturnValue = EBookCreatorResults.FileDoesNotExist
+                    Case TorneNor.EBookCreator.TACEBook.EBookErrorCodes.FilenameZeroLength
+                        EBookReturnValue = EBookCreatorResults.FilenameZeroLength
+                    Case TorneNor.EBookCreator.TACEBook.EBookErrorCodes.MissingArgument
+                        EBookReturnValue = EBookCreatorResults.MissingArgument
+                    Case TorneNor.EBookCreator.TACEBook.EBookErrorCodes.NoError
+                        EBookReturnValue = EBookCreatorResults.NoError
+                    Case TorneNor.EBookCreator.TACEBook.EBookErrorCodes.PathDoesNotExist
+                        EBookReturnValue = EBookCreatorResults.PathDoesNotExist
+                    Case TorneNor.EBookCreator.TACEBook.EBookErrorCodes.ReadError
+                        EBookReturnValue = EBookCreatorResults.ReadError
+                    Case TorneNor.EBookCreator.TACEBook.EBookErrorCodes.RenameFolderDoesNotExist
+                        EBookReturnValue = EBookCreatorResults.RenameFolderDoesNotExist
+                    Case TorneNor.EBookCreator.TACEBook.EBookErrorCodes.SourcePathDoesNotExist
+                        EBookReturnValue = EBookCreatorResults.SourcePathDoesNotExist
+                    Case TorneNor.EBookCreator.TACEBook.EBookErrorCodes.UnknownError
+                        EBookReturnValue = EBookCreatorResults.UnknownError
+                    Case TorneNor.EBookCreator.TACEBook.EBookErrorCodes.WriteError
+                        EBookReturnValue = EBookCreatorResults.WriteError
                     Case Else
                         EBookReturnValue = 14
 
