@@ -647,19 +647,19 @@ Partial Public Class MultipleChoiceQuizMaker
 
         ' Each program type maps to an edit mode and a template file name. Any other value leaves
         ' both empty.
-        If m_ProgramType = 1 Then
+        If m_ProgramType = PROGRAM_TYPE.ProgramQuiz Then
             strValue = "Edit1"
             template = "MCETemplate.html"
         End If
-        If m_ProgramType = 2 Then
+        If m_ProgramType = PROGRAM_TYPE.ProgramSinglePage Then
             strValue = "Edit2"
             template = "EMCTemplate.html"
         End If
-        If m_ProgramType = 3 Then
+        If m_ProgramType = PROGRAM_TYPE.ProgramRevision Then
             strValue = "Edit3"
             template = "RMCTemplate.html"
         End If
-        If m_ProgramType = 4 Then
+        If m_ProgramType = PROGRAM_TYPE.ProgramPlaytime Then
             strValue = "Edit5"
             template = "PTTemplate.html"
         End If

@@ -114,7 +114,7 @@ Partial Public Class MultipleChoiceQuizMaker
         ' 1 to 4 select the template. m_ProgramType mirrors the choice and the caption names the
         ' template.
         If n = 1 Then
-            m_ProgramType = 1
+            m_ProgramType = PROGRAM_TYPE.ProgramQuiz
             Me.mnuISinglePage.Checked = True
             Me.mnuISingleQuestion.Checked = False
             Me.mnuIRevision.Checked = False
@@ -124,7 +124,7 @@ Partial Public Class MultipleChoiceQuizMaker
             Me.Text = "Multiple Choice Quiz Maker - Template: " & anym
         End If
         If n = 2 Then
-            m_ProgramType = 2
+            m_ProgramType = PROGRAM_TYPE.ProgramSinglePage
             Me.mnuISinglePage.Checked = False
             Me.mnuISingleQuestion.Checked = True
             Me.mnuIRevision.Checked = False
@@ -134,7 +134,7 @@ Partial Public Class MultipleChoiceQuizMaker
             Me.Text = "Multiple Choice Quiz Maker - Template: " & anym
         End If
         If n = 3 Then
-            m_ProgramType = 3
+            m_ProgramType = PROGRAM_TYPE.ProgramRevision
             Me.mnuISinglePage.Checked = False
             Me.mnuISingleQuestion.Checked = False
             Me.mnuIRevision.Checked = True
@@ -144,7 +144,7 @@ Partial Public Class MultipleChoiceQuizMaker
             Me.Text = "Multiple Choice Quiz Maker - Template: " & anym
         End If
         If n = 4 Then
-            m_ProgramType = 4
+            m_ProgramType = PROGRAM_TYPE.ProgramPlaytime
             Me.mnuISinglePage.Checked = False
             Me.mnuISingleQuestion.Checked = False
             Me.mnuIRevision.Checked = False
@@ -585,7 +585,7 @@ Partial Public Class MultipleChoiceQuizMaker
             MCQuizObj.RestrictAccess = False
             MCQuizObj.Feedback = False
             MCQuizObj.QuizType = 1
-            m_ProgramType = 1
+            m_ProgramType = PROGRAM_TYPE.ProgramQuiz
             MCQuizObj.ImageAlignment = 1
             MCQuizObj.ImageBorder = True
             MCQuizObj.FontColour = "black"

@@ -265,7 +265,7 @@ Partial Public Class MultipleChoiceQuizMaker
 
         ' The Playtime and Revision templates (m_ProgramType 3 or 4) are refused before any files
         ' are written.
-        If m_ProgramType = 3 Or m_ProgramType = 4 Then
+        If m_ProgramType = PROGRAM_TYPE.ProgramRevision Or m_ProgramType = PROGRAM_TYPE.ProgramPlaytime Then
             MsgBox("Sorry, but the Playtime and Revision templates are not intended for SCORM distribution." & vbCrLf & "Please navigate to the Template tag at the top of the authoring " & _
             "screen and select one of the other alternative formats.", MsgBoxStyle.Information, "Multiple Choice Quiz Maker")
             Exit Sub

@@ -230,7 +230,7 @@ Partial Public Class MultipleChoiceQuizMaker
             ' The caption uses the localized text of the menu item.
             str = MdlLangInterface.InterfaceChange("mnuISinglePage.Text", str)
             Me.Text = "Multiple Choice Quiz Maker: " & str
-            m_ProgramType = 1
+            m_ProgramType = PROGRAM_TYPE.ProgramQuiz
         End If
         If MCQuizObj.QuizType = 2 Then
             Me.mnuISinglePage.Checked = False
@@ -239,7 +239,7 @@ Partial Public Class MultipleChoiceQuizMaker
             Me.mnuIPlaytime.Checked = False
             str = MdlLangInterface.InterfaceChange("mnuISingleQuestion.Text", str)
             Me.Text = "Multiple Choice Quiz Maker: " & str
-            m_ProgramType = 2
+            m_ProgramType = PROGRAM_TYPE.ProgramSinglePage
         End If
         If MCQuizObj.QuizType = 3 Then
             Me.mnuISinglePage.Checked = False
@@ -248,7 +248,7 @@ Partial Public Class MultipleChoiceQuizMaker
             Me.mnuIPlaytime.Checked = False
             str = MdlLangInterface.InterfaceChange("mnuIRevision.Text", str)
             Me.Text = "Multiple Choice Quiz Maker: " & str
-            m_ProgramType = 3
+            m_ProgramType = PROGRAM_TYPE.ProgramRevision
         End If
         If MCQuizObj.QuizType = 4 Then
             Me.mnuISinglePage.Checked = False
@@ -257,7 +257,7 @@ Partial Public Class MultipleChoiceQuizMaker
             Me.mnuIPlaytime.Checked = True
             ' Type 4 uses a fixed English caption rather than InterfaceChange.
             Me.Text = "Multiple Choice Quiz Maker: Playtime"
-            m_ProgramType = 4
+            m_ProgramType = PROGRAM_TYPE.ProgramPlaytime
         End If
 
         If MCQuizObj.ImageAlignment = 0 Then

@@ -270,7 +270,7 @@ Partial Public Class MultipleChoiceQuizMaker
         FeedBackMessage = ""
         ' m_ProgramType chooses the template: 1 single page, 2 single question, 3 revision, 4
         ' Playtime. Menu ticks and the window title follow it.
-        If m_ProgramType = 1 Then
+        If m_ProgramType = PROGRAM_TYPE.ProgramQuiz Then
             mnuISinglePage.Checked = True
             mnuISingleQuestion.Checked = False
             mnuIRevision.Checked = False
@@ -278,7 +278,7 @@ Partial Public Class MultipleChoiceQuizMaker
             FeedBackMessage = InterfaceChange("mnuISinglePage.Text", FeedBackMessage)
             Me.Text = "Multiple Choice Quiz Maker - Template: " & FeedBackMessage
         End If
-        If m_ProgramType = 2 Then
+        If m_ProgramType = PROGRAM_TYPE.ProgramSinglePage Then
             mnuISinglePage.Checked = False
             mnuISingleQuestion.Checked = True
             mnuIRevision.Checked = False
@@ -286,7 +286,7 @@ Partial Public Class MultipleChoiceQuizMaker
             FeedBackMessage = InterfaceChange("mnuISingleQuestion.Text", FeedBackMessage)
             Me.Text = "Multiple Choice Quiz Maker - Template: " & FeedBackMessage
         End If
-        If m_ProgramType = 3 Then
+        If m_ProgramType = PROGRAM_TYPE.ProgramRevision Then
             mnuISinglePage.Checked = False
             mnuISingleQuestion.Checked = False
             mnuIRevision.Checked = True
@@ -294,7 +294,7 @@ Partial Public Class MultipleChoiceQuizMaker
             FeedBackMessage = InterfaceChange("mnuIRevision.Text", FeedBackMessage)
             Me.Text = "Multiple Choice Quiz Maker - Template: " & FeedBackMessage
         End If
-        If m_ProgramType = 4 Then
+        If m_ProgramType = PROGRAM_TYPE.ProgramPlaytime Then
             If LangChoiceQuiz <> "en" Then
                 result = MsgBox("The Playtime quizzes can at present only be created and viewed in English." & Chr(13) & "Do you want to continue?",
                                  MsgBoxStyle.YesNo + MsgBoxStyle.Question, "Playtime Template")
@@ -303,7 +303,7 @@ Partial Public Class MultipleChoiceQuizMaker
                     Exit Sub
                 End If
             End If
-            If m_ProgramType = 4 Then
+            If m_ProgramType = PROGRAM_TYPE.ProgramPlaytime Then
                 ' InStr returns 0 when the text is not found. Any answer or question containing
                 ' "<dfn" or "div class" cancels Playtime, and answers are checked before their
                 ' question.
@@ -336,7 +336,7 @@ Partial Public Class MultipleChoiceQuizMaker
         End If
         ' UBound above 149 means more than 150 questions, since the array is 0-based.
         ' MsgBoxResult.No is 7, which cancels.
-        If m_ProgramType = 3 And UBound(MCQuizObj.m_Question) > 149 Then
+        If m_ProgramType = PROGRAM_TYPE.ProgramRevision And UBound(MCQuizObj.m_Question) > 149 Then
             Dim abc = MsgBox("The Revision template can only contain a maximum of 150 questions. For display purposes, your quiz will be shortened. Is this OK?", MsgBoxStyle.YesNo)
             If abc = 7 Then
                 ReleaseMe = False
@@ -365,10 +365,10 @@ Partial Public Class MultipleChoiceQuizMaker
         FeedBackMessage = ""
         ' The emergency save runs only after every check has passed. Exactly one generator runs
         ' for types 1 to 4, and other values generate nothing.
-        If m_ProgramType = 1 Then FeedBackMessage = MCQuizObj.makeHTML(FeedBackMessage)
-        If m_ProgramType = 2 Then FeedBackMessage = MCQuizObj.makeSinglePageHTML(FeedBackMessage)
-        If m_ProgramType = 3 Then FeedBackMessage = MCQuizObj.makeRevisionHTML(FeedBackMessage)
-        If m_ProgramType = 4 Then FeedBackMessage = MCQuizObj.makePlaytimeHTML(FeedBackMessage)
+        If m_ProgramType = PROGRAM_TYPE.ProgramQuiz Then FeedBackMessage = MCQuizObj.makeHTML(FeedBackMessage)
+        If m_ProgramType = PROGRAM_TYPE.ProgramSinglePage Then FeedBackMessage = MCQuizObj.makeSinglePageHTML(FeedBackMessage)
+        If m_ProgramType = PROGRAM_TYPE.ProgramRevision Then FeedBackMessage = MCQuizObj.makeRevisionHTML(FeedBackMessage)
+        If m_ProgramType = PROGRAM_TYPE.ProgramPlaytime Then FeedBackMessage = MCQuizObj.makePlaytimeHTML(FeedBackMessage)
 
     End Sub
     Public Overrides Sub ViewQuizButtonAfter()

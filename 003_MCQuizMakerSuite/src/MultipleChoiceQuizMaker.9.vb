@@ -450,17 +450,17 @@ Partial Public Class MultipleChoiceQuizMaker
 
         'end new
 
-        If m_ProgramType = 1 Then
+        If m_ProgramType = PROGRAM_TYPE.ProgramQuiz Then
             InterfaceItem = InterfaceChange("mnuISinglePage.Text", InterfaceItem)
             Me.Text = "Multiple Choice Quiz Maker - Template: " & InterfaceItem
         End If
 
-        If m_ProgramType = 2 Then
+        If m_ProgramType = PROGRAM_TYPE.ProgramSinglePage Then
             InterfaceItem = InterfaceChange("mnuISingleQuestion.Text", InterfaceItem)
             Me.Text = "Multiple Choice Quiz Maker - Template: " & InterfaceItem
         End If
 
-        If m_ProgramType = 3 Then
+        If m_ProgramType = PROGRAM_TYPE.ProgramRevision Then
             InterfaceItem = InterfaceChange("mnuIRevision.Text", InterfaceItem)
             Me.Text = "Multiple Choice Quiz Maker - Template: " & InterfaceItem
 

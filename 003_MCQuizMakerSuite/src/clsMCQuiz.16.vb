@@ -98,20 +98,20 @@ Partial Public Class clsMCQuiz
             SaveOption = 8
 
             ' Only program types 1 to 4 produce an export, and each type has its own HTML layout.
-            If m_ProgramType = 1 Then
+            If m_ProgramType = PROGRAM_TYPE.ProgramQuiz Then
                 MCQuizObj.makeHTML("hallo")
             End If
 
-            If m_ProgramType = 2 Then
+            If m_ProgramType = PROGRAM_TYPE.ProgramSinglePage Then
                 MCQuizObj.makeSinglePageHTML("hallo")
             End If
 
 
-            If m_ProgramType = 3 Then
+            If m_ProgramType = PROGRAM_TYPE.ProgramRevision Then
                 MCQuizObj.makeRevisionHTML("hallo")
             End If
 
-            If m_ProgramType = 4 Then
+            If m_ProgramType = PROGRAM_TYPE.ProgramPlaytime Then
                 MCQuizObj.makePlaytimeHTML("hallo")
             End If
 
@@ -217,7 +217,7 @@ Partial Public Class clsMCQuiz
 
             ' The type 4 layout needs this fixed image set. Any missing file throws and aborts the
             ' whole build.
-            If m_ProgramType = 4 Then
+            If m_ProgramType = PROGRAM_TYPE.ProgramPlaytime Then
                 strFileName = UserProjectsFolder & "\Resources\Images\1a.gif"
                 objFso.CopyFile(strFileName, (UserTempFolder + "\1a.gif"), True)
                 strFileName = UserProjectsFolder & "\Resources\Images\2a.gif"
@@ -265,7 +265,7 @@ Partial Public Class clsMCQuiz
             End If
 
             ' The type 3 layout needs these scroller images.
-            If m_ProgramType = 3 Then
+            If m_ProgramType = PROGRAM_TYPE.ProgramRevision Then
                 Dim scroll As String
 
                 scroll = UserProjectsFolder + "\Resources\Images\scroller_up.gif"

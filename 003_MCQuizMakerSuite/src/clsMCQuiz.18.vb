@@ -456,7 +456,7 @@ Partial Public Class clsMCQuiz
 
         ' Program type 4 needs its own set of images. The checks stop at the first one missing, so
         ' their order decides which path is reported.
-        If m_ProgramType = 4 Then
+        If m_ProgramType = PROGRAM_TYPE.ProgramPlaytime Then
             'CHECK FOR NAVIGATION IMAGES
             CheckFilesPresent = UserProjectsFolder & "\Resources\Images\1a.gif"
             If fs.FileExists(UserProjectsFolder & "\Resources\Images\1a.gif") = False Then
@@ -543,7 +543,7 @@ Partial Public Class clsMCQuiz
             End If
         End If
 
-        If m_ProgramType = 3 Then
+        If m_ProgramType = PROGRAM_TYPE.ProgramRevision Then
             'CHECK FOR NAVIGATION IMAGES USED WITH SCROLLER TEMPLATES ONLY
             CheckFilesPresent = UserProjectsFolder & "\Resources\Images\scroller_up.gif"
             If fs.FileExists(UserProjectsFolder & "\Resources\Images\scroller_up.gif") = False Then

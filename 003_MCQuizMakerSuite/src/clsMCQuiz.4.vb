@@ -64,8 +64,8 @@ Partial Public Class clsMCQuiz
             ' PHP export (options 4 and 5, and 72 and 73 of the upload) is refused for program types
             ' 3 and 4. The user only sees the resource message, and nothing is written or uploaded.
             If SaveOption = 4 Or SaveOption = 5 Or SaveOption = 72 Or SaveOption = 73 Then
-                If m_ProgramType = 3 Or m_ProgramType = 4 Then BackGroundWorkerSuccess = False
-                If m_ProgramType = 3 Then
+                If m_ProgramType = PROGRAM_TYPE.ProgramRevision Or m_ProgramType = PROGRAM_TYPE.ProgramPlaytime Then BackGroundWorkerSuccess = False
+                If m_ProgramType = PROGRAM_TYPE.ProgramRevision Then
                     Dim msg As New MessageFormOK
                     Dim text As String
                     text = ResourcesManager.GetString("PHPMessage1.Text")
@@ -73,7 +73,7 @@ Partial Public Class clsMCQuiz
                     msg.ShowDialog()
                     Return False
                 End If
-                If m_ProgramType = 4 Then
+                If m_ProgramType = PROGRAM_TYPE.ProgramPlaytime Then
                     Dim msg As New MessageFormOK
                     Dim text As String
                     text = ResourcesManager.GetString("PHPPlaytimeMessage.Text")
@@ -209,14 +209,14 @@ Partial Public Class clsMCQuiz
             End If
 
             If SaveOption = 4 Or SaveOption = 72 Then
-                If m_ProgramType = 3 Then m_ProgramType = 1
+                If m_ProgramType = PROGRAM_TYPE.ProgramRevision Then m_ProgramType = PROGRAM_TYPE.ProgramQuiz
                 m_Filename = My.Settings.QuizTitle
                 If m_Filename = "Unknown" Then m_Filename = m_QuizTitle
                 m_Filename = m_Filename & ".php"
             End If
 
             If SaveOption = 5 Or SaveOption = 73 Then
-                If m_ProgramType = 3 Then m_ProgramType = 1
+                If m_ProgramType = PROGRAM_TYPE.ProgramRevision Then m_ProgramType = PROGRAM_TYPE.ProgramQuiz
                 m_Filename = My.Settings.QuizTitle
                 If m_Filename = "Unknown" Then m_Filename = m_QuizTitle
                 m_Filename = m_Filename & ".php"
@@ -679,19 +679,19 @@ Lookinintemp:
 
                 Try
                     TempXMLQuizFileName = pathandFileName
-                    If m_ProgramType = 1 Then
+                    If m_ProgramType = PROGRAM_TYPE.ProgramQuiz Then
                         System.Windows.Forms.Application.DoEvents()
                         MCQuizObj.makeHTML("hallo")
                     End If
-                    If m_ProgramType = 2 Then
+                    If m_ProgramType = PROGRAM_TYPE.ProgramSinglePage Then
                         System.Windows.Forms.Application.DoEvents()
                         MCQuizObj.makeSinglePageHTML("hallo")
                     End If
-                    If m_ProgramType = 3 Then
+                    If m_ProgramType = PROGRAM_TYPE.ProgramRevision Then
                         System.Windows.Forms.Application.DoEvents()
                         MCQuizObj.makeRevisionHTML("hallo")
                     End If
-                    If m_ProgramType = 4 Then
+                    If m_ProgramType = PROGRAM_TYPE.ProgramPlaytime Then
                         System.Windows.Forms.Application.DoEvents()
                         MCQuizObj.makePlaytimeHTML("hallo")
                     End If

@@ -92,17 +92,17 @@ Partial Public Class clsMCQuiz
         ' SaveOption is forced to 2 while the page is generated and restored afterwards, so the
         ' checks for 70 below see the caller's value.
         SaveOption = 2
-        If m_ProgramType = 1 Then
+        If m_ProgramType = PROGRAM_TYPE.ProgramQuiz Then
             MCQuizObj.makeHTML("hallo")
         End If
-        If m_ProgramType = 2 Then
+        If m_ProgramType = PROGRAM_TYPE.ProgramSinglePage Then
             MCQuizObj.makeSinglePageHTML("hallo")
         End If
 
-        If m_ProgramType = 3 Then
+        If m_ProgramType = PROGRAM_TYPE.ProgramRevision Then
             MCQuizObj.makeRevisionHTML("hallo")
         End If
-        If m_ProgramType = 4 Then
+        If m_ProgramType = PROGRAM_TYPE.ProgramPlaytime Then
             MCQuizObj.makePlaytimeHTML("hallo")
         End If
         SaveOption = Option1
@@ -205,7 +205,7 @@ Partial Public Class clsMCQuiz
 
             ' Every CopyFile in this block and below raises if its source is missing. That skips
             ' all later copies and makes the save return False through the Catch block.
-            If m_ProgramType = 4 Then
+            If m_ProgramType = PROGRAM_TYPE.ProgramPlaytime Then
                 ' copy gifs required by playtime
                 tempImage = UserProjectsFolder & "\Resources\Images\" & "1a.gif"
                 fso.CopyFile(tempImage, QuizParentFolder & "\Resources\Images\1a.gif", True)
@@ -267,7 +267,7 @@ Partial Public Class clsMCQuiz
                 tempImage = UserProjectsFolder & "\Resources\Images\" & "img6.gif"
                 fso.CopyFile(tempImage, QuizParentFolder & "\Resources\Images\img6.gif", True)
             End If
-            If m_ProgramType = 3 Then                                           'Revise stuff
+            If m_ProgramType = PROGRAM_TYPE.ProgramRevision Then                                           'Revise stuff
                 tempImage = sourceFile & "\Resources\Images\scroller_up.gif"    'Copy gifs required by Revise.'Revision Quiz 'Directory 5
                 fso.CopyFile(tempImage, QuizParentFolder & "\Resources\Images\scroller_up.gif", True)
                 tempImage = sourceFile & "\Resources\Images\scroller_up_button.gif"

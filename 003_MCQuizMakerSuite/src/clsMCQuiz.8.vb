@@ -20,7 +20,7 @@ Partial Public Class clsMCQuiz
 
         UniBuild = ""
 
-        If m_ProgramType <> 3 Then
+        If m_ProgramType <> PROGRAM_TYPE.ProgramRevision Then
 
             If Timeout Then
                 ' Labels for the time display are taken from the resources
