@@ -74,7 +74,7 @@ Public Module mdlGlobals
 
     ''' <summary>
     ''' EBookReturnValue after a failed ebook build: the worker maps TACEBook's EBookErrorCodes to
-    ''' these numbers (cls.16), 14 being any other error.
+    ''' these numbers (clsMCQuiz.EBookWorker_DoWork), 14 being any other error.
     ''' </summary>
     Public Enum EBookCreatorResults
         DestinationPathDoesNotExist = 2
