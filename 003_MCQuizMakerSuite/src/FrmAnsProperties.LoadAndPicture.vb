@@ -274,7 +274,7 @@ Cont:
 
     End Sub
 
-    Private Sub Button6_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnImageBrowse1.Click
+    Private Sub BtnImageBrowse1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnImageBrowse1.Click
         ' Button to get new images to include
         GetImage()
         RadioButton4.Checked = True

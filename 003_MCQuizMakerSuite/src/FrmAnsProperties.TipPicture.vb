@@ -459,7 +459,7 @@ StartLabel1:
     ''' SaveChecker = True means nothing is unsaved. TabControl1_SelectedIndexChanged then skips
     ''' saving.
     ''' </summary>
-    Private Sub Button5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSaveTip.Click
+    Private Sub btnSaveTip_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSaveTip.Click
 
         PictureTipSaveRoutine()
         PictureBox5.Visible = True

@@ -30,7 +30,7 @@ Partial Public Class FrmAnsProperties
     Dim BackupProps(6) As String
     Dim AnsBackups(6) As String
 
-    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnQuit.Click
+    Private Sub BtnQuit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnQuit.Click
         Me.Close()
     End Sub
 

@@ -207,7 +207,7 @@ No_Spaces:
 
     End Sub
 
-    Private Sub LinkLabel1_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles Label3.LinkClicked
+    Private Sub Label3_LinkClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles Label3.LinkClicked
         System.Diagnostics.Process.Start("http://www.quizrelay.example/submit/signup.php")
     End Sub
 

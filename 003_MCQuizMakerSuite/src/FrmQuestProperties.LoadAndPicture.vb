@@ -235,7 +235,7 @@ Partial Public Class FrmQuestProperties
     Private Sub TabPage4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
 
     End Sub
-    Private Sub Button6_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnBrowserForImage.Click
+    Private Sub btnBrowserForImage_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnBrowserForImage.Click
         SaveChecker = False
         PictureBoxSaved.Visible = False
         GetImage()

@@ -174,7 +174,7 @@ Partial Public Class FrmQuestProperties
         Return Nothing  'redundant procedure
     End Function
 
-    Private Sub Button4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnFeedbackDelete.Click
+    Private Sub BtnFeedbackDelete_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnFeedbackDelete.Click
         ' Clearing the feedback marks the question unsaved and hides the saved indicator.
         SaveChecker = False
         PictureBoxSaved.Visible = False
@@ -213,7 +213,7 @@ Partial Public Class FrmQuestProperties
     Private Sub RadioButton6_CheckedChanged_1(ByVal sender As System.Object, ByVal e As System.EventArgs)
     End Sub
 
-    Private Sub Button8_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSave.Click
+    Private Sub btnSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSave.Click
         PictureSaveRoutine()    'this sub will save everything in the form ... ...including the other picture box
         ' SaveChecker is set only after the save has run. A failed save therefore leaves the
         ' question marked unsaved.
@@ -250,7 +250,7 @@ Partial Public Class FrmQuestProperties
         PictureBoxSaved.Visible = False
     End Sub
 
-    Private Sub Button7_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnExplanatiomDelete.Click
+    Private Sub btnExplanatiomDelete_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnExplanatiomDelete.Click
         SaveChecker = False
         PictureBoxSaved.Visible = False
         ExplanationTextBox.Text = ""

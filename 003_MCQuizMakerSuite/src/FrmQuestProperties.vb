@@ -75,7 +75,7 @@ Partial Public Class FrmQuestProperties
     ''' Button1. Renaming the method changes nothing; editing the Handles clause changes which
     ''' button closes the form.
     ''' </summary>
-    Private Sub Button1_Click(sender As Object, e As EventArgs) Handles btnExit.Click
+    Private Sub btnExit_Click(sender As Object, e As EventArgs) Handles btnExit.Click
         ' Close raises FormClosing, where the close can still be cancelled. Nothing here saves
         ' pending edits first. A form shown with ShowDialog is only hidden, while a modeless one
         ' is disposed.

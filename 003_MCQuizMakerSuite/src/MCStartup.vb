@@ -83,7 +83,7 @@ Friend Class MCStartup
     Private Sub Image2_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Image2.Click
 
         Try
-            ControlForm.FunctionOne()
+            ControlForm.StartMainWindow()
             'Start the control form
             Me.Hide()
         Catch ex As Exception
@@ -95,7 +95,7 @@ Friend Class MCStartup
     Private Sub Image3_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Image3.Click
 
         Try
-            ControlForm.FunctionOne()
+            ControlForm.StartMainWindow()
             'Start the control form
             Me.Hide()
         Catch ex As Exception
@@ -116,7 +116,7 @@ Friend Class MCStartup
 
         'Start the control form
         Try
-            ControlForm.FunctionOne()
+            ControlForm.StartMainWindow()
             'Start the control form
             Me.Hide()
 

@@ -52,7 +52,7 @@ Partial Public Class MultipleChoiceQuizMaker
                 ReDim MultiAnswers(0)
                 ReDim QuestionExplanation(0)
                 QuestionExplanation(0) = ""
-                Starter2()
+                OpenNewMainWindow()
                 Me.Close()
             End If
 

@@ -516,7 +516,7 @@ L4: Return True
     ''' Opens the question properties dialog for the current question and then refreshes the hint
     ''' icon and critical checkbox from the stored data.
     ''' </summary>
-    Private Sub Button1_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles HelpButton1.Click
+    Private Sub HelpButton1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles HelpButton1.Click
 
         MCQuizObj.RemoveOrphanAnswers(m_CurrentQuestion - 1)
         ' An empty question past the last stored one exits without a message. An empty stored
@@ -667,7 +667,7 @@ jump_it:
 
     End Sub
 
-    Private Sub Button1_ContextMenuStripChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles HelpButton1.ContextMenuStripChanged
+    Private Sub HelpButton1_ContextMenuStripChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles HelpButton1.ContextMenuStripChanged
 
     End Sub
 

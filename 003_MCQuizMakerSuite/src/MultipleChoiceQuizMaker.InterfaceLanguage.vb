@@ -670,7 +670,7 @@ Partial Public Class MultipleChoiceQuizMaker
         Catch
         End Try
         ' This is the fallback path. It repeats the per-answer array reset, because the throw may
-        ' have come before that reset ran. Starter2 is called before this form closes, so it runs
+        ' have come before that reset ran. OpenNewMainWindow is called before this form closes, so it runs
         ' while the form is still open.
         NewQuizStart = 1
         'new v1.7
@@ -689,7 +689,7 @@ Partial Public Class MultipleChoiceQuizMaker
         QuestionExplanation(0) = ""
 
         GoToQuestionButton.Visible = False
-        Starter2()
+        OpenNewMainWindow()
         Me.Close()
     End Sub
 

@@ -281,7 +281,7 @@ Partial Public Class MultipleChoiceQuizMaker
         ' Nothing is persisted until this call.
         My.Settings.Save()
     End Sub
-    Private Sub Button2_Click_1(ByVal sender As Object, ByVal e As System.EventArgs) Handles AnswerProperties.Click
+    Private Sub AnswerProperties_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles AnswerProperties.Click
         'Bring up answer properties dialog box
         Dim MyDialog As New FrmAnsProperties
         Dim I As Integer
@@ -553,7 +553,7 @@ Err1:
         SaveBeforeImport = False
 
         ' With still no questions, the tips (8 rows, 1 question) and the explanations are reset,
-        ' Starter2 runs and this form closes.
+        ' OpenNewMainWindow runs and this form closes.
         If MCQuizObj.m_Question Is Nothing Then 'WE wish to leave without importing a quiz!!!
             NewQuizStart = 1
             ReDim AnsTips(7, 0)
@@ -567,7 +567,7 @@ Err1:
             AnsTips(7, 0) = ""
             ReDim QuestionExplanation(0)
             QuestionExplanation(0) = ""
-            Starter2()
+            OpenNewMainWindow()
             Me.Close()
             Exit Sub
         End If

@@ -96,7 +96,7 @@ Partial Public Class MultipleChoiceQuizMaker
         End If
 
         If NewQuizStart = 0 Then
-            ControlForm.FunctionTwo()
+            ControlForm.BackToReminder()
         End If
 
         ' Reset on every close, so the check above applies only to the close that follows setting

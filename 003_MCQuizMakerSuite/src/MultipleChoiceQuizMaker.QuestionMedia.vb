@@ -509,7 +509,7 @@ Partial Public Class MultipleChoiceQuizMaker
 
 #Region "Selected Question Finder Code"
 
-    Private Sub Button2_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles GoToQuestionButton.Click
+    Private Sub GoToQuestionButton_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles GoToQuestionButton.Click
 
         Dim i As Integer
         Dim DBafterSave As Boolean

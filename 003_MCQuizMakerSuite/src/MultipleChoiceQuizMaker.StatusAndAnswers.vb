@@ -623,7 +623,7 @@ the_end:
 
     End Sub
     '----------------------------------------------------------------------
-    '* Name:         Button1_Click
+    '* Name:         RemoveAnswerButton_Click
     '*
     '* Purpose:      Event processor for remove answer button
     '*
@@ -631,7 +631,7 @@ the_end:
     '*               is clicked, then the call to process the removal of an 
     '*               answer is made.
     '----------------------------------------------------------------------
-    Private Sub Button1_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles RemoveAnswerButton.Click
+    Private Sub RemoveAnswerButton_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles RemoveAnswerButton.Click
         RemoveAnswer()
     End Sub
 
