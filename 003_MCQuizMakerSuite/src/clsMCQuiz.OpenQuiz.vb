@@ -243,9 +243,9 @@ skippy:
                 Console.WriteLine(XMLQuizNode.InnerText)
                 m_BrowserWindow = CType(XMLQuizNode.InnerText, Integer)
             Catch
-                m_BrowserWindow = 0
+                m_BrowserWindow = BrowserWindowSize.Normal
             End Try
-            m_BrowserWindow = 0
+            m_BrowserWindow = BrowserWindowSize.Normal
 
             ' Get QuizFeedback 
             Try

@@ -220,7 +220,7 @@ mini:
         ' The empty branch leaves the template's fullscreen script unchanged for the built-in IE
         ' preview.
         If MyBrowserIE = True And ViewerSelected = True And SaveOption <> 8 And SaveOption <> 9 Then
-        ElseIf loc2 = 0 And SaveOption <> 3 And m_BrowserWindow <> 0 Then
+        ElseIf loc2 = 0 And SaveOption <> 3 And m_BrowserWindow <> BrowserWindowSize.Normal Then
             ' Each inserted block ends with the very text it replaces ("function doit()", the FULL
             ' == 2 test, or the StatusQuo header). The template's own function or condition
             ' therefore still follows the new code.
@@ -285,11 +285,11 @@ mini:
             Z3 = Replace(Z3, hotk, "")
             BACK = Z3
             ' Without a Close button, window mode 1 becomes mode 2 for the rest of the build.
-            If m_BrowserWindow = 1 Then m_BrowserWindow = 2
+            If m_BrowserWindow = BrowserWindowSize.MaximisedNoToolbar Then m_BrowserWindow = BrowserWindowSize.Fullscreen
         End If
         Z3 = MakeHTMLAnchorsPlayTime(BACK)
         BACK = Z3
-        If m_BrowserWindow = 0 Then
+        If m_BrowserWindow = BrowserWindowSize.Normal Then
             Z3 = BrowserConfig(BACK)
             If Z3 <> "failure" Then
                 BACK = Z3
@@ -327,7 +327,7 @@ mini:
             BACK = Z3
             ' loc2 output uses flat image paths and a blanking close, and is always built as mode
             ' 0.
-            m_BrowserWindow = 0
+            m_BrowserWindow = BrowserWindowSize.Normal
         End If
 
         ' Question, answer and title strings are hex-encoded in place when Unicode is enabled or
@@ -424,12 +424,12 @@ matey:
         BACK = w2 & heap & zap
 edble:
         If MyBrowserIE = True And ViewerSelected = True And SaveOption <> 8 And SaveOption <> 9 Then
-            If m_BrowserWindow = 1 Then
-                m_BrowserWindow = 2
+            If m_BrowserWindow = BrowserWindowSize.MaximisedNoToolbar Then
+                m_BrowserWindow = BrowserWindowSize.Fullscreen
             End If
 
         End If
-        If m_BrowserWindow = 0 Then
+        If m_BrowserWindow = BrowserWindowSize.Normal Then
             Z3 = BACK
             Z3 = Replace(Z3, "window.open('','_parent','');", "return;")
             BACK = Z3
@@ -439,7 +439,7 @@ edble:
             Z3 = Replace(Z3, "window.open('','_parent','');", "return;")
             BACK = Z3
         End If
-        If m_BrowserWindow = 2 And AIQS = 0 Then
+        If m_BrowserWindow = BrowserWindowSize.Fullscreen And AIQS = 0 Then
             petal = Len(BACK)
             U3 = InStr(BACK, "var FULL=0;")
             If U3 = 0 Then
@@ -461,7 +461,7 @@ dade:
             BACK = Replace(BACK, "//<!--ANCHOR#110-->", "hw1(form,'Two','PT');if (passed==0 & runner==0){return;}")
         End If
         heap = ""
-        If m_BrowserWindow = 1 And loc2 = 0 Then
+        If m_BrowserWindow = BrowserWindowSize.MaximisedNoToolbar And loc2 = 0 Then
             petal = Len(BACK)
             U3 = InStr(BACK, "var FULL=0;")
             If U3 <> 0 Then
@@ -489,7 +489,7 @@ dade:
         End If
 mace:
         heap = ""
-        If m_BrowserWindow = 0 Then
+        If m_BrowserWindow = BrowserWindowSize.Normal Then
             hotk = "TestPopup = 'true';"
             Z3 = BACK
             Z3 = Replace(Z3, "TestPopup = window.open('','','width=screen.width,height=screen.height');", hotk)
@@ -1141,7 +1141,7 @@ QQ2:
             BACK = Replace(BACK, "var MHT=0;", "var MHT=1;")
         End If
 
-        If m_BrowserWindow = 0 Then
+        If m_BrowserWindow = BrowserWindowSize.Normal Then
             BACK = Replace(BACK, "onLoad=""PopupTest();", "onLoad=""")
         Else
             ' The browser-check anchors are cleared only when a window mode is set, and mode 0

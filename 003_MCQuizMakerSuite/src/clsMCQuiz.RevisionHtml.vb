@@ -281,7 +281,7 @@ eString:
         '****************************************************************
 
         If MyBrowserIE And ViewerSelected And SaveOption <> 8 And SaveOption <> 9 Then
-        ElseIf IE = 0 AndAlso SaveOption <> 3 AndAlso m_BrowserWindow <> 0 Then
+        ElseIf IE = 0 AndAlso SaveOption <> 3 AndAlso m_BrowserWindow <> BrowserWindowSize.Normal Then
             ' GET NEW BROWSER VERSION CHECKER INTO TEMPLATE
             x = "<!-- Begin" & vbNewLine & "var ver = getIEVersion();" & vbNewLine & "if (FULL !=0){" & vbNewLine & "if (ver > -1){" & vbNewLine & "if (ver >= 8.0)" & vbNewLine & "if (this.name!='fullscreen'){" & vbNewLine & "window.open(location.href,'fullscreen','fullscreen,scrollbars')" & vbNewLine & "}" & vbNewLine & "}" & vbNewLine & "}" & vbNewLine & "// END -->" & vbNewLine & "function getIEVersion(){" & vbNewLine & "var rv = -1;" & vbNewLine & "if (navigator.appName == 'Microsoft Internet Explorer') {" & vbNewLine & "var ua = navigator.userAgent;" & vbNewLine & "var re = new RegExp(" & Chr(34) & "MSIE ([0-9]{1,}[\.0-9]{0,})" & Chr(34) & ");" & vbNewLine & "if (re.exec(ua) != null)" & vbNewLine & "rv= parseFloat(RegExp.$1);" & vbNewLine & "}" & vbNewLine & "return rv;" & vbNewLine & "}" & vbNewLine & "function doit()" & vbNewLine
             y = "var ver = getIEVersion();" & vbNewLine & "if (ver > -1) {" & vbNewLine & "if (ver >= 8.0)" & vbNewLine & "return;" & vbNewLine & "}if (FULL == 2 && navigator.appName == " & Chr(39) & "Microsoft Internet Explorer" & Chr(39) & " )" & vbNewLine
@@ -317,7 +317,7 @@ eString:
             mypicker = mypath2
             ' Without a close button, window mode 1 is treated as mode 2 for the rest of the
             ' build.
-            If m_BrowserWindow = 1 Then m_BrowserWindow = 2
+            If m_BrowserWindow = BrowserWindowSize.MaximisedNoToolbar Then m_BrowserWindow = BrowserWindowSize.Fullscreen
         End If
 
         If LangChoiceQuiz = "de" Then
@@ -392,7 +392,7 @@ eString:
         mypath2 = MdlAnchorsandCleanUp.MakeHTMLRevisionText(mypicker)
         mypicker = mypath2
 
-        If m_BrowserWindow = 0 Then
+        If m_BrowserWindow = BrowserWindowSize.Normal Then
             mypath2 = BrowserConfig(mypicker)
             ' When BrowserConfig returns "failure", the template is left unchanged.
             If mypath2 <> "failure" Then mypicker = mypath2
@@ -434,7 +434,7 @@ eString:
             mypath2 = Replace(mypath2, "value='Task Manager'", "value='Table of Contents'")
             mypath2 = Replace(mypath2, "var mop = 0;", "history.back();return;")
             mypicker = mypath2
-            m_BrowserWindow = 0
+            m_BrowserWindow = BrowserWindowSize.Normal
         End If
 
         ' The template holds slots for up to 150 questions. The text from the smallest bucket
@@ -748,17 +748,17 @@ Tippo:
         '****************************************************
 
         If MyBrowserIE And ViewerSelected And SaveOption <> 8 And SaveOption <> 9 Then
-            If m_BrowserWindow = 1 Then
-                m_BrowserWindow = 2
+            If m_BrowserWindow = BrowserWindowSize.MaximisedNoToolbar Then
+                m_BrowserWindow = BrowserWindowSize.Fullscreen
             End If
         End If
 
         ' FULL=0 is used when the page is not shown in window mode 2 and is not an IE export.
         ' Window mode 0 also replaces the popup test and the parent-window open with plain
         ' statements.
-        If m_BrowserWindow <> 2 And IE = 0 Then
+        If m_BrowserWindow <> BrowserWindowSize.Fullscreen And IE = 0 Then
             FullScreen = "var FULL=0;"
-            If m_BrowserWindow = 0 Then
+            If m_BrowserWindow = BrowserWindowSize.Normal Then
                 myScript = "TestPopup = " & Chr(39) & "true" & Chr(39) & ";"
                 mypath2 = mypicker
                 mypath2 = Replace(mypath2, "TestPopup = window.open('','','width=screen.width,height=screen.height');", myScript)
@@ -800,7 +800,7 @@ Rumpus2:
         End If
         FullScreen = ""
 
-        If m_BrowserWindow = 1 And IE = 0 Then
+        If m_BrowserWindow = BrowserWindowSize.MaximisedNoToolbar And IE = 0 Then
             mhtml = Len(mypicker)
             ' In window mode 1 the earlier step wrote FULL=0 back unchanged. That occurrence is
             ' found again here and becomes FULL=2.
@@ -1111,7 +1111,7 @@ Wonky1:
         mypicker = Ben & FullScreen & Mac
 GetOut3:
         '*********************
-        If m_BrowserWindow = 2 And IECheck2 = 0 Then
+        If m_BrowserWindow = BrowserWindowSize.Fullscreen And IECheck2 = 0 Then
             mhtml = Len(mypicker)
             a51 = InStr(mypicker, "var FULL=0;")
             If a51 = 0 Then GoTo Rumpus3
@@ -1145,7 +1145,7 @@ Rumpus3:
 Rumpus4EBK:
         FullScreen = ""
         'FULLSCREEN FOR NON IE EBOOKS
-        If m_BrowserWindow = 2 And IE = 0 Then
+        If m_BrowserWindow = BrowserWindowSize.Fullscreen And IE = 0 Then
             mhtml = Len(mypicker)
 
             a51 = InStr(mypicker, "var FULL=0;")
@@ -1347,11 +1347,11 @@ AgainBackground:
                     m_BackgroundColour = "silver"
                 End If
 
-                If m_BrowserWindow <> 0 Then
+                If m_BrowserWindow <> BrowserWindowSize.Normal Then
                     FullScreen = "<body bgcolor=" & Chr(34) & m_BackgroundColour & Chr(34) & " text=" & Chr(34) & "#000000" & Chr(34) & " link=" & Chr(34) & "#0000FF" & Chr(34) & " vlink=" & Chr(34) & "#600042" & Chr(34) & " onKeyDown=" & Chr(34) & "onKeyDown();" & Chr(34) & " onLoad=" & Chr(34) & "initAvail(); reg();" & Chr(34) & ">"
                 End If
 
-                If m_BrowserWindow = 0 Then
+                If m_BrowserWindow = BrowserWindowSize.Normal Then
                     FullScreen = "<body bgcolor=" & Chr(34) & m_BackgroundColour & Chr(34) & " text=" & Chr(34) & "#000000" & Chr(34) & " link=" & Chr(34) & "#0000FF" & Chr(34) & " vlink=" & Chr(34) & "#600042" & Chr(34) & " onKeyDown=" & Chr(34) & "onKeyDown();" & Chr(34) & " onLoad=" & Chr(34) & "initAvail(); reg();" & Chr(34) & ">"
                 End If
 
@@ -1385,11 +1385,11 @@ AgainBackground:
                 Ben = Mid(mypicker, 1, a51 + 18)
                 Mac = Mid(mypicker, CounterBackgroundCheck, myNum)
 
-                If m_BrowserWindow <> 0 Then
+                If m_BrowserWindow <> BrowserWindowSize.Normal Then
                     FullScreen = "<body background =" & Chr(34) & myRay & Chr(34) & " text=" & Chr(34) & "#000000" & Chr(34) & " link=" & Chr(34) & "#0000FF" & Chr(34) & " vlink=" & Chr(34) & "#600042" & Chr(34) & " onKeyDown=" & Chr(34) & "onKeyDown();" & Chr(34) & " onLoad=" & Chr(34) & "initAvail(); reg();" & Chr(34) & ">"
                 End If
 
-                If m_BrowserWindow = 0 Then
+                If m_BrowserWindow = BrowserWindowSize.Normal Then
                     FullScreen = "<body background =" & Chr(34) & myRay & Chr(34) & " text=" & Chr(34) & "#000000" & Chr(34) & " link=" & Chr(34) & "#0000FF" & Chr(34) & " vlink=" & Chr(34) & "#600042" & Chr(34) & " onKeyDown=" & Chr(34) & "onKeyDown();" & Chr(34) & " onLoad=" & Chr(34) & "initAvail(); reg();" & Chr(34) & ">"
                 End If
 
@@ -1485,7 +1485,7 @@ ExitBackground:
         End If
         ' Window mode 0 drops the popup-test onload. Any other mode removes the twelve
         ' BROWSERCHECK anchors.
-        If m_BrowserWindow = 0 Then
+        If m_BrowserWindow = BrowserWindowSize.Normal Then
             mypicker = Replace(mypicker, "onload " & Chr(34) & "popuptest" & Chr(34) & ";", "")
         Else
             mypicker = Replace(mypicker, "//<!--BROWSERCHECK#1-->", "")

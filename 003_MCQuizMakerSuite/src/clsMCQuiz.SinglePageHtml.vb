@@ -331,7 +331,7 @@ Partial Public Class clsMCQuiz
         ' output and when no popup window is set.
         If fullfile = 0 Then
             If Not SaveOption = 3 Then
-                If Not m_BrowserWindow = 0 Then
+                If Not m_BrowserWindow = BrowserWindowSize.Normal Then
                     ' The injected script ends with the original "function doit()" header, and
                     ' the second replacement ends with the original IE condition, so both
                     ' template functions keep their bodies. The added code opens the page
@@ -402,7 +402,7 @@ Partial Public Class clsMCQuiz
             MandupMarqueeB = "<form action='...'><input name=" & Chr(34&) & "userText" & Chr(34&) & " id=" & Chr(34&) & "userText" & Chr(34&) & " type=" & Chr(34&) & "hidden" & Chr(34&) & " value=" & Chr(34&) & Chr(34&) & "></form>"
             ContentMC = Replace(ContentMC, "<!--ANCHOR-SCORM-->", MandupMarqueeB)
             MandupMarqueeB = ""
-            m_BrowserWindow = 0
+            m_BrowserWindow = BrowserWindowSize.Normal
             ContentMC = Replace(ContentMC, "var SCORM = false;", "var SCORM = true;")
             ' Removing these comment wrappers and the leading // turns the template's
             ' commented-out div and QuizSize declaration into live code.
@@ -484,7 +484,7 @@ Partial Public Class clsMCQuiz
             imps = Replace(imps, "<INPUT id= 'close1' TYPE='button' VALUE='//<!--TEXT#65-->' onClick='wclose()'>", "")
             imps = Replace(imps, "document.getElementById('close1').style.visibility = 'visible';", "")
             ContentMC = imps
-            If m_BrowserWindow = 2 Then m_BrowserWindow = 1
+            If m_BrowserWindow = BrowserWindowSize.Fullscreen Then m_BrowserWindow = BrowserWindowSize.MaximisedNoToolbar
         End If
         If RemoveCalculateResultsButton Then
             imps = ContentMC
@@ -665,7 +665,7 @@ Partial Public Class clsMCQuiz
         ContentMC = imps
         ' BrowserConfig signals failure with the string 'failure', in which case the page is
         ' left unchanged.
-        If m_BrowserWindow = 0 And Not m_Timeout Then
+        If m_BrowserWindow = BrowserWindowSize.Normal And Not m_Timeout Then
             imps = BrowserConfig(ContentMC)
             If Not imps = "failure" Then ContentMC = imps
         End If
@@ -715,7 +715,7 @@ Partial Public Class clsMCQuiz
             End If
             imps = Replace(imps, "var mop = 0;", "history.back();return;")
             ContentMC = imps
-            m_BrowserWindow = 0
+            m_BrowserWindow = BrowserWindowSize.Normal
         End If
 
         If m_Timeout Or Relocate Then
@@ -1272,12 +1272,12 @@ Partial Public Class clsMCQuiz
         ' is then changed to FULL=2 below. Embedded pages always end with FULL=0. The IE
         ' viewer case promotes 1 to 2 before any of this.
         If MyBrowserIE And ViewerSelected And Not SaveOption = 8 And Not SaveOption = 9 Then
-            If m_BrowserWindow = 1 Then m_BrowserWindow = 2
+            If m_BrowserWindow = BrowserWindowSize.MaximisedNoToolbar Then m_BrowserWindow = BrowserWindowSize.Fullscreen
         End If
-        If Not m_BrowserWindow = 2 And fullfile = 0 Then
+        If Not m_BrowserWindow = BrowserWindowSize.Fullscreen And fullfile = 0 Then
             stadium = "var FULL=0;"
 
-            If m_BrowserWindow = 0 Then
+            If m_BrowserWindow = BrowserWindowSize.Normal Then
                 bizstring = "TestPopup = 'true';"
                 imps = ContentMC
                 imps = Replace(imps, "TestPopup = window.open('','','width=screen.width,height=screen.height');", bizstring)
@@ -1315,7 +1315,7 @@ Partial Public Class clsMCQuiz
 
         stadium = ""
         ' Here browser window 1 turns the FULL=0 written above into FULL=2.
-        If m_BrowserWindow = 1 And fullfile = 0 Then
+        If m_BrowserWindow = BrowserWindowSize.MaximisedNoToolbar And fullfile = 0 Then
             counter = Len(ContentMC)
             ctrl = InStr(ContentMC, "var FULL=0;")
             If ctrl = 0 Then GoTo 17
@@ -1998,7 +1998,7 @@ Partial Public Class clsMCQuiz
         ' the head part.
         tatstring = Left(ContentMC, ctrl + 18)
         JAscript = Mid(ContentMC, fpos, counter)
-        If m_BrowserWindow = 0 Then
+        If m_BrowserWindow = BrowserWindowSize.Normal Then
             If Not datholder = 0 Then
                 stadium = "<body bgcolor=" & Chr(34&) & m_BackgroundColour & Chr(34&) & " text=" & Chr(34&) & FontColour & Chr(34&) & " link=" & Chr(34&) & "#003333" & Chr(34&) & " alink=" & Chr(34&) & "#ffff00" & Chr(34&) & " vlink=" & Chr(34&) & "#336633" & Chr(34&) & " onKeyDown=" & Chr(34&) & " onKeyDown();" & Chr(34&) & " onLoad=" & Chr(34&) & "initAvail();" & Chr(34&) & ">"
             Else
@@ -2009,7 +2009,7 @@ Partial Public Class clsMCQuiz
             ContentMC = tatstring & stadium & JAscript
         End If
 
-        If m_BrowserWindow <> 0 Then
+        If m_BrowserWindow <> BrowserWindowSize.Normal Then
             If Not datholder = 0 Then
                 stadium = "<body bgcolor=" & Chr(34&) & m_BackgroundColour & Chr(34&) & " text=" & Chr(34&) & FontColour & Chr(34&) & " link=" & Chr(34&) & "#003333" & Chr(34&) & " alink=" & Chr(34&) & "#ffff00" & Chr(34&) & " vlink=" & Chr(34&) & "#336633" & Chr(34&) & " onKeyDown=" & Chr(34&) & " onKeyDown();" & Chr(34&) & " onLoad=" & Chr(34&) & "initAvail();" & Chr(34&) & ">"
             Else
@@ -2040,7 +2040,7 @@ Partial Public Class clsMCQuiz
 
         tatstring = Left(ContentMC, ctrl + 18)
         JAscript = Mid(ContentMC, fpos, counter)
-        If m_BrowserWindow = 0 Then
+        If m_BrowserWindow = BrowserWindowSize.Normal Then
             If Not datholder = 0 Then
                 stadium = "<body background =" & Chr(34&) & jstring1 & Chr(34&) & " text=" & Chr(34&) & FontColour & Chr(34&) & " link=" & Chr(34&) & "#0000FF" & Chr(34&) & " vlink=" & Chr(34&) & "#600042" & Chr(34&) & " onKeyDown=" & Chr(34&) & "onKeyDown();" & Chr(34&) & " onLoad=" & Chr(34&) & "initAvail();" & Chr(34&) & ">"
             Else
@@ -2051,7 +2051,7 @@ Partial Public Class clsMCQuiz
             ContentMC = tatstring & stadium & JAscript
         End If
 
-        If Not m_BrowserWindow = 0 Then
+        If Not m_BrowserWindow = BrowserWindowSize.Normal Then
             If Not datholder = 0 Then
                 stadium = "<body background =" & Chr(34&) & jstring1 & Chr(34&) & " text=" & Chr(34&) & FontColour & Chr(34&) & " link=" & Chr(34&) & "#0000FF" & Chr(34&) & " vlink=" & Chr(34&) & "#600042" & Chr(34&) & " onKeyDown=" & Chr(34&) & "onKeyDown();" & Chr(34&) & " onLoad=" & Chr(34&) & "initAvail();" & Chr(34&) & ">"
             Else
@@ -2222,7 +2222,7 @@ Partial Public Class clsMCQuiz
             ContentMC = Replace(ContentMC, "var MHT=0;", "var MHT=1;")
         End If
 
-        If m_BrowserWindow <> 0 Then
+        If m_BrowserWindow <> BrowserWindowSize.Normal Then
             ' Removing a //<!--BROWSERCHECK#n--> marker lets the rest of its template line run
             ' as script. These lines become active only for the popup modes.
             ContentMC = Replace(ContentMC, "//<!--BROWSERCHECK#1-->", "")
