@@ -34,14 +34,47 @@ Partial Public Class FrmQuestProperties
                 If P = MsgBoxResult.Yes Then
                     PictureSaveRoutine()
                 Else
-                    MCQuizObj.Question(PresQuestNumber) = BackupQuestion
-                    QuestionExplanation(PresQuestNumber) = BackupQuestExplanation
-                    If Not MCQuizObj.m_Hints Is Nothing AndAlso PresQuestNumber < MCQuizObj.m_Hints.Length Then MCQuizObj.m_Hints(PresQuestNumber) = BackupHint
-                    If Not MCQuizObj.m_Critical Is Nothing AndAlso PresQuestNumber < MCQuizObj.m_Critical.Length Then MCQuizObj.m_Critical(PresQuestNumber) = BackupCritical
+                    RestoreBackups()
                 End If
             End If
         End If
 
+    End Sub
+
+    ''' <summary>
+    ''' Keeps the stored question, explanation, hint and critical flag of PresQuestNumber. Each
+    ''' is read on its own, so a missing hint or critical entry only gives its own default and
+    ''' the question is still kept.
+    ''' </summary>
+    Private Sub TakeBackups()
+        Try
+            BackupQuestion = MCQuizObj.Question(PresQuestNumber)
+            BackupQuestExplanation = QuestionExplanation(PresQuestNumber)
+        Catch
+            BackupQuestion = "Question missing"
+            BackupQuestExplanation = ""
+        End Try
+        Try
+            BackupHint = MCQuizObj.m_Hints(PresQuestNumber)
+        Catch
+            BackupHint = ""
+        End Try
+        Try
+            BackupCritical = MCQuizObj.m_Critical(PresQuestNumber)
+        Catch
+            BackupCritical = 0
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Writes the backups back when changes are discarded. A hint or critical array that is
+    ''' missing or too short for the question is left as it is.
+    ''' </summary>
+    Private Sub RestoreBackups()
+        MCQuizObj.Question(PresQuestNumber) = BackupQuestion
+        QuestionExplanation(PresQuestNumber) = BackupQuestExplanation
+        If Not MCQuizObj.m_Hints Is Nothing AndAlso PresQuestNumber < MCQuizObj.m_Hints.Length Then MCQuizObj.m_Hints(PresQuestNumber) = BackupHint
+        If Not MCQuizObj.m_Critical Is Nothing AndAlso PresQuestNumber < MCQuizObj.m_Critical.Length Then MCQuizObj.m_Critical(PresQuestNumber) = BackupCritical
     End Sub
 
     Private Sub FrmQuestProperties_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
@@ -104,27 +137,11 @@ Partial Public Class FrmQuestProperties
         QuestionTextBox2.Text = MCQuizObj.Question(PresQuestNumber)
         Dim variable1 As String
         ' Bare line feeds are turned into CR/LF so that stored line breaks show in the text boxes.
-        ' The backups at 141-142 are taken after this conversion.
+        ' The backups are taken after this conversion.
         variable1 = Replace(MCQuizObj.Question(PresQuestNumber), Chr(10), ControlChars.CrLf)
         QuestionTextBox1.Text = variable1
         QuestionTextBox2.Text = variable1
-        Try
-            BackupQuestion = MCQuizObj.Question(PresQuestNumber)
-            BackupQuestExplanation = QuestionExplanation(PresQuestNumber)
-        Catch
-            BackupQuestion = "Question missing"
-            BackupQuestExplanation = ""
-        End Try
-        Try
-            BackupHint = MCQuizObj.m_Hints(PresQuestNumber)
-        Catch
-            BackupHint = ""
-        End Try
-        Try
-            BackupCritical = MCQuizObj.m_Critical(PresQuestNumber)
-        Catch
-            BackupCritical = 0
-        End Try
+        TakeBackups()
         BackupString2 = QuestionTextBox1.Text
         BackupString3 = QuestionTextBox2.Text
         Panel1.Visible = True

@@ -25,10 +25,7 @@ Partial Public Class FrmQuestProperties
                     ' backups taken when this question was loaded. This must happen before
                     ' PresQuestNumber is decremented, because the backups belong to the current
                     ' index.
-                    MCQuizObj.Question(PresQuestNumber) = BackupQuestion
-                    QuestionExplanation(PresQuestNumber) = BackupQuestExplanation
-                    If Not MCQuizObj.m_Hints Is Nothing AndAlso PresQuestNumber < MCQuizObj.m_Hints.Length Then MCQuizObj.m_Hints(PresQuestNumber) = BackupHint
-                    If Not MCQuizObj.m_Critical Is Nothing AndAlso PresQuestNumber < MCQuizObj.m_Critical.Length Then MCQuizObj.m_Critical(PresQuestNumber) = BackupCritical
+                    RestoreBackups()
             End Select
         End If
 
@@ -185,24 +182,8 @@ Partial Public Class FrmQuestProperties
 
         ' These backups are what the Previous button restores when changes are discarded. They
         ' hold the stored values, not the converted text box contents. If the index is out of
-        ' range, neutral defaults are used instead, each read on its own.
-        Try
-            BackupQuestion = MCQuizObj.Question(PresQuestNumber)
-            BackupQuestExplanation = QuestionExplanation(PresQuestNumber)
-        Catch
-            BackupQuestion = "Question missing"
-            BackupQuestExplanation = ""
-        End Try
-        Try
-            BackupHint = MCQuizObj.m_Hints(PresQuestNumber)
-        Catch
-            BackupHint = ""
-        End Try
-        Try
-            BackupCritical = MCQuizObj.m_Critical(PresQuestNumber)
-        Catch
-            BackupCritical = 0
-        End Try
+        ' range, neutral defaults are used instead.
+        TakeBackups()
 
         ' Set last on purpose. Changing CheckBox1.Checked above raises CheckedChanged, which
         ' clears this flag and saves, so setting it earlier would leave a freshly loaded question

@@ -271,10 +271,7 @@ Partial Public Class FrmQuestProperties
             SaveRsp = MsgBox(TextLang, MsgBoxStyle.YesNo)
             If SaveRsp = MsgBoxResult.Yes Then PictureSaveRoutine()
             If SaveRsp = MsgBoxResult.No Then
-                MCQuizObj.Question(PresQuestNumber) = BackupQuestion
-                QuestionExplanation(PresQuestNumber) = BackupQuestExplanation
-                If Not MCQuizObj.m_Hints Is Nothing AndAlso PresQuestNumber < MCQuizObj.m_Hints.Length Then MCQuizObj.m_Hints(PresQuestNumber) = BackupHint
-                If Not MCQuizObj.m_Critical Is Nothing AndAlso PresQuestNumber < MCQuizObj.m_Critical.Length Then MCQuizObj.m_Critical(PresQuestNumber) = BackupCritical
+                RestoreBackups()
             End If
         End If
         ' PresQuestNumber is advanced before anything is reloaded. The title shows it 1-based.
@@ -429,25 +426,8 @@ Partial Public Class FrmQuestProperties
             CheckBox1.Checked = False
             BackupInteger = 0
         End Try
-        ' A failing read, such as m_Critical being Nothing or too short, sends only its own
-        ' backups to the Catch defaults. Declining to save in btnNext then writes these back.
-        Try
-            BackupQuestion = MCQuizObj.Question(PresQuestNumber)
-            BackupQuestExplanation = QuestionExplanation(PresQuestNumber)
-        Catch
-            BackupQuestion = "Question missing"
-            BackupQuestExplanation = ""
-        End Try
-        Try
-            BackupHint = MCQuizObj.m_Hints(PresQuestNumber)
-        Catch
-            BackupHint = ""
-        End Try
-        Try
-            BackupCritical = MCQuizObj.m_Critical(PresQuestNumber)
-        Catch
-            BackupCritical = 0
-        End Try
+        ' Declining to save in btnNext writes these backups back.
+        TakeBackups()
         ' This is set last, after every text box has been filled, so change handlers fired by the
         ' loading do not leave the question marked unsaved.
         SaveChecker = True
