@@ -63,7 +63,8 @@ Partial Public Class MultipleChoiceQuizMaker
         Size = My.Settings.MultipleChoiceQuizMakerSize
         ' Only the top-left corner is checked. A saved position left of or above the primary
         ' screen, or beyond its width or height, falls back to (10, 10).
-        If My.Settings.MultipleChoiceQuizMakerLocation.X > Screen.PrimaryScreen.Bounds.Width Or My.Settings.MultipleChoiceQuizMakerLocation.Y > Screen.PrimaryScreen.Bounds.Height Or My.Settings.MultipleChoiceQuizMakerLocation.X < 0 Or My.Settings.MultipleChoiceQuizMakerLocation.Y < 0 Then
+        Dim SavedLocationOnScreen As Boolean = Not (My.Settings.MultipleChoiceQuizMakerLocation.X > Screen.PrimaryScreen.Bounds.Width Or My.Settings.MultipleChoiceQuizMakerLocation.Y > Screen.PrimaryScreen.Bounds.Height Or My.Settings.MultipleChoiceQuizMakerLocation.X < 0 Or My.Settings.MultipleChoiceQuizMakerLocation.Y < 0)
+        If Not SavedLocationOnScreen Then
             Location = New Point(10, 10)
         Else
             Location = My.Settings.MultipleChoiceQuizMakerLocation
@@ -150,7 +151,7 @@ Partial Public Class MultipleChoiceQuizMaker
 
         If Temp = False Then
             Size = My.Settings.MultipleChoiceQuizMakerSize
-            If Not (My.Settings.MultipleChoiceQuizMakerLocation.X > Screen.PrimaryScreen.Bounds.Width Or My.Settings.MultipleChoiceQuizMakerLocation.Y > Screen.PrimaryScreen.Bounds.Height Or My.Settings.MultipleChoiceQuizMakerLocation.X < 0 Or My.Settings.MultipleChoiceQuizMakerLocation.Y < 0) Then
+            If SavedLocationOnScreen Then
                 Location = My.Settings.MultipleChoiceQuizMakerLocation
             End If
             If height > ScreenHeight Then
