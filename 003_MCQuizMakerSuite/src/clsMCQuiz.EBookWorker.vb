@@ -424,8 +424,7 @@ Partial Public Class clsMCQuiz
             EBookWorker.ReportProgress(10)
             Threading.Thread.Sleep(100)
 
-            ' The exception message is lowercased before it is searched for "permissiondenied" or "permission denied".
-            If InStr(LCase(ex.Message), "permissiondenied") > 0 OrElse InStr(LCase(ex.Message), "permission denied") > 0 Then
+            If IsPermissionDenied(ex) Then
 
 
                 MsgBox("The folder you have chosen or one of its sub-folders is either write protected or you do not have the necessary user priveleges to use it as a quiz export location." & vbCrLf & "Please check or select an alternatice destination for your quiz.", MsgBoxStyle.Information, "Multiple Choice Quiz Maker")

@@ -391,7 +391,7 @@ Partial Public Class clsMCQuiz
 
             ' Permission errors get a message about the destination folder; any other error shows
             ' its own text.
-            If InStr(LCase(objException.Message), "permissiondenied") <> 0 Or InStr(LCase(objException.Message), "permission denied") <> 0 Then
+            If IsPermissionDenied(objException) Then
                 MsgBox("The folder you have chosen or one of its sub-folders is either write protected or you do not have the necessary user priveleges to use it as a quiz export location." & vbCrLf & "Please check or select an alternatice destination for your quiz.", MsgBoxStyle.Information, "Multiple Choice Quiz Maker")
             Else
                 MsgBox(objException.Message)

@@ -195,7 +195,7 @@ Partial Public Class clsMCQuiz
         Catch objException As Exception
             worker.ReportProgress(10)
             System.Threading.Thread.Sleep(100)
-            If InStr(LCase(objException.Message), "permissiondenied") <> 0 Or InStr(LCase(objException.Message), "permission denied") <> 0 Then
+            If IsPermissionDenied(objException) Then
                 MsgBox("The folder you have chosen or one of its sub-folders is either write protected or you do not have the necessary user priveleges to use it as a quiz export location." & vbCrLf & "Please check or select an alternatice destination for your quiz.", MsgBoxStyle.Information, "Multiple Choice Quiz Maker")
             Else
                 MsgBox(objException.Message)

@@ -342,7 +342,7 @@ Partial Public Class clsMCQuiz
             End If
             Return True
         Catch ex As Exception
-            If InStr(LCase(ex.Message), "permissiondenied") <> 0 Or InStr(LCase(ex.Message), "permission denied") <> 0 Then
+            If IsPermissionDenied(ex) Then
                 MsgBox("The folder you have chosen or one of its sub-folders is either write protected or you do not have the necessary user priveleges to use it as a quiz export location." & vbCrLf & "Please check or select an alternatice destination for your quiz.", MsgBoxStyle.Information, "Multiple Choice Quiz Maker")
             Else
                 MsgBox(ex.Message)
@@ -454,7 +454,7 @@ Partial Public Class clsMCQuiz
             End If
             Success = True
         Catch ex As Exception
-            If InStr(LCase(ex.Message), "permissiondenied") <> 0 Or InStr(LCase(ex.Message), "permission denied") <> 0 Then
+            If IsPermissionDenied(ex) Then
                 MsgBox("The folder you have chosen or one of its sub-folders is either write protected or you do not have the necessary user priveleges to use it as a quiz export location." & vbCrLf & "Please check or select an alternatice destination for your quiz.", MsgBoxStyle.Information, "Multiple Choice Quiz Maker")
             Else
                 MsgBox(ex.Message)
@@ -691,6 +691,14 @@ Bogus:
 
         Next
         fs = Nothing
+    End Function
+
+    ''' <summary>
+    ''' True when an export failed because the destination may not be written: the lowercased
+    ''' message names a denied permission, as "permissiondenied" or "permission denied".
+    ''' </summary>
+    Private Shared Function IsPermissionDenied(ByVal Failure As Exception) As Boolean
+        Return InStr(LCase(Failure.Message), "permissiondenied") <> 0 Or InStr(LCase(Failure.Message), "permission denied") <> 0
     End Function
 
 End Class
