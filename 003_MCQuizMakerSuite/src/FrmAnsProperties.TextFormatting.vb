@@ -20,8 +20,9 @@ Partial Public Class FrmAnsProperties
     ''' </summary>
     Private Sub ConvertMyBMPImage(ByVal Filename As String, ByVal DesiredFormat As ImageFormat, ByVal NewFilename As String)
         Try
-            Dim SourceImage As Image = Image.FromFile(Filename)
-            SourceImage.Save(NewFilename, DesiredFormat)
+            Using SourceImage As Image = Image.FromFile(Filename)
+                SourceImage.Save(NewFilename, DesiredFormat)
+            End Using
         Catch ex As Exception
             Throw ex
         End Try
@@ -314,7 +315,7 @@ Partial Public Class FrmAnsProperties
         End If
     End Sub
 
-    Private Sub Button66_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtnImageBrowse1.Click, Button66.Click
+    Private Sub Button66_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button66.Click
         If Me.AnswersTextBox1.SelectedText <> "" Then
             Me.AnswersTextBox1.SelectedText = "<SUP>" & Me.AnswersTextBox1.SelectedText & "</SUP>"
             Me.AnswersTextBox1.Focus()

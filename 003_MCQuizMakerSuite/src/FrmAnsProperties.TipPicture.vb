@@ -57,6 +57,8 @@ Partial Public Class FrmAnsProperties
                 SelectedTipPictureName = SelectedTipImageName
                 SelectedTipPictureName = Trim(My.Computer.FileSystem.GetName(SelectedTipPictureName))
                 If SelectedTipPictureName = "" Or SelectedTipPictureName = "f.gif" Then
+                    SelectedTipPictureName = "f.gif"
+                    SelectedTipImageName = "f.gif"
                     GoTo StartLabel1
                 End If
             End If
@@ -122,9 +124,10 @@ StartLabel1:
             DisplayText2a = Mid(DisplayText1, SavedPosition1, Len(DisplayText1))
         End If
 
+        ' The text from "*EM*" to the end, unless it follows "*EP*" and is kept in DisplayText2a.
         SavedPosition1 = InStr(DisplayText1, "*EM*")
-        If SavedPosition1 <> 0 Then
-            DisplayText4a = Mid(SavedPosition1, Len(DisplayText1))
+        If SavedPosition1 <> 0 And DisplayText2a = "" Then
+            DisplayText4a = Mid(DisplayText1, SavedPosition1, Len(DisplayText1))
         End If
 
         ' Four cases. Picture only gives "3*TP*cat.gif*TPE*". Neither gives "". Text only gives
@@ -496,12 +499,11 @@ StartLabel1:
         Position2 = InStr(AnsTips(SelectedAnswer, PresQuestNumber), "*TPE*")
         If Position1 <> 0 Then
 
-            ' The length Position2 + 3 spans exactly from *TP* through *TPE* only when *TP* starts
-            ' at position 2, i.e. right after the single size digit PictureTipSaveRoutine writes.
+            ' The length runs from *TP* through the 5-character *TPE*, wherever *TP* starts.
             ' Example: "3*TP*a*TPE*…" gives Position1 = 2 and Position2 = 7, so Mid(s, 2, 10) =
             ' "*TP*a*TPE*". The size digit stays in the string.
             If Position2 <> 0 Then
-                Position2 = Position2 + 3
+                Position2 = Position2 + 5 - Position1
                 DisplayText1 = Mid(AnsTips(SelectedAnswer, PresQuestNumber), Position1, Position2)
                 AnsTips(SelectedAnswer, PresQuestNumber) = Replace(AnsTips(SelectedAnswer, PresQuestNumber), DisplayText1, "")
             End If

@@ -5,25 +5,14 @@
 Public Class Password
 
     ''' <summary>
-    ''' Gives a password in the form the quiz page stores it: the page holds it in a JavaScript
-    ''' string literal (Red="..." for the user, Yellow="..." for the administrator) and compares
-    ''' the entered password with it, so backslashes, quotes, line breaks and "&lt;" are escaped.
+    ''' Gives a password in the form the quiz page stores it: the page holds the SHA-256 of its
+    ''' UTF-8 text in hex (Red="..." for the user, Yellow="..." for the administrator) and compares
+    ''' the SHA-256 of the entered password with it, so the password itself is not in the page.
     ''' </summary>
     Public Shared Function Passp(ByVal PasswordText As String) As String
-        Dim Result As New System.Text.StringBuilder
-        Dim c As Char
-        For Each c In PasswordText
-            Select Case c
-                Case "\"c : Result.Append("\\")
-                Case """"c : Result.Append("\""")
-                Case "'"c : Result.Append("\'")
-                Case "<"c : Result.Append("\x3C")
-                Case ChrW(10) : Result.Append("\n")
-                Case ChrW(13) : Result.Append("\r")
-                Case Else : Result.Append(c)
-            End Select
-        Next
-        Return Result.ToString
+        Using Sha As New System.Security.Cryptography.SHA256Managed
+            Return BitConverter.ToString(Sha.ComputeHash(System.Text.Encoding.UTF8.GetBytes(PasswordText))).Replace("-", "").ToLower()
+        End Using
     End Function
 
     Private Sub Password_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load

@@ -1189,7 +1189,7 @@ dud:
         heap = ""
         answerpart = ""
         ' The printable text is built from the strings as changed above: quotes swapped, answers
-        ' remapped and, when encoding ran, GetHex output. AnswerCount values of 2 to 6 are listed.
+        ' remapped and, when encoding ran, GetHex output. AnswerCount values of 2 to 7 are listed.
         ' Any other count produces no entry for that question.
         H = New String(m_Question.Length) {}
         For O = 0 To m_Question.Length - 1
@@ -1199,6 +1199,18 @@ dud:
                     "          What's your answer? ..." & vbCrLf & vbCrLf
                 answerpart = answerpart & H(O)
                 GoTo targ
+            End If
+
+            If AnswerCount(O) = 7 Then
+                H(O) = Str(O + 1) & ". " & Question(O) & vbCrLf & _
+                    Microsoft.VisualBasic.Space(10) & "a) " & Answers(O, 0) & vbCrLf & _
+                    Microsoft.VisualBasic.Space(10) & "b) " & Answers(O, 1) & vbCrLf & _
+                    Microsoft.VisualBasic.Space(10) & "c) " & Answers(O, 2) & vbCrLf & _
+                    Microsoft.VisualBasic.Space(10) & "d) " & Answers(O, 3) & vbCrLf & _
+                    Microsoft.VisualBasic.Space(10) & "e) " & Answers(O, 4) & vbCrLf & _
+                    Microsoft.VisualBasic.Space(10) & "f) " & Answers(O, 5) & vbCrLf & _
+                    Microsoft.VisualBasic.Space(10) & "g) " & Answers(O, 6) & vbCrLf & vbCrLf
+                answerpart = answerpart & H(O)
             End If
 
             If AnswerCount(O) = 6 Then

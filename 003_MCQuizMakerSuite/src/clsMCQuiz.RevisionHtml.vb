@@ -1543,8 +1543,12 @@ MINEALONG:
                 FullScreen = FullScreen & VarLine(m)
             Else
 
-                ' Only questions with two to six choices get a lettered list. Other counts add
+                ' Only questions with two to seven choices get a lettered list. Other counts add
                 ' nothing for that question.
+                If AnswerCount(m) = 7 Then
+                    VarLine(m) = Str(m + 1) & ". " & Question(m) & vbNewLine & Space(10) & "a) " & Answers(m, 0) & vbNewLine & Space(10) & "b) " & Answers(m, 1) & vbNewLine & Space(10) & "c) " & Answers(m, 2) & vbNewLine & Space(10) & "d) " & Answers(m, 3) & vbNewLine & Space(10) & "e) " & Answers(m, 4) & vbNewLine & Space(10) & "f) " & Answers(m, 5) & vbNewLine & Space(10) & "g) " & Answers(m, 6) & vbNewLine & vbNewLine
+                    FullScreen = FullScreen & VarLine(m)
+                End If
                 If AnswerCount(m) = 6 Then
                     VarLine(m) = Str(m + 1) & ". " & Question(m) & vbNewLine & Space(10) & "a) " & Answers(m, 0) & vbNewLine & Space(10) & "b) " & Answers(m, 1) & vbNewLine & Space(10) & "c) " & Answers(m, 2) & vbNewLine & Space(10) & "d) " & Answers(m, 3) & vbNewLine & Space(10) & "e) " & Answers(m, 4) & vbNewLine & Space(10) & "f) " & Answers(m, 5) & vbNewLine & vbNewLine
                     FullScreen = FullScreen & VarLine(m)

@@ -787,7 +787,7 @@ Partial Public Class clsMCQuiz
                 occurance = InStr(QuestionExplanation(l), "*P")
                 If Not occurance = 0 Then
                     choicer = DealWithQuestionExplanation(QuestionExplanation(l), 2, l, 2)
-                    Question(l) = choicer & Question(l) & stringfixer
+                    Question(l) = choicer & Question(l)
                 End If
                 Unicode.GetHex(Question(l), strs2)
                 Question(l) = strs2
@@ -800,13 +800,13 @@ Partial Public Class clsMCQuiz
                 ' Answer pictures are attached only when the tip contains 'E*'. The slot
                 ' blocks below repeat this for answers 2 to 7, each gated by nlimit, which
                 ' here is the answer count minus one.
+                MyArray1(l, 0) = Answers(l, 0)
                 occurance = InStr(AnsTips(0, l), "E*")
                 If Not occurance = 0 Then
                     stringfixer = AnswerGetPicture(AnsTips(0, l), 1, l, 0, 2)
                     choicer = AnswerGetPicture(AnsTips(0, l), 2, l, 0, 2)
                     Answers(l, 0) = choicer & Answers(l, 0) & stringfixer
                 End If
-                MyArray1(l, 0) = Answers(l, 0)
                 Unicode.GetHex(Answers(l, 0), strs2)
                 Answers(l, 0) = strs2
                 If Not InStr(Answers(l, 0), "<dfn") = 0 Or Not InStr(Answers(l, 0), "div class") = 0 Then
@@ -1196,6 +1196,7 @@ Partial Public Class clsMCQuiz
             stadium = "img name='MCQuiz' src='f.gif' border='" & Trim(Str(borderSize)) & "' width='" & ImageWidth & "' height='" & ImageHeight & "' alt='' align='" & MyAlignment & "'><p> "
         End If
         ContentMC = tatstring & stadium & JAscript
+        TempContent = ContentMC
 
 64:
         ContentMC = TempContent
@@ -1911,7 +1912,8 @@ Partial Public Class clsMCQuiz
 
             ' A written answer writes only the question and the expected text. Otherwise the
             ' answer count picks a branch, and that branch writes only if its last answer is
-            ' filled in.
+            ' filled in; a question that no branch writes gets no entry.
+            varstring = ""
             If m_WrittenAnswer(n) AndAlso Not Answers(n, 0) = "" Then
                 varstring = "IMAGES[" & Str(n + 1) & "]=" & Chr(34&) & StrLine & Chr(34&) & ";" & "QUESTION[" & Str(n + 1) & "]=" & Chr(34&) & bocst & ArrayC(0) & Chr(34&) & ";" & "ANSWER[" & Str(n + 1) & "]=" & Chr(34&) & strarray(n) & ArrayC(0) & Chr(34&) & ";"
             ElseIf val2 = 8 Then
@@ -2376,6 +2378,18 @@ Partial Public Class clsMCQuiz
                 quiz(n) = Str(n + 1) & ". " & Question(n) & vbCrLf & "          What's your answer? ..." & vbCrLf & vbCrLf
                 stadium = stadium & quiz(n)
             Else
+                If AnswerCount(n) = 8 Then
+                    quiz(n) = Str(n + 1) & ". " & Question(n) & vbCrLf & Space(10) & "a) " & Answers(n, 0) & vbCrLf & Space(10) & "b) " & Answers(n, 1) & vbCrLf & Space(10) & "c) " & Answers(n, 2) & vbCrLf _
+                        & Space(10) & "d) " & Answers(n, 3) & vbCrLf & Space(10) & "e) " & Answers(n, 4) & vbCrLf & Space(10) & "f) " & Answers(n, 5) & vbCrLf _
+                        & Space(10) & "g) " & Answers(n, 6) & vbCrLf & Space(10) & "h) " & Answers(n, 7) & vbCrLf & vbCrLf
+                    stadium = stadium & quiz(n)
+                End If
+                If AnswerCount(n) = 7 Then
+                    quiz(n) = Str(n + 1) & ". " & Question(n) & vbCrLf & Space(10) & "a) " & Answers(n, 0) & vbCrLf & Space(10) & "b) " & Answers(n, 1) & vbCrLf & Space(10) & "c) " & Answers(n, 2) & vbCrLf _
+                        & Space(10) & "d) " & Answers(n, 3) & vbCrLf & Space(10) & "e) " & Answers(n, 4) & vbCrLf & Space(10) & "f) " & Answers(n, 5) & vbCrLf _
+                        & Space(10) & "g) " & Answers(n, 6) & vbCrLf & vbCrLf
+                    stadium = stadium & quiz(n)
+                End If
                 If AnswerCount(n) = 6 Then
                     quiz(n) = Str(n + 1) & ". " & Question(n) & vbCrLf & Space(10) & "a) " & Answers(n, 0) & vbCrLf & Space(10) & "b) " & Answers(n, 1) & vbCrLf & Space(10) & "c) " & Answers(n, 2) & vbCrLf _
                         & Space(10) & "d) " & Answers(n, 3) & vbCrLf & Space(10) & "e) " & Answers(n, 4) & vbCrLf & Space(10) & "f) " & Answers(n, 5) & vbCrLf _

@@ -1475,6 +1475,7 @@ Friend Module mdlFileAccess
                     My.Computer.FileSystem.CreateDirectory(CommonApplicationFolder + "\Tornenor\language\cs")
                     My.Computer.FileSystem.CreateDirectory(CommonApplicationFolder + "\Tornenor\language\tr")
                     My.Computer.FileSystem.CreateDirectory(CommonApplicationFolder + "\Tornenor\language\fr")
+                    My.Computer.FileSystem.CreateDirectory(CommonApplicationFolder + "\Tornenor\language\es")
                     My.Computer.FileSystem.CreateDirectory(CommonApplicationFolder + "\Tornenor\List")
                 Else
                     Exit Function
@@ -2451,6 +2452,7 @@ Friend Module mdlFileAccess
                     My.Computer.FileSystem.CreateDirectory(CommonApplicationFolder + "\Tornenor\language\nl")
                     My.Computer.FileSystem.CreateDirectory(CommonApplicationFolder + "\Tornenor\language\pt")
                     My.Computer.FileSystem.CreateDirectory(CommonApplicationFolder + "\Tornenor\language\cs")
+                    My.Computer.FileSystem.CreateDirectory(CommonApplicationFolder + "\Tornenor\language\es")
                     My.Computer.FileSystem.CreateDirectory(CommonApplicationFolder + "\Tornenor\List")
                 Else
                     Exit Function

@@ -60,7 +60,7 @@ Public Class DialogTests
     End Sub
 
     <Fact>
-    Public Sub RemovingTheAnswerPictureKeepsTheTip()
+    Public Sub RemovingTheAnswerOrTheTipPictureKeepsTheRestOfTheRecord()
         NewQuiz("Q1")
         AnsTips(2, 0) = "3*P*cat.gif*PE*4*TP*dog.gif*TPE**TM*Hint*TME*"
         Dim Dialog As New FrmAnsProperties
@@ -68,7 +68,38 @@ Public Class DialogTests
         CType(Member(Dialog, "AnswersTextBox1"), TextBox).Text = "Q1c"
         Dialog.GetType().GetMethod("btnRemoveImage_Click", Flags).Invoke(Dialog, New Object() {Nothing, EventArgs.Empty})
         Assert.Equal("4*TP*dog.gif*TPE**TM*Hint*TME*", AnsTips(2, 0))
+
+        ' The tip picture, on the tip tab: the tip text, the answer picture and the *EM* part stay.
+        CType(Member(Dialog, "TabControl1"), TabControl).SelectedIndex = 1
+        SetField(Dialog, "SelectedAnswer", 1)
+        AnsTips(1, 0) = "2*P*cat.gif*PE*3*TP*dog.gif*TPE**TM*Hint*TME**EM*More"
+        CType(Member(Dialog, "AnswersTextBox1"), TextBox).Text = "Q1b"
+        CType(Member(Dialog, "AnswerTipTextBox"), TextBox).Text = "Hint"
+        Dialog.GetType().GetMethod("Button3_Click", Flags).Invoke(Dialog, New Object() {Nothing, EventArgs.Empty})
+        Assert.Equal("2*P*cat.gif*PE**TM*Hint*TME**EM*More", AnsTips(1, 0))
         Dialog.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub AddPictureBrowsesForAPictureAndLeavesTheSelectedTextAsItIs()
+        NewQuiz("Q1")
+        UserProjectsFolder = Path.Combine(Path.GetTempPath(), "browse_" & Guid.NewGuid().ToString("N"))
+        Directory.CreateDirectory(UserProjectsFolder)
+        Dim Picture As String = Path.Combine(UserProjectsFolder, "browse.gif")
+        Using Bitmap As New Drawing.Bitmap(3, 2)
+            Bitmap.Save(Picture, Drawing.Imaging.ImageFormat.Gif)
+        End Using
+        Dim Dialog As New FrmAnsProperties
+        Dim Box As TextBox = CType(Member(Dialog, "AnswersTextBox1"), TextBox)
+        Box.Text = "Q1a"
+        Box.SelectAll()
+        Dim Messages As New List(Of String)
+        WithDialogs(Picture, Messages, Sub() GetType(Control).GetMethod("OnClick", Flags).Invoke(Member(Dialog, "BtnImageBrowse1"), New Object() {EventArgs.Empty}))
+        Assert.Equal("Q1a", Box.Text)
+        Assert.Equal("browse.gif", Dialog.GetType().GetField("SelectedPictureName", Flags).GetValue(Dialog))
+        Assert.Empty(Messages)
+        Dialog.Dispose()
+        Directory.Delete(UserProjectsFolder, True)
     End Sub
 
     <Fact>
@@ -101,9 +132,9 @@ Public Class DialogTests
     End Sub
 
     <Fact>
-    Public Sub PasswordIsEscapedForTheQuizPageScript()
-        Assert.Equal("secret", Password.Passp("secret"))
-        Assert.Equal("a\""b\\c\'d\x3C", Password.Passp("a""b\c'd<"))
+    Public Sub PasswordIsKeptAsItsSha256ForTheQuizPageScript()
+        Assert.Equal("2bb80d537b1da3e38bd30361aa855686bde0eacd7162fef6a25fe97bf527a25b", Password.Passp("secret"))
+        Assert.Equal("2c0617b145c07917f7960a2c1564811277b910df08c962786d278ccdf2259c2c", Password.Passp("a""b\c'd<ä"))
     End Sub
 
 End Class

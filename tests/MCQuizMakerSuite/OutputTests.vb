@@ -78,7 +78,9 @@ Public Class OutputTests
     Public Sub PageAsksForThePasswordOnlyWhileAccessIsRestricted()
         Restrict(True, "pw", 3)
         Dim page As String = ExportedPage(Path.Combine(root, "restricted.MCQuiz"))
-        Assert.Contains("Red=""pw""", page)
+        ' The page holds the password's SHA-256, not the password.
+        Assert.Contains("Red=""30c952fab122c3f9759f02a6d95c3758b246b4fee239957b2d4fee46e26170c4""", page)
+        Assert.DoesNotContain("Red=""pw""", page)
         Assert.Contains("var Amber= 3", page)
 
         ' Unticked with the password and tries still typed in, also once saved and opened again.
@@ -90,7 +92,7 @@ Public Class OutputTests
         WithDialogs(quizFile, messages, Sub() Assert.True(MCQuizObj.Open()))
         Assert.Empty(messages)
         page = ExportedPage(Path.Combine(root, "restricted.MCQuiz"))
-        Assert.DoesNotContain("Red=""pw""", page)
+        Assert.Contains("Red=""""", page)
         Assert.Contains("var Amber= 0", page)
     End Sub
 
@@ -124,6 +126,37 @@ Public Class OutputTests
         Assert.Contains(" 2. Which is a colour?" & vbCrLf & Space(10) & "a) dog" & vbCrLf & Space(10) & "b) red", printed)
         Assert.Equal("What is 2 + 2?", MCQuizObj.Question(0))
         Assert.Equal("red", MCQuizObj.Answers(1, 1))
+    End Sub
+
+    <Fact>
+    Public Sub UnicodePageWritesEachQuestionOnceWithItsOwnPicturesAndLeavesTheAnswersAsTheyWere()
+        NewQuiz("Addition quiz", New String() {"What is 2 + 2?", "1", "4", "5"}, New String() {"Which is a colour?", "2", "dog", "red"},
+                New String() {"Which is even?", "1", "2"})
+        For n As Integer = 0 To 2
+            MCQuizObj.Image(n) = New clsMCQuiz.structPicture With {.Path = "none"}
+        Next
+        ' A picture with the first answer of question 1, an explanation picture on question 2.
+        AnsTips(0, 0) = "2*P*arrow1.gif*PE*"
+        QuestionExplanation(1) = "2*P*incorrect.gif*PE*"
+        Dim keptUnicode As Boolean = UnicodeEnabled
+        UnicodeEnabled = True
+        Dim page As String
+        Try
+            page = ExportedPage(Path.Combine(root, "unicode.MCQuiz"))
+            Assert.Equal("4", MCQuizObj.Answers(0, 0))
+            page = ExportedPage(Path.Combine(root, "unicode.MCQuiz"))
+        Finally
+            UnicodeEnabled = keptUnicode
+        End Try
+
+        Assert.Equal("4", MCQuizObj.Answers(0, 0))
+        Dim first As String = Text.RegularExpressions.Regex.Match(page, "QUESTION\[ 1\]=""[^""]*""").Value
+        Dim second As String = Text.RegularExpressions.Regex.Match(page, "QUESTION\[ 2\]=""[^""]*""").Value
+        Assert.Equal(1, Text.RegularExpressions.Regex.Matches(first, "arrow1\.gif").Count)
+        Assert.Contains("incorrect.gif", second)
+        Assert.DoesNotContain("arrow1.gif", second)
+        ' The third question has one answer, which no branch writes: the second's entry is not repeated for it.
+        Assert.Equal(1, Text.RegularExpressions.Regex.Matches(page, "QUESTION\[ 2\]=").Count)
     End Sub
 
     <Fact>

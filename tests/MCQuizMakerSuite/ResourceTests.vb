@@ -61,16 +61,21 @@ Public Class ResourceTests
     <InlineData(4)>
     Public Sub EachQuizTypeMakesAPageWithTheQuestionsAndAnswersFromItsBuiltInTemplate(ByVal QuizType As Integer)
         NewQuiz("Capitals", New String() {"What is the capital of France?", "2", "Rome", "Paris", "Berlin", "Madrid"},
-                New String() {"What is the capital of Norway?", "1", "Oslo", "Bergen", "Tromsø", "Narvik"})
+                New String() {"What is the capital of Norway?", "1", "Oslo", "Bergen", "Tromsø", "Narvik"},
+                New String() {"Which is prime?", "1", "11", "4", "6", "8", "9", "10", "12"})
         m_ProgramType = QuizType
         File.Delete(Path.Combine(UserProjectsFolder, "temp.html"))
 
+        Dim printed As String = ""
         Select Case QuizType
-            Case 1 : MCQuizObj.makeHTML("hallo")
-            Case 2 : MCQuizObj.makeSinglePageHTML("hallo")
-            Case 3 : MCQuizObj.makeRevisionHTML("hallo")
-            Case 4 : MCQuizObj.makePlaytimeHTML("hallo")
+            Case 1 : printed = MCQuizObj.makeHTML("hallo")
+            Case 2 : printed = MCQuizObj.makeSinglePageHTML("hallo")
+            Case 3 : printed = MCQuizObj.makeRevisionHTML("hallo")
+            Case 4 : printed = MCQuizObj.makePlaytimeHTML("hallo")
         End Select
+        ' The print copy lists a question with the seven answers the main window allows as well.
+        Assert.Contains(" 3. Which is prime?", printed)
+        Assert.Contains(Space(10) & "g) 12" & vbCrLf, printed)
 
         Assert.True(BackGroundWorkerSuccess)
         Dim page As String = Shown(File.ReadAllText(Path.Combine(UserProjectsFolder, "temp.html")))
