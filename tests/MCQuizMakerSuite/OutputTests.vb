@@ -142,7 +142,7 @@ Public Class OutputTests
         UnicodeEnabled = True
         Dim page As String
         Try
-            page = ExportedPage(Path.Combine(root, "unicode.MCQuiz"))
+            ExportedPage(Path.Combine(root, "unicode.MCQuiz"))
             Assert.Equal("4", MCQuizObj.Answers(0, 0))
             page = ExportedPage(Path.Combine(root, "unicode.MCQuiz"))
         Finally
